@@ -1,0 +1,2 @@
+<%@ Page Language="VB" AutoEventWireup="false" CodeBehind="Training.aspx.vb" Inherits="training"
+    EnableSessionState="True" %>
