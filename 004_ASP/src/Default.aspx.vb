@@ -146,7 +146,7 @@ Partial Class _Default
 
     Protected Sub Server_cmdStart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Server_cmdStart.Click
 
-        Dim newasinfo As New LanmetorAntiSpamInfo()
+        Dim newasinfo As New VisendoAntiSpamInfo()
 
         ' Start proceeds only when Registered is False and Daysleft is above zero. Every other
         ' case shows the trial message.
@@ -186,7 +186,7 @@ Partial Class _Default
     End Sub
 
     Protected Sub Server_cmdRestart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Server_cmdRestart.Click
-        Dim newasinfo As New LanmetorAntiSpamInfo()
+        Dim newasinfo As New VisendoAntiSpamInfo()
 
         If newasinfo.Registered = False AndAlso newasinfo.Daysleft > 0 Then
             Try

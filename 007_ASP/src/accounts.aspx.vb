@@ -87,7 +87,7 @@ Public Class newaccount
         Try
 
             'Ab hier nur noch ausführen, wenn neuer Client erstell werden kann.
-            Dim cInfo As New LanmetorAntiSpamInfo()
+            Dim cInfo As New VisendoAntiSpamInfo()
             cInfo = cInfo.Getinformation()
 
             ' With no clients available, nothing is created and no message is shown.

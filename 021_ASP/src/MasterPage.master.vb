@@ -19,14 +19,14 @@ Public Class MasterPage_master
     ''' </summary>
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DataBinding
         If Not getServerpath() = "" Then
-            Dim info As LanmetorAntiSpamInfo = New LanmetorAntiSpamInfo
+            Dim info As VisendoAntiSpamInfo = New VisendoAntiSpamInfo
         End If
     End Sub
 
 
     ''' <summary>
     ''' Runs at the tree's PreRender on every request, after the site map nodes exist. It adds one
-    ''' child under the servers node for each distinct server listed in LanmetorMCSComputers.XML.
+    ''' child under the servers node for each distinct server listed in VisendoMCSComputers.XML.
     ''' </summary>
     Protected Sub TreeMenu_DataBound(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeMenu.PreRender
         Dim newnode As System.Web.UI.WebControls.TreeNode
@@ -35,7 +35,7 @@ Public Class MasterPage_master
         If Not getServerpath() = "" Then
             Dim lstNodes As List(Of System.Web.UI.WebControls.TreeNode) = New List(Of System.Web.UI.WebControls.TreeNode)
             Dim selname As String = Nothing
-            strFileName = getServerpath() & "LanmetorMCSComputers.XML"
+            strFileName = getServerpath() & "VisendoMCSComputers.XML"
             fi = New FileInfo(strFileName)
             If fi.Exists Then
                 ' With no resolver, DTDs or external entities named in the file are not fetched.
