@@ -1,4 +1,4 @@
-<%@ Page Language="VB" MasterPageFile="~/MasterPage.master" AutoEventWireup="false" EnableSessionState="True" CodeFile="Info.aspx.vb" Inherits="Info" meta:resourcekey="PageResource1"
+<%@ Page Language="VB" MasterPageFile="~/MasterPage.master" AutoEventWireup="false" EnableSessionState="True" Inherits="Info" meta:resourcekey="PageResource1"
     Title="VMCSInfo" ValidateRequest="true" EnableViewState="true" Async="true" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">
