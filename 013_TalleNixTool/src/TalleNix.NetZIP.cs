@@ -276,6 +276,25 @@ namespace TalleNix.Tool
 			}
 		}
 
+		/// <summary>
+		/// The files in the ZIP file: entry name and FileProperty
+		/// </summary>
+		public Hashtable FileTable
+		{
+			get
+			{
+				Hashtable Table=new Hashtable();
+				foreach (java.util.zip.ZipEntry ze in new NetZIP.EnumerationAdapter(new NetZIP.EnumerationMethod(mZipFile.entries)))
+				{
+					FileProperty fp=new FileProperty();
+					fp.GetName=ze.getName();
+					fp.IsDirectory=ze.isDirectory();
+					Table[ze.getName()]=fp;
+				}
+				return Table;
+			}
+		}
+
 
 		/// <summary>
 		/// Adds a new file to the zip (if doesn't exist)
