@@ -174,8 +174,8 @@ Public Class Globals
     Public Shared Function getConfigField(ByVal name As String, Optional ByVal paramname As String = "", Optional ByVal paramvalue As String = "", Optional ByVal parentOfOn As String = "") As Object
 
 
-        ' Command is only checked, never sent. Both are Shared, so every request in the
-        ' application sees the same values.
+        ' Command names the section and is sent in the method name. Both are Shared, so every
+        ' request in the application sees the same values.
         If Globals.Command = "" Or Globals.Method = "" Then
             Return Nothing
         End If
@@ -188,7 +188,7 @@ Public Class Globals
 
         End If
 
-        xDoc = SettingsManager.SendRequest(Globals.Method)
+        xDoc = SettingsManager.SendRequest(Globals.Command & "." & Globals.Method)
 
         If name <> "" Then
             Dim structs As XmlNodeList = xDoc.GetElementsByTagName("member")
@@ -203,7 +203,7 @@ Public Class Globals
                                 ' "on" and "email" occur in several structs, so with parentOfOn
                                 ' set, members under other parents are skipped and the search goes
                                 ' on.
-                                If xNode.ParentNode.ParentNode.ParentNode.ChildNodes(0).Value = parentOfOn Then
+                                If xNode.ParentNode.ParentNode.ParentNode.ChildNodes(0).InnerText = parentOfOn Then
                                     ' An element node's Value is Nothing, which VB compares equal
                                     ' to "", so a typed wrapper value is unwrapped one level; bare
                                     ' text is returned directly.
@@ -260,7 +260,7 @@ Public Class Globals
 
         ' Success means only that the request was sent; the response is not checked, and
         ' exceptions propagate.
-        SettingsManager.SendRequest(Globals.Method)
+        SettingsManager.SendRequest(Globals.Command & "." & Globals.Method)
         disconnectService()
         Return True
     End Function
