@@ -7,6 +7,9 @@ RUN=$ROOT/run
 SITE_PORT=${SITE_PORT:-8480}
 FCGI_PORT=${FCGI_PORT:-8481}
 PROXY_PORT=${PROXY_PORT:-8483}
+SERVICE_PORT=${SERVICE_PORT:-8482}
+POP3_PORT=${POP3_PORT:-8110} IMAP_PORT=${IMAP_PORT:-8143} POP3S_PORT=${POP3S_PORT:-8995}
+IMAPS_PORT=${IMAPS_PORT:-8993} SMTP_PORT=${SMTP_PORT:-8587}
 cd "$ROOT"
 "$ROOT/stop.sh" >/dev/null 2>&1 || true
 
@@ -18,6 +21,7 @@ SVC=$RUN/service
 if [ ! -d "$SVC" ]; then
   mkdir -p "$SVC"
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
+  sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
 fi
 cp stubs/VisendoMCS/bin/VisendoMCS.exe "$SVC/"
 
@@ -34,6 +38,16 @@ export http_proxy=http://127.0.0.1:$PROXY_PORT
 
 # The gateway service stand-in (the service control page stops and starts it the same way).
 (cd "$SVC" && setsid nohup mono "$SVC/VisendoMCS.exe" > "$RUN/service.log" 2>&1 &)
+
+# The mail server: users in stubs/mailusers, mailboxes in run/mail.
+mkdir -p "$RUN/dovecot" "$RUN/mail"
+chown dovecot:dovecot "$RUN/mail"
+[ -f "$RUN/dovecot/cert.pem" ] || openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost \
+  -keyout "$RUN/dovecot/key.pem" -out "$RUN/dovecot/cert.pem" 2>/dev/null
+sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e "s#@IMAP_PORT@#$IMAP_PORT#" \
+    -e "s#@POP3S_PORT@#$POP3S_PORT#" -e "s#@IMAPS_PORT@#$IMAPS_PORT#" -e "s#@SMTP_PORT@#$SMTP_PORT#" \
+    stubs/dovecot.conf > "$RUN/dovecot/dovecot.conf"
+dovecot -c "$RUN/dovecot/dovecot.conf"
 
 mkdir -p "$RUN/nginx"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \
