@@ -8,7 +8,7 @@ namespace StringUtilities
 	/// Hands back the held string as text, by implicit conversion, by ToString, or as a fresh char
 	/// array.
 	/// </summary>
-	internal class StringConvertor : StringConvertorBase
+	internal partial class StringConvertor : StringConvertorBase
 	{
 		[SpecialName]
 		public string op_Implicit()

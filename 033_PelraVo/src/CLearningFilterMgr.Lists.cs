@@ -1,0 +1,37 @@
+namespace PelraVo
+{
+	public partial class CLearningFilterMgr
+	{
+		/// <summary>
+		/// Reads serverpath + "Training\good.keywordlist" and "Training\bad.keywordlist"; changes not
+		/// saved before are dropped.
+		/// </summary>
+		public unsafe void LoadLearningLists(string serverpath)
+		{
+			m_sServerpath = serverpath;
+			Module1.LoadKeyWords(_words->m_pSearchForList, serverpath + "Training\\good.keywordlist");
+			Module1.LoadKeyWords(_words->m_pReplaceWithList, serverpath + "Training\\bad.keywordlist");
+			m_bLearningLoaded = true;
+			m_bLearningListsChanged = false;
+		}
+
+		/// <summary>
+		/// The keywords (MSPAMKEYWORD) of the "BAD" list, or of the "GOOD" list for any other flag.
+		/// </summary>
+		public unsafe object[] GetLearningList(string flag)
+		{
+			if (flag == "BAD")
+				return Module1.GetKeyWords(_words->m_pReplaceWithList, _words->m_pSearchForList);
+			return Module1.GetKeyWords(_words->m_pSearchForList, _words->m_pReplaceWithList);
+		}
+
+		protected virtual unsafe void Dispose(bool disposing)
+		{
+			if (_words != null)
+			{
+				Module1.delete(_words);
+				_words = null;
+			}
+		}
+	}
+}
