@@ -53,18 +53,23 @@ namespace ValdeFen
             m_nParamIndex = 0;
 
             string url = "http://" + new string((char*)pXMLSettingsClient->m_pHost) + ":" + pXMLSettingsClient->m_nPort + "/RPC2";
-            byte[] answer;
-            using (WebClient web = new WebClient())
-            {
-                // The settings service is reached directly, never through a proxy.
-                web.Proxy = null;
-                web.Headers[HttpRequestHeader.ContentType] = "text/xml";
-                answer = web.UploadData(url, "POST", Encoding.UTF8.GetBytes(body));
-            }
+            HttpWebRequest request = (HttpWebRequest)WebRequest.Create(url);
+            request.Method = "POST";
+            request.ContentType = "text/xml";
+            // The settings service is reached directly, one connection per request, as a plain
+            // XML-RPC client does it (no proxy, no "Expect: 100-continue").
+            request.Proxy = null;
+            request.KeepAlive = false;
+            request.ServicePoint.Expect100Continue = false;
+            byte[] data = Encoding.UTF8.GetBytes(body);
+            request.ContentLength = data.Length;
+            using (Stream stream = request.GetRequestStream())
+                stream.Write(data, 0, data.Length);
 
             XmlDocument xDoc = new XmlDocument();
             xDoc.PreserveWhitespace = false;
-            xDoc.Load(new MemoryStream(answer));
+            using (WebResponse response = request.GetResponse())
+                xDoc.Load(response.GetResponseStream());
             XmlNode fault = xDoc.SelectSingleNode("/methodResponse/fault");
             if (fault != null)
             {
