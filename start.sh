@@ -49,6 +49,9 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e 
     stubs/dovecot.conf > "$RUN/dovecot/dovecot.conf"
 dovecot -c "$RUN/dovecot/dovecot.conf"
 
+# The update server's files.
+rm -rf "$RUN/updates"; cp -r stubs/updates "$RUN/updates"
+
 mkdir -p "$RUN/nginx"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \
     -e "s#@FCGI_PORT@#$FCGI_PORT#g" -e "s#@PROXY_PORT@#$PROXY_PORT#g" stubs/nginx.conf > "$RUN/nginx/nginx.conf"
