@@ -37,7 +37,7 @@ export MONO_IOMAP=all MONO_REGISTRY_PATH=$RUN/registry PATH=$ROOT/stubs:$PATH
 export http_proxy=http://127.0.0.1:$PROXY_PORT
 
 # The gateway service stand-in (the service control page stops and starts it the same way).
-(cd "$SVC" && setsid nohup mono "$SVC/VisendoMCS.exe" > "$RUN/service.log" 2>&1 &)
+(cd "$SVC" && setsid -f mono "$SVC/VisendoMCS.exe" < /dev/null > "$RUN/service.log" 2>&1)
 
 # The mail server: users in stubs/mailusers, mailboxes in run/mail.
 mkdir -p "$RUN/dovecot" "$RUN/mail"
@@ -46,8 +46,8 @@ chown dovecot:dovecot "$RUN/mail"
   -keyout "$RUN/dovecot/key.pem" -out "$RUN/dovecot/cert.pem" 2>/dev/null
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e "s#@IMAP_PORT@#$IMAP_PORT#" \
     -e "s#@POP3S_PORT@#$POP3S_PORT#" -e "s#@IMAPS_PORT@#$IMAPS_PORT#" -e "s#@SMTP_PORT@#$SMTP_PORT#" \
-    stubs/dovecot.conf > "$RUN/dovecot/dovecot.conf"
-dovecot -c "$RUN/dovecot/dovecot.conf"
+    stubs/dovecot.conf > "$RUN/dovecot.conf"
+dovecot -c "$RUN/dovecot.conf"
 
 # The update server's files.
 rm -rf "$RUN/updates"; cp -r stubs/updates "$RUN/updates"
@@ -55,9 +55,8 @@ rm -rf "$RUN/updates"; cp -r stubs/updates "$RUN/updates"
 mkdir -p "$RUN/nginx"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \
     -e "s#@FCGI_PORT@#$FCGI_PORT#g" -e "s#@PROXY_PORT@#$PROXY_PORT#g" stubs/nginx.conf > "$RUN/nginx/nginx.conf"
-setsid nohup fastcgi-mono-server4 /applications=/:"$ROOT/Web" /socket=tcp:127.0.0.1:$FCGI_PORT \
-  > "$RUN/fastcgi.log" 2>&1 &
-echo $! > "$RUN/fastcgi.pid"
+setsid -f fastcgi-mono-server4 /applications=/:"$ROOT/Web" /socket=tcp:127.0.0.1:$FCGI_PORT \
+  < /dev/null > "$RUN/fastcgi.log" 2>&1
 nginx -c "$RUN/nginx/nginx.conf"
 
 for i in $(seq 1 60); do

@@ -3,8 +3,7 @@
 ROOT=$(cd "$(dirname "$0")" && pwd)
 RUN=$ROOT/run
 [ -f "$RUN/nginx/nginx.pid" ] && kill "$(cat "$RUN/nginx/nginx.pid")" 2>/dev/null
-[ -f "$RUN/fastcgi.pid" ] && kill "$(cat "$RUN/fastcgi.pid")" 2>/dev/null
+pkill -f "fastcgi-mono-server4.exe /applications=/:$ROOT/Web " 2>/dev/null
 pkill -f "$RUN/service/VisendoMCS.exe" 2>/dev/null
-[ -f "$RUN/dovecot/dovecot.conf" ] && doveadm -c "$RUN/dovecot/dovecot.conf" stop 2>/dev/null
-rm -f "$RUN/fastcgi.pid"
+[ -f "$RUN/dovecot/master.pid" ] && kill "$(cat "$RUN/dovecot/master.pid")" 2>/dev/null
 true
