@@ -42,7 +42,11 @@ export http_proxy=http://127.0.0.1:$PROXY_PORT
 
 # The mail server: users in stubs/mailusers, mailboxes in run/mail.
 mkdir -p "$RUN/dovecot" "$RUN/mail"
-chown dovecot:dovecot "$RUN/mail"
+# A mailbox starts from the seed mails in stubs/mail/<user> (maildir files) on its first start.
+for box in stubs/mail/*; do
+  [ -d "$RUN/mail/${box##*/}" ] || { mkdir -p "$RUN/mail/${box##*/}"/{cur,new,tmp}; cp -r "$box/." "$RUN/mail/${box##*/}/"; }
+done
+chown -R dovecot:dovecot "$RUN/mail"
 [ -f "$RUN/dovecot/cert.pem" ] || openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost \
   -keyout "$RUN/dovecot/key.pem" -out "$RUN/dovecot/cert.pem" 2>/dev/null
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e "s#@IMAP_PORT@#$IMAP_PORT#" \

@@ -227,7 +227,7 @@ Public Class Globals
             Next
         Else
 
-            Dim h As New Hashtable
+            Dim h As New System.Collections.Specialized.OrderedDictionary
             For Each xNode As XmlNode In xDoc.GetElementsByTagName("value")
 
                 If xNode.ParentNode.Name.ToLower = "data" Then
@@ -239,7 +239,7 @@ Public Class Globals
                         Else
                             value = xNode.ChildNodes(0).ChildNodes(0).ChildNodes(1).ChildNodes(0).Value
                         End If
-                        ' Hashtable.Add throws if two array entries share a key.
+                        ' Add throws if two array entries share a key; entries keep the answer's order.
                         h.Add(key, value)
                     End If
                 End If

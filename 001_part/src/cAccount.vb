@@ -417,7 +417,7 @@ Public Class cAccount
         Me.SingleAccount = getConfigField("on", "Index", Accountindex, "singleaccount")
         Me.Mails_behalten = getConfigField("on", "Index", Accountindex, "leavemail")
         Me.Path = getConfigField("datadir", "Index", Accountindex, "")
-        Me.Allow_Anonym = getConfigField("alowanonym", "Index", Accountindex, "")
+        Me.Allow_Anonym = getConfigField("allowanonym", "Index", Accountindex, "")
         Me.Address = getConfigField("dest", "Index", Accountindex, "")
         Me.Hostname = getConfigField("pophost", "Index", Accountindex, "")
         Me.Accounttyp = getConfigField("servertype", "Index", Accountindex, "")

@@ -201,7 +201,8 @@ Public Class imap
         If Not newrepl.StartsWith("*") Then
             Return False
         Else
-            _mails = newrepl.Split(vbCr & vbLf)(1).Substring(newrepl.Split(vbCr & vbLf)(1).IndexOf("* ") + 1, newrepl.Split(vbCr & vbLf)(1).IndexOf("EXISTS") - newrepl.Split(vbCr & vbLf)(1).IndexOf("* ") - 1).Trim()
+            ' The mail server answers SELECT with FLAGS and PERMANENTFLAGS first, so "* n EXISTS" is the third line.
+            _mails = newrepl.Split(vbCr & vbLf)(2).Substring(newrepl.Split(vbCr & vbLf)(2).IndexOf("* ") + 1, newrepl.Split(vbCr & vbLf)(2).IndexOf("EXISTS") - newrepl.Split(vbCr & vbLf)(2).IndexOf("* ") - 1).Trim()
         End If
         If _mails < ende Then
             ende = _mails
@@ -323,7 +324,8 @@ Public Class imap
                     temp = temp & tmp2
                 Loop Until tmp2.StartsWith("a003 OK")
 
-                If Not temp.StartsWith("a003 OK") Then
+                ' STORE is answered with an untagged FETCH line first; the tagged reply is the last line read.
+                If Not tmp2.StartsWith("a003 OK") Then
                     Return False
                 End If
 

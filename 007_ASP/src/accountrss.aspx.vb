@@ -20,9 +20,9 @@ Partial Public Class newaccountrss
                     ' Each link passes on the account name from the query string. If it is absent,
                     ' the link ends in "name=" with no value.
                     .Add(New MenuItem("Allgemein", "", "", "~/Konto/Accountconfig.aspx?name=" & Request.QueryString("name")))
-                    .Add(New MenuItem("Zeitplanung", "", "", "~/Konto/Accountzeit.aspx?name=" & Request.QueryString("name")))
-                    .Add(New MenuItem("Filter", "", "", "~/Konto/Accountfilter.aspx?name=" & Request.QueryString("name")))
-                    .Add(New MenuItem("Whitelist", "", "", "~/Konto/whitelist.aspx?name=" & Request.QueryString("name")))
+                    .Add(New MenuItem("Zeitplanung", "", "", "~/Konto/accountzeit.aspx?name=" & Request.QueryString("name")))
+                    .Add(New MenuItem("Filter", "", "", "~/Konto/accountfilter.aspx?name=" & Request.QueryString("name")))
+                    .Add(New MenuItem("Whitelist", "", "", "~/Konto/Whitelist.aspx?name=" & Request.QueryString("name")))
                     .Add(New MenuItem("Blacklist", "", "", "~/Konto/blacklist.aspx?name=" & Request.QueryString("name")))
                     .Add(New MenuItem("RSS", "", "", "~/Konto/accountrss.aspx?name=" & Request.QueryString("name")))
                 End With

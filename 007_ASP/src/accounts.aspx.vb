@@ -79,7 +79,7 @@ Public Class newaccount
 
     Protected Sub GVKonten_RowEditing(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewEditEventArgs) Handles GVKonten.RowEditing
         Session("Index") = CType(Me.GVKonten.Rows(e.NewEditIndex).Cells(1).Text, String)
-        Response.Redirect("~/Konto/accountconfig.aspx?name=" & Me.GVKonten.Rows(e.NewEditIndex).Cells(2).Text)
+        Response.Redirect("~/Konto/Accountconfig.aspx?name=" & Me.GVKonten.Rows(e.NewEditIndex).Cells(2).Text)
     End Sub
 
 
@@ -97,7 +97,7 @@ Public Class newaccount
                     cAccountInstance.createAccount(txtName.Text)
                     ' Redirect raises ThreadAbortException; the catch below also sees it, but the
                     ' runtime rethrows it, so the redirect still happens.
-                    Response.Redirect("~/Konto/accountconfig.aspx?name=" & txtName.Text)
+                    Response.Redirect("~/Konto/Accountconfig.aspx?name=" & txtName.Text)
                 Else
                     lblerror.Text = "Der angegebene Kontenname existiert bereits. Bitte wählen Sie einen anderen Namen!"
                 End If

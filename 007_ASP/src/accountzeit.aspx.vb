@@ -38,9 +38,9 @@ Public Class newaccountzeit
                 With MainMenu.Items
 
                     .Add(New System.Web.UI.WebControls.MenuItem("Allgemein", "", "", "~/Konto/Accountconfig.aspx?name=" & Request.QueryString("name")))
-                    .Add(New System.Web.UI.WebControls.MenuItem("Zeitplanung", "", "", "~/Konto/Accountzeit.aspx?name=" & Request.QueryString("name")))
-                    .Add(New System.Web.UI.WebControls.MenuItem("Filter", "", "", "~/Konto/Accountfilter.aspx?name=" & Request.QueryString("name")))
-                    .Add(New System.Web.UI.WebControls.MenuItem("Whitelist", "", "", "~/Konto/whitelist.aspx?name=" & Request.QueryString("name")))
+                    .Add(New System.Web.UI.WebControls.MenuItem("Zeitplanung", "", "", "~/Konto/accountzeit.aspx?name=" & Request.QueryString("name")))
+                    .Add(New System.Web.UI.WebControls.MenuItem("Filter", "", "", "~/Konto/accountfilter.aspx?name=" & Request.QueryString("name")))
+                    .Add(New System.Web.UI.WebControls.MenuItem("Whitelist", "", "", "~/Konto/Whitelist.aspx?name=" & Request.QueryString("name")))
                     .Add(New System.Web.UI.WebControls.MenuItem("Blacklist", "", "", "~/Konto/blacklist.aspx?name=" & Request.QueryString("name")))
                     .Add(New System.Web.UI.WebControls.MenuItem("RSS", "", "", "~/Konto/accountrss.aspx?name=" & Request.QueryString("name")))
 
@@ -212,7 +212,8 @@ Public Class newaccountzeit
                 End If
             Next
 
-            account.DayOfMonth = CInt(ddlMonat.SelectedItem.Text)
+            ' ddlMonat lists the month names Januar to Dezember; item n stands for n.
+            account.DayOfMonth = ddlMonat.SelectedIndex + 1
             account.Mailsize = CBEmpfang.Checked
             account.Maxmailsize = CInt(txtsize.Text)
             account.Mailstart = txtZeit1.Text

@@ -15,9 +15,9 @@ Partial Class Einzelkonto
 
 
                 mac.Add(New MenuItem("Allgemein", "", "", "~/Konto/Accountconfig.aspx?name=" & Request.QueryString("name")))
-                mac.Add(New MenuItem("Zeitplanung", "", "", "~/Konto/Accountzeit.aspx?name=" & Request.QueryString("name")))
-                mac.Add(New MenuItem("Filter", "", "", "~/Konto/Accountfilter.aspx?name=" & Request.QueryString("name")))
-                mac.Add(New MenuItem("Whitelist", "", "", "~/Konto/whitelist.aspx?name=" & Request.QueryString("name")))
+                mac.Add(New MenuItem("Zeitplanung", "", "", "~/Konto/accountzeit.aspx?name=" & Request.QueryString("name")))
+                mac.Add(New MenuItem("Filter", "", "", "~/Konto/accountfilter.aspx?name=" & Request.QueryString("name")))
+                mac.Add(New MenuItem("Whitelist", "", "", "~/Konto/Whitelist.aspx?name=" & Request.QueryString("name")))
                 mac.Add(New MenuItem("Blacklist", "", "", "~/Konto/blacklist.aspx?name=" & Request.QueryString("name")))
                 mac.Add(New MenuItem("RSS", "", "", "~/Konto/accountrss.aspx?name=" & Request.QueryString("name")))
 

@@ -6,7 +6,7 @@ Partial Class Serverlist
     Inherits System.Web.UI.Page
     Dim VMCSServer As New cServer
     Dim VMCSClient As New cClient
-    Dim file As New FileInfo(getServerpath() & "LanmetorMCSComputers.XML")
+    Dim file As New FileInfo(getServerpath() & "VisendoMCSComputers.XML")
 
     ''' <summary>
     ''' Handles LoadComplete rather than Load, so it runs after the click handlers and the grids are
@@ -250,7 +250,7 @@ Partial Class Serverlist
     Private Sub openServerXML()
         Try
             Dim xsbReader3 As XmlReader
-            xsbReader3 = New XmlTextReader(getServerpath() & "LanmetorMCSComputers.XML")
+            xsbReader3 = New XmlTextReader(getServerpath() & "VisendoMCSComputers.XML")
             ' With no resolver, external DTDs and entities named in the file are not fetched.
             DirectCast(xsbReader3, XmlTextReader).XmlResolver = Nothing
             Dim tsbTemp1 As System.Data.DataTable = New System.Data.DataTable
@@ -266,7 +266,7 @@ Partial Class Serverlist
             tsbTemp2.Columns.Add(dcbTemp)
             dcbTemp = New DataColumn("Datum")
             tsbTemp2.Columns.Add(dcbTemp)
-            Dim fileserver As New FileInfo(getServerpath() & "LanmetorMCSComputers.XML")
+            Dim fileserver As New FileInfo(getServerpath() & "VisendoMCSComputers.XML")
             ' When the file is missing, neither grid is bound and the counts keep their earlier
             ' text.
             If fileserver.Exists Then

@@ -28,7 +28,7 @@ Public Class clients
         Dim sr As XmlReader
         Dim dt As DataTable
         Dim ds As DataSet
-        sr = New XmlTextReader(getServerpath() + "LanmetorMCSComputers.XML")
+        sr = New XmlTextReader(getServerpath() + "VisendoMCSComputers.XML")
         DirectCast(sr, XmlTextReader).XmlResolver = Nothing
         dt = New DataTable()
         ds = New DataSet()
@@ -38,7 +38,7 @@ Public Class clients
         dc = New DataColumn("Datum")
         dt2.Columns.Add(dc)
 
-        Dim info As FileInfo = New FileInfo(getServerpath() + "LanmetorMCSComputers.XML")
+        Dim info As FileInfo = New FileInfo(getServerpath() + "VisendoMCSComputers.XML")
 
         ' With no file, nothing is bound and the labels stay empty.
         If info.Exists Then

@@ -15,9 +15,9 @@ Partial Class newaccountfilter
 
                 menuItems = MainMenu.Items
                 menuItems.Add(New MenuItem("Allgemein", "", "", "~/Konto/Accountconfig.aspx?name=" + Request.QueryString("name")))
-                menuItems.Add(New MenuItem("Zeitplanung", "", "", "~/Konto/Accountzeit.aspx?name=" + Request.QueryString("name")))
-                menuItems.Add(New MenuItem("Filter", "", "", "~/Konto/Accountfilter.aspx?name=" + Request.QueryString("name")))
-                menuItems.Add(New MenuItem("Whitelist", "", "", "~/Konto/whitelist.aspx?name=" + Request.QueryString("name")))
+                menuItems.Add(New MenuItem("Zeitplanung", "", "", "~/Konto/accountzeit.aspx?name=" + Request.QueryString("name")))
+                menuItems.Add(New MenuItem("Filter", "", "", "~/Konto/accountfilter.aspx?name=" + Request.QueryString("name")))
+                menuItems.Add(New MenuItem("Whitelist", "", "", "~/Konto/Whitelist.aspx?name=" + Request.QueryString("name")))
                 menuItems.Add(New MenuItem("Blacklist", "", "", "~/Konto/blacklist.aspx?name=" + Request.QueryString("name")))
                 menuItems.Add(New MenuItem("RSS", "", "", "~/Konto/accountrss.aspx?name=" + Request.QueryString("name")))
                 menuItems = Nothing

@@ -1,5 +1,5 @@
 <%@ Page Language="VB" MasterPageFile="~/MasterPage.master" AutoEventWireup="false"
-    CodeFile="accountfilter.aspx.vb" Inherits="newaccountfilter" Title="Filtereinstellung" Debug="true" %>
+    Inherits="newaccountfilter" Title="Filtereinstellung" Debug="true" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">
 

@@ -1,5 +1,5 @@
 <%@ Page Language="vb" MasterPageFile="~/MasterPage.master" AutoEventWireup="false"
-    Inherits="clients" Title="Clients" CodeFile="~/code/Handler/clients.aspx.vb" %>
+    Inherits="clients" Title="Clients" %>
 
 <asp:Content ID="Content1" runat="server" ContentPlaceHolderID="ContentPlaceHolder1">
     <link rel="stylesheet" type="text/css" href="../datepicker/dhtmlgoodies_calendar.css" media="screen"></link>    

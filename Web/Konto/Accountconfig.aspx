@@ -1,5 +1,5 @@
 <%@ Page Language="VB" AutoEventWireup="false" Title="Konteneinstellungen"
-    MasterPageFile="~/MasterPage.master" Inherits="Einzelkonto" Codefile="Accountconfig.aspx.vb" Debug="true"  %>
+    MasterPageFile="~/MasterPage.master" Inherits="Einzelkonto" Debug="true"  %>
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" Runat="Server">
     
   <div style="z-index: 100; left: 8px; width: 560px; position: absolute;

@@ -1,4 +1,4 @@
-<%@ Page Language="vb" AutoEventWireup="false" MasterPageFile="~/MasterPage.master" Inherits="newaccountrss" CodeFile="~/Konto/accountrss.aspx.vb" title="RSS Einstellungen" %>
+<%@ Page Language="vb" AutoEventWireup="false" MasterPageFile="~/MasterPage.master" Inherits="newaccountrss" title="RSS Einstellungen" %>
 
 <asp:Content runat="server" ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1">
     <fieldset style="width: 800px">

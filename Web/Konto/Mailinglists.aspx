@@ -1,5 +1,5 @@
 <%@ Page Title="Mailingliste" MasterPageFile="~/MasterPage.master" Language="VB" Inherits="Mailinglists"
-    AutoEventWireup="false" Codebehind="Mailinglists.aspx.vb" %>
+    AutoEventWireup="false" %>
 
 <asp:Content ContentPlaceHolderID="ContentPlaceHolder1" runat="server">
     <div id="hauptmodul">
