@@ -87,4 +87,48 @@ Public Class SettingsChannelTests
         Directory.Delete(dir, True)
     End Sub
 
+    ' The named lookup: typed and untyped values, and "on"/"email" picked by their parent's name.
+    <Fact>
+    Public Sub NamedLookupRules()
+        Dim answer As String = "<?xml version=""1.0""?><methodResponse><params><param><value><struct>" &
+            "<member><name>Black</name><value><struct><member><name>on</name><value><string>False</string></value></member><member><name>email</name><value><string>b@x</string></value></member></struct></value></member>" &
+            "<member><name>Learn</name><value><struct><member><name>on</name><value><string>True</string></value></member><member><name>email</name><value>l@x</value></member></struct></value></member>" &
+            "<member><name>pmaddress</name><value>pm@x</value></member><member><name>port</name><value><i4>25</i4></value></member><member><name>empty</name><value/></member>" &
+            "</struct></value></param></params></methodResponse>"
+        Assert.Equal("True", Ask(answer, "on", "Learn"))
+        Assert.Equal("l@x", Ask(answer, "email", "Learn"))
+        Assert.Equal("b@x", Ask(answer, "email", "Black"))
+        Assert.Equal("pm@x", Ask(answer, "PMADDRESS", ""))
+        Assert.Equal("25", Ask(answer, "port", ""))
+        Assert.Null(Ask(answer, "empty", ""))
+        Assert.Null(Ask(answer, "missing", ""))
+    End Sub
+
+    ' The hashtable mode (name ""): each two-value array gives a key and its value.
+    <Fact>
+    Public Sub HashtableModeReadsPairs()
+        Dim answer As String = "<?xml version=""1.0""?><methodResponse><params><param><value><array><data>" &
+            "<value><array><data><value>alice</value><value><string>0</string></value></data></array></value>" &
+            "<value><array><data><value>bob</value><value>1</value></data></array></value>" &
+            "</data></array></value></param></params></methodResponse>"
+        Dim h As Hashtable = CType(Ask(answer, "", ""), Hashtable)
+        Assert.Equal(2, h.Count)
+        Assert.Equal("0", h("alice"))
+        Assert.Equal("1", h("bob"))
+    End Sub
+
+    Private Shared Function Ask(ByVal answer As String, ByVal name As String, ByVal parent As String) As Object
+        Dim dir As String = Nothing
+        Dim listener As TcpListener = Listen(dir)
+        Globals.Serverpath = dir
+        Globals.Command = "LanmetorAntispam.WarningMail"
+        Globals.Method = "get"
+        Dim server As Task(Of String) = Task.Run(Function() AnswerOnce(listener, answer))
+        Dim value As Object = Globals.getConfigField(name, , , parent)
+        server.Wait()
+        listener.Stop()
+        Directory.Delete(dir, True)
+        Return value
+    End Function
+
 End Class
