@@ -15,6 +15,7 @@ cd "$ROOT"
 
 dotnet build build/Admin.vbproj -nologo -v q
 dotnet build stubs/VisendoMCS/VisendoMCS.csproj -nologo -v q
+dotnet build stubs/Plugin/Plugin.csproj -nologo -v q
 
 # The service folder starts from the seed files; what the pages save stays until run/ is removed.
 SVC=$RUN/service
@@ -25,6 +26,8 @@ if [ ! -d "$SVC" ]; then
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
 fi
 cp stubs/VisendoMCS/bin/VisendoMCS.exe "$SVC/"
+# A plugin DLL for the plugin list: built from stubs/Plugin, as binaries are not kept in the seed.
+mkdir -p "$SVC/Plugins" && cp stubs/Plugin/bin/Linksfilter.dll "$SVC/Plugins/"
 
 # Mono keeps Registry.LocalMachine as files under MONO_REGISTRY_PATH; getServerpath cuts the
 # ImagePath at its last backslash.

@@ -252,17 +252,21 @@ Public Class cGlobalFilterSettings
         End Property
 
         ''' <summary>
-        ''' Method and Command are set before any field is read. WhiteAction, useAdvanced,
-        ''' attachmentextract, maxSpamSize, PluginFilter and GlobalWarning are not read here and
-        ''' keep their current values, but save writes them back anyway. Returns this same instance.
+        ''' Method and Command are set before any field is read. GlobalWarning is not read here and
+        ''' keeps its current value, but save writes it back anyway. Returns this same instance.
         ''' </summary>
         Public Function getGlobalConfiguration() As GlobalFilterSettings
             Method = "get"
             Command = "LanmetorAntispam.Filter"
             _Aggressivity = getConfigField("Aggressivity")
+            _WhiteAction = getConfigField("WhiteAction")
             _LearningMethod = getConfigField("LearningMethod")
             _strongRule = getConfigField("strongrule")
             _sendspam = getConfigField("sendspam")
+            _useAdvanced = getConfigField("useAdvanced")
+            _attachmentextract = getConfigField("attachmentextract")
+            _maxSpamSize = getConfigField("maxSpamSize")
+            _PluginFilter = getConfigField("Plugin_Filter")
             _WordFilter = getConfigField("Word_Filter")
             _IgnoreHTMLTags = getConfigField("Ignore_HTMLtags")
             _LearnFilter = getConfigField("Learn_Filter")
@@ -462,7 +466,7 @@ Public Class cGlobalFilterSettings
             Dim mydoc As XmlDocument = New XmlDocument()
             Dim myNodes As XmlNodeList
 
-            mydoc.Load(getServerpath() + "LanmetorMCS.xml")
+            mydoc.Load(getServerpath() + "LanmetorMCS.XML")
             myNodes = mydoc.GetElementsByTagName("WarningEmail")
 
             myNodes(0).ChildNodes(0).InnerText = _WarningMail
@@ -479,7 +483,7 @@ Public Class cGlobalFilterSettings
             myNodes(0).ChildNodes(4).Attributes(0).Value = _Learn
             myNodes(0).ChildNodes(4).Attributes(1).Value = _LearnEmail
 
-            mydoc.Save(getServerpath() + "LanmetorMCS.xml")
+            mydoc.Save(getServerpath() + "LanmetorMCS.XML")
         End Sub
     End Class
 

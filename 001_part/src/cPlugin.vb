@@ -227,8 +227,8 @@ Public Class cPlugin
 
 
         ''' <summary>
-        ''' Settings holder for the attachment plugin; the only reader here touches Globals and no
-        ''' file.
+        ''' Settings of the attachment plugin, read through the settings channel; Attachment and
+        ''' goodfiles list the spam and the allowed attachments.
         ''' </summary>
         Public Class Attachmentfilter
 
@@ -283,10 +283,21 @@ Public Class cPlugin
             End Property
 
             Public Function getPublicAttachmentConfiguration() As Attachmentfilter
-                ' Sets the shared Globals.Method and Globals.Command and returns Me. No file is
-                ' read, so this object's fields stay as they were.
+                ' Reads the section through the settings channel and returns Me. Each entry of its
+                ' list is an attachment name with "good" for the allowed ones; any other value
+                ' marks a spam attachment.
                 Globals.Method = "get"
                 Globals.Command = "LanmetorAntispam.PublicAttachments"
+                _Version = Globals.getConfigField("XMLVersion")
+                _aggressivity = Globals.getConfigField("Agressivity")
+                _scanall = Globals.getConfigField("ScanAll")
+                Dim spam As New List(Of String)
+                Dim good As New List(Of String)
+                For Each entry As DictionaryEntry In CType(Globals.getConfigField(""), IEnumerable)
+                    If CStr(entry.Value) = "good" Then good.Add(CStr(entry.Key)) Else spam.Add(CStr(entry.Key))
+                Next entry
+                _attachment = spam.ToArray()
+                _goodFiles = good.ToArray()
                 Return Me
             End Function
 

@@ -8,7 +8,7 @@ Partial Public Class SpamFilter_DNSBlacklistFilter
             Dim ClmTmp As DataColumn
             Dim DS_DNSBL As New DataSet
 
-            ClmTmp = New DataColumn("Aktiv")
+            ClmTmp = New DataColumn("Aktiv", GetType(Boolean))
             TblDNSBL.Columns.Add(ClmTmp)
 
             ClmTmp = New DataColumn("Name")

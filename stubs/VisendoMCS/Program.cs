@@ -18,7 +18,8 @@ namespace SettingsService
     // Pairs: each child becomes a member named Key(child) with the value Value(child).
     // List: each child becomes a [key, value] pair in an array.
     // Indexed: the child at the 1-based request parameter Index, converted as Named.
-    enum Mode { Named, Pairs, List, Indexed }
+    // NamedList: as Named, but a child element that holds entries becomes an array of [key, value] pairs as in List.
+    enum Mode { Named, Pairs, List, Indexed, NamedList }
 
     class Section
     {
@@ -64,6 +65,7 @@ namespace SettingsService
             { "VisendoAntispam.Mailinglists", new Section(Settings, "Mailinglists", Mode.List, Attr0, Attr1) },
             { "LanmetorAntispam.Filter", new Section(Filters, "Filter", Mode.Named) },
             { "LanmetorAntispam.WarningMail", new Section(Filters, "WarningEmail", Mode.Named) },
+            { "LanmetorAntispam.PublicAttachments", new Section("Plugins/attachmentfilter.xml", "VISENDOMCS", Mode.NamedList, Attr0, Attr1) },
         };
 
         static void Main()
@@ -156,8 +158,10 @@ namespace SettingsService
                 case Mode.Pairs:
                     return "<value><struct>" + string.Concat(children.Select(c => Member(section.Key(c), Text(section.Value(c))))) + "</struct></value>";
                 case Mode.List:
-                    return "<value><array><data>" + string.Concat(children.Select(c =>
-                        "<value><array><data><value>" + SecurityElement.Escape(section.Key(c)) + "</value>" + Text(section.Value(c)) + "</data></array></value>")) + "</data></array></value>";
+                    return List(element, section);
+                case Mode.NamedList:
+                    return "<value><struct>" + string.Concat(children.Select(c =>
+                        Member(c.Name, c.ChildNodes.OfType<XmlElement>().Any() ? List(c, section) : Node(c)))) + "</struct></value>";
                 default:
                     string index = parameters.Where(p => p.Key == "Index").Select(p => p.Value).FirstOrDefault();
                     int position;
@@ -165,6 +169,13 @@ namespace SettingsService
                         throw new Exception("No entry " + index + " in <" + section.Element + ">");
                     return Node(children[position - 1]);
             }
+        }
+
+        // Each child element -> a [key, value] pair in an array.
+        static string List(XmlElement element, Section section)
+        {
+            return "<value><array><data>" + string.Concat(element.ChildNodes.OfType<XmlElement>().Select(c =>
+                "<value><array><data><value>" + SecurityElement.Escape(section.Key(c)) + "</value>" + Text(section.Value(c)) + "</data></array></value>")) + "</data></array></value>";
         }
 
         // An element with attributes or child elements -> struct of those; otherwise its text.

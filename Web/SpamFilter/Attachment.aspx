@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="false" CodeFile="Attachment.aspx.vb" Inherits="SpamFilter_Attachment" Title="Attachment Filter"
+<%@ Page Language="VB" AutoEventWireup="false" Inherits="SpamFilter_Attachment" Title="Attachment Filter"
     MasterPageFile="~/MasterPage.master" %>
 
 <asp:Content ContentPlaceHolderID="ContentPlaceHolder1" ID="Content3" runat="server">

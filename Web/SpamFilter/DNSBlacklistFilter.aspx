@@ -1,4 +1,4 @@
-<%@ page language="VB" autoeventwireup="false" masterpagefile="~/MasterPage.master" title="DNS Blacklist Filter" codefile="DNSBlacklistFilter.aspx.vb" inherits="SpamFilter_DNSBlacklistFilter" %>
+<%@ page language="VB" autoeventwireup="false" masterpagefile="~/MasterPage.master" title="DNS Blacklist Filter" inherits="SpamFilter_DNSBlacklistFilter" %>
 <asp:Content ID="Content3" ContentPlaceHolderID="ContentPlaceHolder1" Runat="Server">
     <div id='fieldset'>
     <fieldset id='fit60' style='width:100%'><legend>DNS Blacklist Filter</legend>

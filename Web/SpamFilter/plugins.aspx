@@ -1,5 +1,5 @@
-<%@ Page Language="VB" AutoEventWireup="false" Src="plugins.aspx.vb" MasterPageFile="~/MasterPage.master" title="RegularExpression Filter" 
-    Inherits="plugins" CodeBehind="plugins.aspx.vb" %>
+<%@ Page Language="VB" AutoEventWireup="false" MasterPageFile="~/MasterPage.master" title="RegularExpression Filter" 
+    Inherits="plugins" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" Runat="Server">
 

@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="false" CodeFile="spamnotify.aspx.vb" Inherits="spamnotify"
+<%@ Page Language="VB" AutoEventWireup="false" Inherits="spamnotify"
     title="Spam Mitteilung" MasterPageFile="~/MasterPage.master"  %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">

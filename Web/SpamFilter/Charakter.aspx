@@ -1,5 +1,5 @@
 <%@ Page Language="VB" AutoEventWireup="false" MasterPageFile="~/MasterPage.master"
-    Title="Charakterset Filter" CodeFile="Charakter.aspx.vb" Inherits="SpamFilter_Charakter" %>
+    Title="Charakterset Filter" Inherits="SpamFilter_Charakter" %>
 <asp:Content ID="Content3" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">
     <p style="color: #000000">
         <strong>Charakterset Filter</strong>
