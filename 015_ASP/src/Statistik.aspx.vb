@@ -19,6 +19,7 @@ Public Class Statistik
 
         If Page.IsPostBack = False Then
             Try
+                LBUser.Items.Clear()
                 Call ReadStatistikFromXML()
                 LBUser.SelectedIndex = 0
                 ' bound is set through the class name, not on an instance, so the value is held at
