@@ -24,6 +24,8 @@ if [ ! -d "$SVC" ]; then
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
+  # The statistics' first seed day becomes today, so every interval of the statistics page has data.
+  sed -i "s/2025-03-03/$(date +%F)/" "$SVC/Reports/VisendoAntispamStatistic.xml"
 fi
 cp stubs/VisendoMCS/bin/VisendoMCS.exe "$SVC/"
 # A plugin DLL for the plugin list: built from stubs/Plugin, as binaries are not kept in the seed.
@@ -51,7 +53,7 @@ chown dovecot:dovecot "$RUN/mail"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e "s#@IMAP_PORT@#$IMAP_PORT#" \
     -e "s#@POP3S_PORT@#$POP3S_PORT#" -e "s#@IMAPS_PORT@#$IMAPS_PORT#" -e "s#@SMTP_PORT@#$SMTP_PORT#" \
     stubs/dovecot.conf > "$RUN/dovecot.conf"
-dovecot -c "$RUN/dovecot.conf"
+dovecot -c "$RUN/dovecot.conf" < /dev/null > /dev/null 2>&1
 
 # The update server's files.
 rm -rf "$RUN/updates"; cp -r stubs/updates "$RUN/updates"
@@ -61,7 +63,7 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \
     -e "s#@FCGI_PORT@#$FCGI_PORT#g" -e "s#@PROXY_PORT@#$PROXY_PORT#g" stubs/nginx.conf > "$RUN/nginx/nginx.conf"
 setsid -f fastcgi-mono-server4 /applications=/:"$ROOT/Web" /socket=tcp:127.0.0.1:$FCGI_PORT \
   < /dev/null > "$RUN/fastcgi.log" 2>&1
-nginx -c "$RUN/nginx/nginx.conf"
+nginx -c "$RUN/nginx/nginx.conf" < /dev/null > /dev/null 2>&1
 
 for i in $(seq 1 60); do
   curl -s -o /dev/null "http://127.0.0.1:$SITE_PORT/timetracker.css" && break
