@@ -23,7 +23,12 @@ if [ ! -d "$SVC" ]; then
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
+  # Log and mail archives go to the service folder's Archive; the seeded logs and mails are old.
+  sed -i "s#<ArchiveFolder>Archive<#<ArchiveFolder>$SVC/Archive<#" "$SVC/VisendoMCS.xml"
+  find "$SVC" -name "*.log" -o -name "*.eml" | xargs touch -d 2024-01-10
 fi
+# Today's logs of the service (Logs\VisendoMCS<Admin|Receive|Send>_yyyy-MM-dd.log).
+for f in stubs/VisendoMCS/logs/*.log; do cp -n "$f" "$SVC/Logs/$(basename "$f" .log)_$(date +%F).log"; done
 cp stubs/VisendoMCS/bin/VisendoMCS.exe "$SVC/"
 
 # Mono keeps Registry.LocalMachine as files under MONO_REGISTRY_PATH; getServerpath cuts the

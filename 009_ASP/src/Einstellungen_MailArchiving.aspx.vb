@@ -164,7 +164,7 @@ Partial Public Class Einstellungen_MailArchiving
                     fi = New FileInfo(mailFile.FullName)
 
                     'Prüfen, ob das File älter als X Tage ist
-                    If DateTime.Now.Date <= fi.CreationTime.Date Then
+                    If fi.CreationTime.Date <= DateTime.Now.Date Then
                         If fi.CreationTime.Date <= DateTime.Now.Date.AddDays(CDbl(Me.ddlTime.SelectedItem.Value)) Then
                             If Me.cbKeepMails.Checked = True Then
                                 'Mails, die am selben Tag angekommen sind, auslassen

@@ -19,11 +19,11 @@ Public Class Logfile
         Select Case e.Item.Value
             Case 0 'Admin
                 ' Only the file named with the server's current date is read.
-                filepath = Globals.getServerpath & "Logs\" & "LanmetorMCSAdmin_" & DateTime.Now.ToString("yyyy-MM-dd") & ".log"
+                filepath = Globals.getServerpath & "Logs\" & "VisendoMCSAdmin_" & DateTime.Now.ToString("yyyy-MM-dd") & ".log"
             Case 1 'Receive
-                filepath = Globals.getServerpath & "Logs\" & "LanmetorMCSReceive_" & DateTime.Now.ToString("yyyy-MM-dd") & ".log"
+                filepath = Globals.getServerpath & "Logs\" & "VisendoMCSReceive_" & DateTime.Now.ToString("yyyy-MM-dd") & ".log"
             Case 2 'Send
-                filepath = Globals.getServerpath & "Logs\" & "LanmetorMCSSend_" & DateTime.Now.ToString("yyyy-MM-dd") & ".log"
+                filepath = Globals.getServerpath & "Logs\" & "VisendoMCSSend_" & DateTime.Now.ToString("yyyy-MM-dd") & ".log"
         End Select
         readFile(filepath)
 

@@ -97,7 +97,7 @@ Partial Class logging
 
             For Each f In ar
                 Dim fi As New IO.FileInfo(f.FullName)
-                If Date.Now.Date <= fi.CreationTime.Date Then
+                If fi.CreationTime.Date <= Date.Now.Date Then
                     If fi.CreationTime.Date <= Date.Now.Date.AddDays(CDbl(ddlTime.SelectedItem.Value)) Then
                         'Die heutigen Logs ausschliessen
                         If cbLogToday.Checked = True Then

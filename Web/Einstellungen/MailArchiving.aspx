@@ -1,5 +1,5 @@
 <%@ Page Language="VB" MasterPageFile="~/MasterPage.master" AutoEventWireup="false"
-    CodeFile="MailArchiving.aspx.vb" Inherits="Einstellungen_MailArchiving" Title="Email Archivierung" %>
+    Inherits="Einstellungen_MailArchiving" Title="Email Archivierung" %>
 
 <asp:Content ID="Content1" runat="server" contentplaceholderid="ContentPlaceHolder1">
     <fieldset >
