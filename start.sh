@@ -26,7 +26,12 @@ if [ ! -d "$SVC" ]; then
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
   # The statistics' first seed day becomes today, so every interval of the statistics page has data.
   sed -i "s/2025-03-03/$(date +%F)/" "$SVC/Reports/VisendoAntispamStatistic.xml"
+  # Log and mail archives go to the service folder's Archive; the seeded logs and mails are old.
+  sed -i "s#<ArchiveFolder>Archive<#<ArchiveFolder>$SVC/Archive<#" "$SVC/VisendoMCS.xml"
+  find "$SVC" -name "*.log" -o -name "*.eml" | xargs touch -d 2024-01-10
 fi
+# Today's logs of the service (Logs\VisendoMCS<Admin|Receive|Send>_yyyy-MM-dd.log).
+for f in stubs/VisendoMCS/logs/*.log; do cp -n "$f" "$SVC/Logs/$(basename "$f" .log)_$(date +%F).log"; done
 cp stubs/VisendoMCS/bin/VisendoMCS.exe "$SVC/"
 # A plugin DLL for the plugin list: built from stubs/Plugin, as binaries are not kept in the seed.
 mkdir -p "$SVC/Plugins" && cp stubs/Plugin/bin/Linksfilter.dll "$SVC/Plugins/"
