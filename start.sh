@@ -15,6 +15,7 @@ cd "$ROOT"
 
 dotnet build build/Admin.vbproj -nologo -v q
 dotnet build stubs/VisendoMCS/VisendoMCS.csproj -nologo -v q
+dotnet build stubs/Plugin/Plugin.csproj -nologo -v q
 
 # The service folder starts from the seed files; what the pages save stays until run/ is removed.
 SVC=$RUN/service
@@ -23,8 +24,17 @@ if [ ! -d "$SVC" ]; then
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
+  # The statistics' first seed day becomes today, so every interval of the statistics page has data.
+  sed -i "s/2025-03-03/$(date +%F)/" "$SVC/Reports/VisendoAntispamStatistic.xml"
+  # Log and mail archives go to the service folder's Archive; the seeded logs and mails are old.
+  sed -i "s#<ArchiveFolder>Archive<#<ArchiveFolder>$SVC/Archive<#" "$SVC/VisendoMCS.xml"
+  find "$SVC" -name "*.log" -o -name "*.eml" | xargs touch -d 2024-01-10
 fi
+# Today's logs of the service (Logs\VisendoMCS<Admin|Receive|Send>_yyyy-MM-dd.log).
+for f in stubs/VisendoMCS/logs/*.log; do cp -n "$f" "$SVC/Logs/$(basename "$f" .log)_$(date +%F).log"; done
 cp stubs/VisendoMCS/bin/VisendoMCS.exe "$SVC/"
+# A plugin DLL for the plugin list: built from stubs/Plugin, as binaries are not kept in the seed.
+mkdir -p "$SVC/Plugins" && cp stubs/Plugin/bin/Linksfilter.dll "$SVC/Plugins/"
 
 # Mono keeps Registry.LocalMachine as files under MONO_REGISTRY_PATH; getServerpath cuts the
 # ImagePath at its last backslash.
@@ -52,7 +62,7 @@ chown -R dovecot:dovecot "$RUN/mail"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e "s#@IMAP_PORT@#$IMAP_PORT#" \
     -e "s#@POP3S_PORT@#$POP3S_PORT#" -e "s#@IMAPS_PORT@#$IMAPS_PORT#" -e "s#@SMTP_PORT@#$SMTP_PORT#" \
     stubs/dovecot.conf > "$RUN/dovecot.conf"
-dovecot -c "$RUN/dovecot.conf"
+dovecot -c "$RUN/dovecot.conf" < /dev/null > /dev/null 2>&1
 
 # The update server's files.
 rm -rf "$RUN/updates"; cp -r stubs/updates "$RUN/updates"
@@ -62,7 +72,7 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \
     -e "s#@FCGI_PORT@#$FCGI_PORT#g" -e "s#@PROXY_PORT@#$PROXY_PORT#g" stubs/nginx.conf > "$RUN/nginx/nginx.conf"
 setsid -f fastcgi-mono-server4 /applications=/:"$ROOT/Web" /socket=tcp:127.0.0.1:$FCGI_PORT \
   < /dev/null > "$RUN/fastcgi.log" 2>&1
-nginx -c "$RUN/nginx/nginx.conf"
+nginx -c "$RUN/nginx/nginx.conf" < /dev/null > /dev/null 2>&1
 
 for i in $(seq 1 60); do
   curl -s -o /dev/null "http://127.0.0.1:$SITE_PORT/timetracker.css" && break
