@@ -111,7 +111,7 @@ Public Class SettingsChannelTests
             "<value><array><data><value>alice</value><value><string>0</string></value></data></array></value>" &
             "<value><array><data><value>bob</value><value>1</value></data></array></value>" &
             "</data></array></value></param></params></methodResponse>"
-        Dim h As Hashtable = CType(Ask(answer, "", ""), Hashtable)
+        Dim h As IDictionary = CType(Ask(answer, "", ""), IDictionary)
         Assert.Equal(2, h.Count)
         Assert.Equal("0", h("alice"))
         Assert.Equal("1", h("bob"))

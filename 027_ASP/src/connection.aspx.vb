@@ -26,6 +26,8 @@ Partial Class connection
 
         Try
             For Each account In accounts
+                ' getAllAccounts fills only name and type; host, port and login come with the account's index.
+                account.getAccount(account.Accountname, accounts.IndexOf(account) + 1)
                 With account
                     host = .Hostname
                     port = .Port

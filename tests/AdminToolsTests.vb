@@ -1,0 +1,192 @@
+Imports System.Security.Authentication
+Imports System.Text.RegularExpressions
+
+''' <summary>The mailbox, client and server pages (~/AdminTools/, ~/Serverlist.aspx) on the running
+''' site, and the mailbox and computers-file classes they use.</summary>
+<Collection("Site")>
+Public Class AdminToolsTests
+
+    Private Shared ReadOnly Computers As String = Site.ServiceFolder & "VisendoMCSComputers.XML"
+
+    Private Shared Function Pick(ByVal account As String) As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String) From {{P & "LBAccounts", account}}
+    End Function
+
+    ' pop3admin.aspx over POP3 (alice): the first 20 headers; "vor" shows messages 21 to 40 (none
+    ' here), "zurück" the first 20 again.
+    <Fact>
+    Public Sub MailboxListsAndPages()
+        Dim browser As New Site
+        browser.Open("/AdminTools/pop3admin.aspx")
+        browser.Post(Pick("alice"), , P & "LBAccounts")
+        Assert.Contains("1 Carol <carol@example.net> Lunch on Friday", browser.Text)
+        Assert.Contains("In Ihrem Postfach befinden sich 3 Mails", browser.Text)
+        browser.Post(Pick("alice"), , P & "LBVor")
+        Assert.Contains("Sie haben keine neuen Emails", browser.Text)
+        browser.Post(Pick("alice"), , P & "LBBack")
+        Assert.Contains("3 Prize Office <win@lottery.example> You have won", browser.Text)
+    End Sub
+
+    ' pop3admin.aspx Delete Mail over POP3 (alice) and IMAP (bob): the ticked mail is deleted on the
+    ' mail server. The test delivers that mail itself.
+    <Theory>
+    <InlineData("alice")>
+    <InlineData("bob")>
+    Public Sub TickedMailIsDeleted(ByVal account As String)
+        File.WriteAllText(Path.Combine(Site.Root, "run", "mail", account, "new", "1800000000.test.localhost"), "From: t@example.net" & vbLf & "Subject: Delete me" & vbLf & vbLf & "bye" & vbLf)
+        Dim browser As New Site
+        browser.Open("/AdminTools/pop3admin.aspx")
+        browser.Post(Pick(account), , P & "LBAccounts")
+        Assert.Contains("4 t@example.net Delete me", browser.Text)
+        Dim fields As Dictionary(Of String, String) = Pick(account)
+        fields(Check(browser, "Check", "Delete me")) = "on"
+        browser.Post(fields, , P & "btnDelete")
+        browser.Post(Pick(account), , P & "LBVor")
+        browser.Post(Pick(account), , P & "LBBack")
+        Assert.Contains("In Ihrem Postfach befinden sich 3 Mails", browser.Text)
+        Assert.DoesNotContain("Delete me", browser.Text)
+    End Sub
+
+    ' Serverlist.aspx pages through the clients (5 a page), adds one and edits it; clients.aspx
+    ' lists it and deletes it when ticked.
+    <Fact>
+    Public Sub ClientIsAddedEditedListedAndDeleted()
+        Dim before As Byte() = File.ReadAllBytes(Computers)
+        Try
+            Dim browser As New Site
+            browser.Open("/Serverlist.aspx")
+            browser.Post(Nothing, , P & "GVClients", "Page$2")
+            Assert.Contains("Datum ws06 2024-11-30 1 2 Seite 2 von 2 // 6 Clients", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{P & "txtClient", "ws09"}, {P & "txtdate", "2024-05-06"}}, P & "btnAddClient")
+            Assert.Contains("ws06 2024-11-30 ws09 2024-05-06 1 2 Seite 2 von 2 // 7 Clients", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{Check(browser, "Checkclient", "ws09"), "on"}}, P & "btnEditClient")
+            Assert.Equal("2024-05-06", Value(browser, "txtdate"))
+            browser.Post(New Dictionary(Of String, String) From {{P & "txtClient", "ws10"}, {P & "txtdate", "2024-06-07"}}, , P & "lbSaveClients")
+            Assert.Contains("ws06 2024-11-30 ws10 2024-06-07", browser.Text)
+            browser.Open("/AdminTools/clients.aspx")
+            Assert.Contains("ws10 2024-06-07 Seite 1 von 1 // 7 Clients", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{Check(browser, "Checkclient", "ws10"), "on"}}, P & "btnDelete")
+            Assert.Contains("6 Clients", browser.Text)
+            Assert.DoesNotContain("ws10", File.ReadAllText(Computers))
+        Finally
+            File.WriteAllBytes(Computers, before)
+        End Try
+    End Sub
+
+    ' The name of the check box in the grid row that shows text.
+    Private Shared Function Check(ByVal browser As Site, ByVal id As String, ByVal text As String) As String
+        Return Regex.Match(browser.Html, "name=""([^""]*" & id & ")""(?:(?!</tr>).)*" & text, RegexOptions.Singleline).Groups(1).Value
+    End Function
+
+    ' Serverlist.aspx: a server is added, made active, edited (after a cancelled edit) and deleted;
+    ' the active one can be neither edited nor deleted. "use" writes the active flag and then, as
+    ' written, fails on the tree's selected node, which is Nothing on this page.
+    <Fact>
+    Public Sub ServerIsAddedUsedEditedAndDeleted()
+        Dim before As Byte() = File.ReadAllBytes(Computers)
+        Try
+            Dim browser As New Site
+            browser.Open("/Serverlist.aspx")
+            browser.Post(New Dictionary(Of String, String) From {{P & "txtName", "backup"}, {P & "txtPort", "9999"}}, P & "btnAddServer")
+            Assert.Contains(" backup 9999 Seite 1 von 1 // 2 Server", browser.Text)
+            Dim page As String = browser.Html
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl03$checkserver", "on"}}, P & "btnUseServer")
+            Assert.Contains("NullReferenceException", browser.Html)
+            Assert.Contains("<Computers name=""backup"" port=""9999"" active=""True"" />", File.ReadAllText(Computers))
+            browser.Html = page
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl02$checkserver", "on"}}, P & "btnUseServer")
+            Assert.Contains("<Computers name=""backup"" port=""9999"" active=""False"" />", File.ReadAllText(Computers))
+
+            browser.Open("/Serverlist.aspx")
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl02$checkserver", "on"}}, P & "btnEditServer")
+            Assert.Contains("gerade aktiv und kann deshalb nicht bearbeitet werden", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl03$checkserver", "on"}}, P & "btnEditServer")
+            Assert.Equal("backup", Value(browser, "txtName"))
+            browser.Post(Nothing, , P & "LBCancel")
+            Assert.Equal("", Value(browser, "txtName"))
+            Assert.DoesNotContain("speichern", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl03$checkserver", "on"}}, P & "btnEditServer")
+            browser.Post(New Dictionary(Of String, String) From {{P & "txtName", "backup2"}, {P & "txtPort", "9998"}}, , P & "lbSaveServer")
+            Assert.Contains(" backup2 9998 ", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl02$checkserver", "on"}}, P & "btnDeleteServer")
+            Assert.Contains("gerade aktiv und kann deshalb nicht gelöscht werden", browser.Text)
+            browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl03$checkserver", "on"}}, P & "btnDeleteServer")
+            Assert.Contains("Seite 1 von 1 // 1 Server", browser.Text)
+            Assert.DoesNotContain("backup", File.ReadAllText(Computers))
+        Finally
+            File.WriteAllBytes(Computers, before)
+        End Try
+    End Sub
+
+    ' cServer on a computers file of its own: a new server is not active until set active (name
+    ' compared without case); deleting the active server leaves none active.
+    <Fact>
+    Public Sub ServerAddActivateDelete()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(dir)
+        Globals.Serverpath = dir
+        Globals.CreateComputersXML()
+        Dim servers As New cServer
+        servers.saveServer("alpha", 1001)
+        servers.saveServer("beta", 1002)
+        Assert.Equal("", servers.ActiveServer)
+        servers.setActiveServer("BETA", 1002)
+        Assert.Equal("beta", servers.ActiveServer)
+        Assert.Equal(1002, servers.activeserverport)
+        servers.DeleteServer("beta", 1002)
+        Assert.Equal("", servers.ActiveServer)
+        Assert.Equal(0, servers.activeserverport)
+        Assert.Contains("<Computers name=""alpha"" port=""1001"" active=""False"" />", File.ReadAllText(dir & "VisendoMCSComputers.XML"))
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' cClient: a client is an element of its name under Clients holding its date as yyyy-MM-dd;
+    ' removeClient takes it out again.
+    <Fact>
+    Public Sub ClientAddRemove()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(dir)
+        Globals.Serverpath = dir
+        Globals.CreateComputersXML()
+        Dim clients As New cClient
+        clients.saveClient("ws1", New Date(2024, 2, 29))
+        clients.saveClient("ws2", New Date(2024, 3, 1))
+        clients.removeClient("ws1")
+        Assert.Equal("<VMCS><Computers/><Clients><ws2><Request>2024-03-01</Request></ws2></Clients><ActiveServer/></VMCS>", Regex.Replace(File.ReadAllText(dir & "VisendoMCSComputers.XML"), "\s", ""))
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' The POP3 client against the mail server: the login reads the number of mails; a wrong
+    ' password fails the login.
+    <Fact>
+    Public Sub Pop3ClientLogsIn()
+        Dim alice As New pop3 With {.Server = "localhost", .port = MailPort("pop3"), .User = "alice", .Passwort = "alice"}
+        Assert.True(alice.verbinden())
+        Assert.True(alice.anmelden())
+        Assert.Equal(3, alice.AnzahlMails)
+        alice.schließen()
+        Dim wrong As New pop3 With {.Server = "localhost", .port = MailPort("pop3"), .User = "alice", .Passwort = "wrong"}
+        wrong.verbinden()
+        Assert.False(wrong.anmelden())
+    End Sub
+
+    ' The IMAP client: the mail count from the SELECT reply and the headers of each mail; over TLS
+    ' the mail server's self-signed certificate is refused.
+    <Fact>
+    Public Sub ImapClientReadsHeaders()
+        Dim bob As New imap With {.Server = "localhost", .Port = MailPort("imap"), .User = "bob", .Pass = "bob"}
+        bob.verbinden()
+        Assert.True(bob.anmelden())
+        Dim table As New DataTable
+        For Each column As String In {"Email", "Absender", "Betreff", "Datum", "Größe"}
+            table.Columns.Add(column)
+        Next
+        Dim mails As DataSet = bob.abholen(table, 1, 20)
+        Assert.Equal(3, bob.mails)
+        Assert.Equal(" Cheap pills", mails.Tables(0).Rows(2)("Betreff"))
+        Assert.Equal("206Bytes", mails.Tables(0).Rows(2)("Größe"))
+        bob.Quit()
+        Dim secure As New imap With {.Server = "localhost", .Port = MailPort("imaps")}
+        Assert.Throws(Of AuthenticationException)(Function() secure.verbindenSSL())
+    End Sub
+End Class

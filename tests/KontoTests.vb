@@ -1,0 +1,220 @@
+Imports System.Text.RegularExpressions
+Imports System.Web
+
+''' <summary>Forms of the running site's pages as a browser posts them, for the Konto and AdminTools tests.</summary>
+Friend Module PageForm
+    Public Const P As String = "ctl00$ContentPlaceHolder1$"
+
+    ' Text boxes, ticked boxes and radio buttons (their value, else "on") and selected options;
+    ' disabled controls only when asked, as a browser does not post them.
+    Public Function Form(ByVal browser As Site, Optional ByVal withDisabled As Boolean = False) As Dictionary(Of String, String)
+        Dim fields As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(browser.Html, "<input[^>]*type=""(text|checkbox|radio)""[^>]*>")
+            If m.Value.Contains("disabled=") AndAlso Not withDisabled Then Continue For
+            Dim name As String = HttpUtility.HtmlDecode(Regex.Match(m.Value, "name=""([^""]*)""").Groups(1).Value)
+            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
+            If m.Groups(1).Value = "text" Then
+                fields(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
+            ElseIf m.Value.Contains("checked=""checked""") Then
+                fields(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
+            End If
+        Next
+        For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
+            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
+            If selected.Success Then fields(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
+        Next
+        Return fields
+    End Function
+
+    ' The shown value of the control whose name ends with id (disabled ones too); Nothing when unticked.
+    Public Function Value(ByVal browser As Site, ByVal id As String) As String
+        For Each f As KeyValuePair(Of String, String) In Form(browser, True)
+            If f.Key.EndsWith("$" & id) Then Return f.Value
+        Next
+        Return Nothing
+    End Function
+
+    Public Function Label(ByVal browser As Site, ByVal id As String) As String
+        Return HttpUtility.HtmlDecode(Regex.Match(browser.Html, "id=""ctl00_ContentPlaceHolder1_" & id & """[^>]*>([^<]*)<").Groups(1).Value)
+    End Function
+
+    ' accounts.aspx: Edit on a row (0 = first) opens that account's settings.
+    Public Sub OpenAccount(ByVal browser As Site, ByVal row As Integer)
+        browser.Open("/Konto/accounts.aspx")
+        browser.Post(Nothing, , P & "GVKonten", "Edit$" & row)
+    End Sub
+
+    ' The port of a listener of the mail server (pop3, pop3s, imap, imaps) as start.sh set it up.
+    Public Function MailPort(ByVal listener As String) As Integer
+        Dim conf As String = File.ReadAllText(Path.Combine(Site.Root, "run", "dovecot.conf"))
+        Return CInt(Regex.Match(conf, "inet_listener " & listener & " \{\s*port = (\d+)").Groups(1).Value)
+    End Function
+End Module
+
+''' <summary>The account pages (~/Konto/) on the running site, from the seed service folder and mailboxes.</summary>
+<Collection("Site")>
+Public Class KontoTests
+
+    ' accounts.aspx lists the accounts in the service's order, and Edit keeps the row's number as
+    ' the account index: bob's row opens bob's settings.
+    <Fact>
+    Public Sub AccountListOpensAccountSettings()
+        Dim browser As New Site
+        browser.Open("/Konto/accounts.aspx")
+        Assert.Contains("1 alice Einzelkonto Edit 2 bob Sammelkonto", browser.Text)
+        browser.Post(Nothing, , P & "GVKonten", "Edit$1")
+        Assert.EndsWith("/Konto/Accountconfig.aspx?name=bob", browser.Address)
+        Assert.Equal("bob@example.org", Value(browser, "txtAddress"))
+        Assert.Equal("143", Value(browser, "ddlServertype"))
+        Assert.Equal("Sammelkonto", Value(browser, "RBLKontenart"))
+        Assert.Equal("on", Value(browser, "CBMailsbehalten"))
+    End Sub
+
+    ' New account: without a licence Getinformation returns Nothing, the client count cannot be
+    ' read, and no account is written.
+    <Fact>
+    Public Sub NewAccountIsRefusedWithoutLicence()
+        Dim browser As New Site
+        browser.Open("/Konto/accounts.aspx")
+        browser.Post(New Dictionary(Of String, String) From {{P & "txtName", "carol"}}, P & "btnNew")
+        Assert.EndsWith("/Konto/accounts.aspx", browser.Address)
+        Assert.Equal("Object reference not set to an instance of an object", Label(browser, "lblerror"))
+        Assert.DoesNotContain("<carol>", File.ReadAllText(Site.ServiceFolder & "VisendoMCS.xml"))
+    End Sub
+
+    ' Accountconfig.aspx: a changed destination address is saved and shown again.
+    <Fact>
+    Public Sub AccountSettingsSaveAndShowAgain()
+        Dim browser As New Site
+        OpenAccount(browser, 1)
+        Dim fields As Dictionary(Of String, String) = Form(browser)
+        fields(P & "txtAddress") = "postbox@example.org"
+        browser.Post(fields, P & "btnSave")
+        OpenAccount(browser, 1)
+        Assert.Equal("postbox@example.org", Value(browser, "txtAddress"))
+        fields = Form(browser)
+        fields(P & "txtAddress") = "bob@example.org"
+        browser.Post(fields, P & "btnSave")
+        Assert.Contains("<dest>bob@example.org</dest>", File.ReadAllText(Site.ServiceFolder & "VisendoMCS.xml"))
+    End Sub
+
+    ' Accountconfig.aspx Verbindungstest with alice's login and the given type, port and password.
+    Private Shared Function ConnectionTest(ByVal type As String, ByVal port As Integer, ByVal password As String) As String
+        Dim browser As New Site
+        OpenAccount(browser, 0)
+        Dim fields As Dictionary(Of String, String) = Form(browser)
+        fields(P & "ddlServertype") = type
+        fields(P & "txtPort") = CStr(port)
+        fields(P & "txtPassword") = password
+        browser.Post(fields, P & "btnConnTest")
+        Return Label(browser, "lblStatus") & Label(browser, "lblError")
+    End Function
+
+    <Fact>
+    Public Sub ConnectionTestLogsInOverPop3AndImap()
+        Assert.Equal("Der Verbindungstest war erfolgreich!", ConnectionTest("110", MailPort("pop3"), "alice"))
+        Assert.Equal("Der Verbindungstest war erfolgreich!", ConnectionTest("143", MailPort("imap"), "alice"))
+        Assert.Equal("Fehler beim Anmelden am Server!", ConnectionTest("143", MailPort("imap"), "wrong"))
+    End Sub
+
+    ' SPOP3 and SIMAP use implicit TLS and accept only certificates without policy errors, so the
+    ' mail server's self-signed certificate is refused.
+    <Fact>
+    Public Sub ConnectionTestRefusesSelfSignedCertificate()
+        Assert.Equal("Authentication failed, see inner exception.", ConnectionTest("995", MailPort("pop3s"), "alice"))
+        Assert.Equal("Authentication failed, see inner exception.", ConnectionTest("993", MailPort("imaps"), "alice"))
+    End Sub
+
+    ' accountzeit.aspx: bob's schedule is shown; a changed number of mails per connection is saved
+    ' and shown again.
+    <Fact>
+    Public Sub ScheduleShowsAndSaves()
+        Dim browser As New Site
+        OpenAccount(browser, 1)
+        browser.Open("/Konto/accountzeit.aspx?name=bob")
+        Assert.Equal("Intervall in Minuten", Value(browser, "CBIntervall"))
+        Assert.Equal("15", Value(browser, "txtMins"))
+        Assert.Equal("Wöchentlich", Value(browser, "RBLTime"))
+        Assert.Equal("2048", Value(browser, "txtsize"))
+        Dim fields As Dictionary(Of String, String) = Form(browser)
+        fields(P & "txtmailnumber") = "60"
+        browser.Post(fields, P & "btnSave")
+        Assert.Equal("", Label(browser, "lblError"))
+        browser.Open("/Konto/accountzeit.aspx?name=bob")
+        Assert.Equal("60", Value(browser, "txtmailnumber"))
+        fields = Form(browser)
+        fields(P & "txtmailnumber") = "50"
+        browser.Post(fields, P & "btnSave")
+    End Sub
+
+    ' accountfilter.aspx: the account's filter list and options. The global settings never read
+    ' useAdvanced, so the controls stay disabled and a save keeps the stored options.
+    <Fact>
+    Public Sub AccountFilterShowsOptionsAndSaveKeepsThem()
+        Dim browser As New Site
+        OpenAccount(browser, 1)
+        browser.Open("/Konto/accountfilter.aspx?name=bob")
+        Assert.Contains("Charactersetfilter 1 dnsblfilter 2 Linksfilter 3", browser.Text)
+        Assert.Equal("75%", Value(browser, "ddlSchwelle"))
+        Assert.NotNull(Value(browser, "CBLConfig$1"))
+        Assert.Null(Value(browser, "CBLConfig$2"))
+        Dim fields As Dictionary(Of String, String) = Form(browser)
+        fields(P & "CBLConfig$2") = "on"
+        browser.Post(fields, P & "btnSave")
+        Assert.Equal("", Label(browser, "lblError"))
+        Assert.Contains("<learnfriends>False</learnfriends>", Regex.Match(File.ReadAllText(Site.ServiceFolder & "VisendoMCS.xml"), "<bob>.*</bob>", RegexOptions.Singleline).Value)
+    End Sub
+
+    ' Whitelist.aspx (Konto): the whitelist; its insert and delete handlers are empty.
+    <Fact>
+    Public Sub WhitelistShowsEntries()
+        Dim browser As New Site
+        browser.Open("/Konto/Whitelist.aspx?name=bob")
+        Assert.Contains("Support support@example.org Carol carol@example.net", browser.Text)
+        browser.Post(New Dictionary(Of String, String) From {{P & "txtName", "X"}, {P & "txtMail", "x@example.org"}}, P & "btnInsert")
+        Assert.Contains("Carol carol@example.net", browser.Text)
+        Assert.Equal("", Label(browser, "lblError"))
+    End Sub
+
+    ' accountrss.aspx: an empty feed list; its add and delete handlers are empty.
+    <Fact>
+    Public Sub RssPageShowsEmptyList()
+        Dim browser As New Site
+        browser.Open("/Konto/accountrss.aspx?name=bob")
+        Assert.Contains("Keine RSS Felder eingetragen", browser.Text)
+        browser.Post(New Dictionary(Of String, String) From {{P & "txtDescription", "News"}}, P & "btnAdd")
+        Assert.Contains("Keine RSS Felder eingetragen", browser.Text)
+        Assert.Equal("", Label(browser, "lblError"))
+    End Sub
+
+    ' Mailinglists.aspx: the sender and recipients of each mailing list.
+    <Fact>
+    Public Sub MailingListsShowPairs()
+        Dim browser As New Site
+        browser.Open("/Konto/Mailinglists.aspx")
+        Assert.Contains("Absender Empfänger team@example.org alice@example.org;bob@example.org", browser.Text)
+    End Sub
+
+    ' cAccount: what save writes is what getAccount reads back through the service (allowanonym
+    ' under its written name); a False flag is never written.
+    <Fact>
+    Public Sub AccountSaveIsReadBack()
+        Globals.Serverpath = Site.ServiceFolder
+        Dim settings As String = Site.ServiceFolder & "VisendoMCS.xml"
+        Dim before As Byte() = File.ReadAllBytes(settings)
+        Try
+            Dim bob As cAccount = New cAccount().getAccount("bob", 2)
+            Assert.False(bob.Allow_Anonym)
+            bob.Allow_Anonym = True
+            bob.Port = 1143
+            bob.Mails_behalten = False
+            bob.save(bob)
+            Dim again As cAccount = New cAccount().getAccount("bob", 2)
+            Assert.True(again.Allow_Anonym)
+            Assert.Equal(1143, again.Port)
+            Assert.True(again.Mails_behalten)
+        Finally
+            File.WriteAllBytes(settings, before)
+        End Try
+    End Sub
+End Class
