@@ -74,7 +74,7 @@ Public Class UpdateFile
         Dim ServiceStopped As Boolean = False
 
         If Filename.ToLower = "visendomcs.exe" Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             If objservice.Status = ServiceProcess.ServiceControllerStatus.Running Then
                 ServiceStopped = True
                 objservice.Stop()
@@ -102,7 +102,7 @@ Public Class UpdateFile
         writeStream.Close()
 
         If Filename.ToLower = "visendomcs.exe" And ServiceStopped = True Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             objservice.Start()
             objservice.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
         End If
@@ -133,7 +133,7 @@ Public Class UpdateFile
         Dim ServiceStopped As Boolean = False
 
         If Filename.ToLower = "visendomcs.exe" Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             If objservice.Status = ServiceProcess.ServiceControllerStatus.Running Then
                 ServiceStopped = True
                 objservice.Stop()
@@ -159,7 +159,7 @@ Public Class UpdateFile
 
 
         If Filename.ToLower = "visendomcs.exe" And ServiceStopped = True Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             objservice.Start()
             objservice.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
         End If
@@ -203,7 +203,7 @@ Public Class UpdateFile
         Dim ServiceStopped As Boolean = False
 
         If Filename.ToLower = "visendomcs.exe" Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             If objservice.Status = ServiceProcess.ServiceControllerStatus.Running Then
                 ServiceStopped = True
                 objservice.Stop()
@@ -232,7 +232,7 @@ Public Class UpdateFile
         writeStream.Close()
 
         If Filename.ToLower = "visendomcs.exe" And ServiceStopped = True Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             objservice.Start()
             objservice.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
         End If

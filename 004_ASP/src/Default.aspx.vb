@@ -66,11 +66,12 @@ Partial Class _Default
                     ' buttons set above still show.
                     Try
 
-                        If Process.GetProcessesByName("LanmetorMCS").Length > 0 Then
+                        Dim mcsProcesses As Process() = ServiceProcesses()
+                        If mcsProcesses.Length > 0 Then
 
                             Dim mcsProcess As System.Diagnostics.Process
                             ' Only the first process with this name is reported.
-                            mcsProcess = Process.GetProcessesByName("LanmetorMCS")(0)
+                            mcsProcess = mcsProcesses(0)
                             lblProzzeit.Text = mcsProcess.TotalProcessorTime.TotalSeconds.ToString("N", nst) & " Sekunden"
 
                             nst.NumberDecimalDigits = 0
@@ -143,6 +144,21 @@ Partial Class _Default
         End Try
 
     End Sub
+
+    ' The processes that have the service's exe loaded: a .NET service run by Mono is named
+    ' after Mono, so it is not found by name.
+    Private Function ServiceProcesses() As Process()
+        Dim found As New List(Of Process)
+        For Each p As Process In Process.GetProcesses()
+            Try
+                For Each m As ProcessModule In p.Modules
+                    If String.Compare(m.ModuleName, "VisendoMCS.exe", True) = 0 Then found.Add(p)
+                Next
+            Catch
+            End Try
+        Next
+        Return found.ToArray
+    End Function
 
     Protected Sub Server_cmdStart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Server_cmdStart.Click
 

@@ -121,7 +121,7 @@ Public Class MasterPage_master
         End If
         ' Every selection ends on the server page. Redirect stops this response, so the next
         ' request builds the tree again from the file.
-        Response.Redirect("~/Server.aspx")
+        Response.Redirect("~/server.aspx")
 
     End Sub
 End Class
