@@ -50,8 +50,14 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e 
     stubs/dovecot.conf > "$RUN/dovecot.conf"
 dovecot -c "$RUN/dovecot.conf"
 
-# The update server's files.
-rm -rf "$RUN/updates"; cp -r stubs/updates "$RUN/updates"
+# The update server's files: updates.txt, the service stand-in at a newer file version, a client
+# library, and a plugin library that the server offers only as a zip.
+rm -rf "$RUN/updates" "$RUN/updates-build"; cp -r stubs/updates "$RUN/updates"; mkdir -p "$RUN/updates-build"
+sed 's/AssemblyFileVersion("1.0.0.0")/AssemblyFileVersion("1.0.1.0")/' stubs/VisendoMCS/Program.cs > "$RUN/updates-build/Program.cs"
+mcs -out:"$RUN/updates/VisendoMCS.exe" -r:System.Xml.dll "$RUN/updates-build/Program.cs"
+mcs -t:library -out:"$RUN/updates/VisendoASDOX.dll" stubs/UpdateLibrary/Version.cs
+mcs -t:library -out:"$RUN/updates-build/linksfilter.dll" stubs/UpdateLibrary/Version.cs
+python3 -m zipfile -c "$RUN/updates/linksfilter.zip" "$RUN/updates-build/linksfilter.dll"
 
 mkdir -p "$RUN/nginx"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \

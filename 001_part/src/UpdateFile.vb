@@ -58,15 +58,15 @@ Public Class UpdateFile
         Dim fs As IO.FileStream
         Dim FileFullName As String
         If Filename.ToLower.Contains("filter") Then
-            If Not IO.Directory.Exists(Globals.getServerpath & "plugins") Then
-                IO.Directory.CreateDirectory(Globals.getServerpath & "plugins")
+            If Not IO.Directory.Exists(Globals.getServerpath & "Plugins") Then
+                IO.Directory.CreateDirectory(Globals.getServerpath & "Plugins")
             End If
-            FileFullName = Globals.getServerpath & "plugins\" + Filename
+            FileFullName = Globals.getServerpath & "Plugins\" + Filename
         ElseIf Filename.ToLower.Contains("client") Or Filename.ToLower.Contains("ox") Then
-            If Not IO.Directory.Exists(Globals.getServerpath & "clients") Then
-                IO.Directory.CreateDirectory(Globals.getServerpath & "clients")
+            If Not IO.Directory.Exists(Globals.getServerpath & "Clients") Then
+                IO.Directory.CreateDirectory(Globals.getServerpath & "Clients")
             End If
-            FileFullName = Globals.getServerpath & "clients\" + Filename
+            FileFullName = Globals.getServerpath & "Clients\" + Filename
         Else
             FileFullName = Globals.getServerpath & Filename
         End If
@@ -74,7 +74,7 @@ Public Class UpdateFile
         Dim ServiceStopped As Boolean = False
 
         If Filename.ToLower = "visendomcs.exe" Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             If objservice.Status = ServiceProcess.ServiceControllerStatus.Running Then
                 ServiceStopped = True
                 objservice.Stop()
@@ -102,7 +102,7 @@ Public Class UpdateFile
         writeStream.Close()
 
         If Filename.ToLower = "visendomcs.exe" And ServiceStopped = True Then
-            Dim objservice As New ServiceProcess.ServiceController("VisendoMCS Service")
+            Dim objservice As New ServiceProcess.ServiceController("VisendoMCSService")
             objservice.Start()
             objservice.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running)
         End If
@@ -117,15 +117,15 @@ Public Class UpdateFile
 
         Dim FileFullName As String
         If Filename.ToLower.Contains("filter") Then
-            If Not IO.Directory.Exists(Globals.getServerpath & "plugins") Then
-                IO.Directory.CreateDirectory(Globals.getServerpath & "plugins")
+            If Not IO.Directory.Exists(Globals.getServerpath & "Plugins") Then
+                IO.Directory.CreateDirectory(Globals.getServerpath & "Plugins")
             End If
-            FileFullName = Globals.getServerpath & "plugins\" + Filename
+            FileFullName = Globals.getServerpath & "Plugins\" + Filename
         ElseIf Filename.ToLower.Contains("client") Or Filename.ToLower.Contains("ox") Then
-            If Not IO.Directory.Exists(Globals.getServerpath & "clients") Then
-                IO.Directory.CreateDirectory(Globals.getServerpath & "clients")
+            If Not IO.Directory.Exists(Globals.getServerpath & "Clients") Then
+                IO.Directory.CreateDirectory(Globals.getServerpath & "Clients")
             End If
-            FileFullName = Globals.getServerpath & "clients\" + Filename
+            FileFullName = Globals.getServerpath & "Clients\" + Filename
         Else
             FileFullName = Globals.getServerpath & Filename
         End If
@@ -150,11 +150,11 @@ Public Class UpdateFile
         End If
 
         If Filename.ToLower.Contains("filter") Then
-            IO.File.Copy("C:\Temp\Visendo\" & Filename, Globals.getServerpath & "Plugins\" & Filename, True)
+            IO.File.Copy(IO.Path.GetTempPath & "Visendo\" & Filename, Globals.getServerpath & "Plugins\" & Filename, True)
         ElseIf Filename.ToLower.Contains("ox") Then
-            IO.File.Copy("C:\Temp\Visendo\" & Filename, Globals.getServerpath & "Clients\" & Filename, True)
+            IO.File.Copy(IO.Path.GetTempPath & "Visendo\" & Filename, Globals.getServerpath & "Clients\" & Filename, True)
         Else
-            IO.File.Copy("C:\Temp\Visendo\" & Filename, Globals.getServerpath & Filename, True)
+            IO.File.Copy(IO.Path.GetTempPath & "Visendo\" & Filename, Globals.getServerpath & Filename, True)
         End If
 
 

@@ -104,10 +104,10 @@ Public Class cUpdater
                 Return True
             End If
 
-        ElseIf File.Exists(Globals.getServerpath & "plugins\" & UpdateFile.Filename) Then
+        ElseIf File.Exists(Globals.getServerpath & "Plugins\" & UpdateFile.Filename) Then
             If UpdateFile.Filename.ToLower.EndsWith("xml") Then
                 Dim xmldoc As New XmlDocument()
-                xmldoc.Load(Globals.getServerpath & "plugins\" & UpdateFile.Filename)
+                xmldoc.Load(Globals.getServerpath & "Plugins\" & UpdateFile.Filename)
                 Dim sep() As Char = {"."c, ","c}
                 Dim verstr As String = xmldoc.SelectSingleNode("VISENDOMCS/XMLVersion").InnerText
                 Dim verArry() As String = verstr.Split(sep)
@@ -122,7 +122,7 @@ Public Class cUpdater
                 End If
                 xmldoc = Nothing
             Else
-                LocalFileVer = FileVersionInfo.GetVersionInfo(Globals.getServerpath & "plugins\" & UpdateFile.Filename)
+                LocalFileVer = FileVersionInfo.GetVersionInfo(Globals.getServerpath & "Plugins\" & UpdateFile.Filename)
                 If (LocalFileVer.FileMajorPart < intMajor) Then
                     Return False
                 ElseIf (LocalFileVer.FileMinorPart < intMinor) Then
@@ -134,8 +134,8 @@ Public Class cUpdater
                 End If
             End If
             Return True
-        ElseIf File.Exists(Globals.getServerpath & "clients\" & UpdateFile.Filename) Then
-            LocalFileVer = FileVersionInfo.GetVersionInfo(Globals.getServerpath & "clients\" & UpdateFile.Filename)
+        ElseIf File.Exists(Globals.getServerpath & "Clients\" & UpdateFile.Filename) Then
+            LocalFileVer = FileVersionInfo.GetVersionInfo(Globals.getServerpath & "Clients\" & UpdateFile.Filename)
             If (LocalFileVer.FileMajorPart < intMajor) Then
                 Return False
             ElseIf (LocalFileVer.FileMinorPart < intMinor) Then

@@ -229,7 +229,7 @@ Public Class Info
     End Sub
 
     Private Sub UpdateFromFile(ByVal Updatefile As UpdateFile)
-        Dim DirInfo As New DirectoryInfo("C:\Temp\Visendo")
+        Dim DirInfo As New DirectoryInfo(Path.GetTempPath & "Visendo")
         Dim Files As FileInfo()
         Dim Web As New Net.WebClient
 
@@ -241,13 +241,13 @@ Public Class Info
 
             If Not Updatefile.Filename.EndsWith(".exe") Then
                 Web.DownloadFile("http://updates.example/dwnld/updates/VisendoAntiSpam/Enterprise/german/" & Updatefile.Filename.Replace(".dll", ".zip"), _
-                                 "C:\Temp\Visendo\" & Updatefile.Filename.Replace(".dll", ".zip"))
-                Globals.ExtractFiles("C:\Temp\Visendo\" & Updatefile.Filename.Replace(".dll", ".zip"), "C:\Temp\Visendo\")
+                                 Path.GetTempPath & "Visendo\" & Updatefile.Filename.Replace(".dll", ".zip"))
+                Globals.ExtractFiles(Path.GetTempPath & "Visendo\" & Updatefile.Filename.Replace(".dll", ".zip"), Path.GetTempPath & "Visendo\")
 
             Else
                 Web.DownloadFile("http://updates.example/dwnld/updates/VisendoAntiSpam/Enterprise/german/" & Updatefile.Filename.Replace(".exe", ".zip"),
-                                 "C:\Temp\Visendo\" & Updatefile.Filename.Replace(".exe", ".zip"))
-                Globals.ExtractFiles("C:\Temp\Visendo\" & Updatefile.Filename.Replace(".exe", ".zip"), "C:\Temp\Visendo\")
+                                 Path.GetTempPath & "Visendo\" & Updatefile.Filename.Replace(".exe", ".zip"))
+                Globals.ExtractFiles(Path.GetTempPath & "Visendo\" & Updatefile.Filename.Replace(".exe", ".zip"), Path.GetTempPath & "Visendo\")
 
             End If
 
@@ -255,7 +255,7 @@ Public Class Info
             Files = DirInfo.GetFiles
             For Each fil As FileInfo In Files
                 If fil.Name.ToLower = Updatefile.Filename.ToLower Then
-                    FileProperties = FileVersionInfo.GetVersionInfo(VMCSPath & "Plugins\" & fil.Name.ToLower)
+                    FileProperties = FileVersionInfo.GetVersionInfo(fil.FullName)
                     FileProperties.FileVersion.Replace(", ", ".")
                     If FileProperties.FileVersion.Replace(", ", ".") = Updatefile.Version.ToString Then
                         If Updatefile.GetFileFromZip Then

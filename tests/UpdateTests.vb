@@ -1,0 +1,53 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>The update list (cUpdater) and installing an update from ~/Info/Info.aspx.</summary>
+Public Class UpdateTests
+
+    ' updates.txt: records of three lines beginning at a "title" line, the text after the first "="
+    ' counts; rooted and ".." names and an unfinished last record are left out.
+    <Fact>
+    Public Sub UpdatesListKeepsThreeLineRecordsWithRelativeNames()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim list As String = Path.Combine(dir, "updates.txt")
+        File.WriteAllText(list, String.Join(vbCrLf, New String() {
+            "; list", "title=Filter=neu", "version=1.2.3.4", "file=nowhere-a.dll",
+            "title=rooted", "version=1.0.0.0", "file=/nowhere-b.dll",
+            "title=up", "version=1.0.0.0", "file=..\nowhere-c.dll",
+            "title=unfinished", "version=1.0.0.0"}))
+
+        Dim updates As UpdateFileList = New cUpdater().getUpdatesList(New Uri(list).AbsoluteUri)
+
+        Assert.Equal(1, updates.Count)
+        Dim update As UpdateFile = CType(updates(0), UpdateFile)
+        Assert.Equal("Filter=neu", update.Description)
+        Assert.Equal("1.2.3.4", update.Version)
+        Assert.Equal("nowhere-a.dll", update.Filename)
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' Info.aspx offers the files that are missing or older than the offered version (the service
+    ' stand-in 1.0.0.0 < 1.0.1.0); the ticked client library is downloaded into Clients and, at the
+    ' same version now, no longer offered.
+    <Fact>
+    Public Sub TickedUpdateIsInstalledAndNoLongerOffered()
+        Dim installed As String = Site.ServiceFolder & "Clients/VisendoASDOX.dll"
+        If File.Exists(installed) Then File.Delete(installed)
+        Try
+            Dim browser As New Site
+            browser.Open("/Info/Info.aspx")
+            Assert.Contains("VisendoMCS.exe Dienst (Server) 1.0.1.0", browser.Text)
+            Assert.Contains("VisendoASDOX.dll Client-Erweiterung 1.0.0.0", browser.Text)
+
+            Dim row As Match = Regex.Match(browser.Html, "name=""([^""]*Check)"" />\s*</td><td>VisendoASDOX.dll<")
+            browser.Post(New Dictionary(Of String, String) From {{row.Groups(1).Value, "on"}}, "ctl00$ContentPlaceHolder1$btnInstall")
+
+            Assert.Equal("1.0.0.0", FileVersionInfo.GetVersionInfo(installed).FileVersion)
+            Assert.DoesNotContain("VisendoASDOX.dll", browser.Text)
+            Assert.Contains("VisendoMCS.exe Dienst (Server) 1.0.1.0", browser.Text)
+        Finally
+            If File.Exists(installed) Then File.Delete(installed)
+        End Try
+    End Sub
+
+End Class
