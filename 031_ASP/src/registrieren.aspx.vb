@@ -108,6 +108,7 @@ Public Class registrieren
 
                         reader = New StreamReader(licenseinformation)
                         Dim liztmp As String = reader.ReadToEnd()
+                        reader.Close()
                         If liztmp.ToUpper.StartsWith("NO") Then
                             If liztmp = "NOUSER" Then
                                 Me.lblerror.Text = "Der eingegebene Key ist ungültig!"
@@ -178,7 +179,7 @@ Public Class registrieren
                     End If
                 End If
                 info.Registered = True
-                Response.Redirect("~/info/registrieren.aspx")
+                Response.Redirect("~/Info/registrieren.aspx")
             Else
                 Dim test As Boolean = False
                 Dim tmp As String = Path.GetExtension(Me.btnLizfile.FileName).ToLower
@@ -216,7 +217,7 @@ Public Class registrieren
                 End If
                 Me.lblFile.Text = Me.btnLizfile.PostedFile.FileName
                 info.Registered = True
-                Response.Redirect("~/info/registrieren.aspx")
+                Response.Redirect("~/Info/registrieren.aspx")
             End If
         Catch ex As Exception
             Me.lblerror.Text = ex.Message

@@ -1,4 +1,4 @@
-<%@ Page Language="VB" masterpagefile="~/MasterPage.master" AutoEventWireup="false" CodeFile="registrieren.aspx.vb" Inherits="registrieren" title="Registrierung" %>
+<%@ Page Language="VB" masterpagefile="~/MasterPage.master" AutoEventWireup="false" Inherits="registrieren" title="Registrierung" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" 
         Runat="Server">
