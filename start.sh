@@ -21,6 +21,7 @@ SVC=$RUN/service
 if [ ! -d "$SVC" ]; then
   mkdir -p "$SVC"
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
+  sed -i "s#>8587<#>$SMTP_PORT<#" "$SVC/VisendoMCS.xml"
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
 fi

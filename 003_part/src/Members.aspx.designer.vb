@@ -1,4 +1,4 @@
-Partial Public Class SMTPMembers
+Partial Public Class SMTPOUT_Members
 
     '''<summary>
     '''GVMember control.

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Partial Public Class Proxy
+Partial Public Class SMTPOUT_smtpout
 
     '''<summary>
     '''CBLOptions control.

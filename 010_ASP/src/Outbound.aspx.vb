@@ -7,7 +7,7 @@ Imports System.net
 Imports System.net.Sockets
 Imports System.Drawing
 
-Partial Public Class Proxy
+Partial Public Class SMTPOUT_smtpout
     Inherits System.Web.UI.Page
     Implements System.Web.SessionState.IRequiresSessionState
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -3,11 +3,13 @@ Public Partial Class SMTPOUT_Uebermittlung
     Dim Outbound As New cOutbound.Outbound()
 
     Protected Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        Outbound.getOutboundConfiguration()
         ' CInt throws on empty or non-numeric text.
         Outbound.retryMinutes = CInt(txtMins.Text)
         Outbound.retries = CInt(txtAttempt.Text)
         Outbound.retryHours = CInt(txtHours.Text)
         Outbound.globaltries = CInt(txtGlobalAttempt.Text)
+        Outbound.save()
 
     End Sub
 
@@ -15,6 +17,7 @@ Public Partial Class SMTPOUT_Uebermittlung
         ' Only the first load fills the fields; a postback keeps the typed values for
         ' btnSave_Click to read.
         If Not IsPostBack Then
+            Outbound.getOutboundConfiguration()
             txtMins.Text = CStr(Outbound.retryMinutes)
             txtAttempt.Text = CStr(Outbound.retries)
             txtHours.Text = CStr(Outbound.retryHours)

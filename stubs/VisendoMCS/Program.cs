@@ -57,6 +57,7 @@ namespace SettingsService
             { "VisendoAntispam.Archiving", new Section(Settings, "Archiving", Mode.Named) },
             { "VisendoAntispam.Inbound", new Section(Settings, "Inbound", Mode.Named) },
             { "VisendoAntispam.InboundSmtp", new Section(Settings, "InboundSmtp", Mode.Named) },
+            { "VisendoAntispam.Outbound", new Section(Settings, "Outbound", Mode.Named) },
             { "VisendoAntispam.Accounts", new Section(Settings, "accounts", Mode.Indexed) },
             { "VisendoAntispam.AccountInfo", new Section(Settings, "accounts", Mode.List, e => e.Name, AccountType) },
             { "VisendoAntispam.Whitelist", new Section(Settings, "Whitelist", Mode.List, Attr0, Attr1) },

@@ -10,7 +10,7 @@ Namespace ASP
     ''' </summary>
     <CompilerGlobalScope()>
     Public Class smtpout_smtpout_aspx
-        Inherits Global.Proxy
+        Inherits Global.SMTPOUT_smtpout
         Implements System.Web.IHttpHandler
 
         Private Shared __initialized As Boolean

@@ -1,5 +1,5 @@
 <%@ Page Language="VB" EnableSessionState="True" MasterPageFile="~/MasterPage.master"
-    AutoEventWireup="false" CodeFile="DNSCache.aspx.vb" Inherits="SMTPOUT_DNSCache"
+    AutoEventWireup="false" Inherits="SMTPOUT_DNSCache"
     Title="Untitled Page" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder2" runat="Server">

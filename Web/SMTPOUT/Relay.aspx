@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="false" CodeFile="Relay.aspx.vb" Inherits="Relay"  MasterPageFile="~/MasterPage.master" Title="Relay Restrictions" %>
+<%@ Page Language="VB" AutoEventWireup="false" Inherits="Relay"  MasterPageFile="~/MasterPage.master" Title="Relay Restrictions" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="server">
     <div align="center">

@@ -1,0 +1,152 @@
+Imports System.Text.RegularExpressions
+Imports System.Web
+
+''' <summary>The outbound gateway pages (~/SMTPOUT/), the SMTP test on ~/AdminTools/connection.aspx
+''' and smtpTest against the mail server that start.sh runs (SMTP_PORT; users alice/alice, bob/bob).</summary>
+<Collection("Site")>
+Public Class OutboundTests
+
+    Private Const P As String = "ctl00$ContentPlaceHolder1$"
+
+    ' The form as a browser posts it: text boxes, ticked boxes and selected options.
+    Private Shared Function Fields(ByVal browser As Site) As Dictionary(Of String, String)
+        Dim form As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(browser.Html, "<(input|textarea)[^>]*name=""([^""]*)""[^>]*>")
+            Dim name As String = HttpUtility.HtmlDecode(m.Groups(2).Value)
+            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
+            If m.Value.Contains("type=""text""") Then
+                form(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
+            ElseIf m.Value.Contains("type=""checkbox""") AndAlso m.Value.Contains("checked=""checked""") Then
+                form(name) = "on"
+            End If
+        Next
+        For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
+            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
+            If selected.Success Then form(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
+        Next
+        Return form
+    End Function
+
+    Private Shared Function Value(ByVal browser As Site, ByVal id As String) As String
+        Dim form As Dictionary(Of String, String) = Fields(browser)
+        Return If(form.ContainsKey(P & id), form(P & id), Nothing)
+    End Function
+
+    Private Shared Function Tester(ByVal user As String, ByVal pass As String) As smtpTest
+        Dim port As String = Environment.GetEnvironmentVariable("SMTP_PORT")
+        Dim test As New smtpTest
+        test.Server = "127.0.0.1"
+        test.Port = If(port = "", 8587, CInt(port))
+        test.User = user
+        test.Pass = pass
+        Return test
+    End Function
+
+    ' smtpout.aspx: the outbound settings; a save rebuilds the Outbound element and keeps what the
+    ' page does not show (the relay list, the retries).
+    <Fact>
+    Public Sub SmtpOutShowsAndSavesSettings()
+        Dim browser As New Site
+        browser.Open("/SMTPOUT/smtpout.aspx")
+        Assert.Equal("127.0.0.1", Value(browser, "txtIP"))
+        Assert.Equal("alice", Value(browser, "txtUser"))
+        Assert.Equal("CramMD5", Value(browser, "ddlMethode"))
+        Dim form As Dictionary(Of String, String) = Fields(browser)
+        form(P & "txtDomain") = "example.net"
+        form.Remove(P & "CBPlain")
+        browser.Post(form, P & "btnSave")
+        Try
+            browser.Open("/SMTPOUT/smtpout.aspx")
+            Assert.Equal("example.net", Value(browser, "txtDomain"))
+            Assert.Null(Value(browser, "CBPlain"))
+            browser.Open("/SMTPOUT/Relay.aspx")
+            Assert.Contains("192.168.1.0/255.255.255.0", browser.Text)
+        Finally
+            browser.Open("/SMTPOUT/smtpout.aspx")
+            form = Fields(browser)
+            form(P & "txtDomain") = "example.org"
+            form(P & "CBPlain") = "on"
+            browser.Post(form, P & "btnSave")
+        End Try
+    End Sub
+
+    ' smtpout.aspx "SMTP Einstellungen testen": logs in at the direct server with the method of the
+    ' list (enabled by ticking "SMTP Authentifizierung"); a refused login shows the failure text.
+    <Theory>
+    <InlineData("CramMD5", "alice", "erfolgreich hergestellt")>
+    <InlineData("CramMD5", "wrong", "535")>
+    <InlineData("LoginPlain", "alice", "erfolgreich hergestellt")>
+    <InlineData("LoginPlain", "wrong", "535")>
+    Public Sub SmtpOutTestsLogin(ByVal method As String, ByVal pass As String, ByVal expected As String)
+        Dim browser As New Site
+        browser.Open("/SMTPOUT/smtpout.aspx")
+        Dim form As Dictionary(Of String, String) = Fields(browser)
+        form(P & "CBAuth2") = "on"
+        browser.Post(form, "", P & "CBAuth2")
+        form = Fields(browser)
+        form(P & "ddlMethode") = method
+        form(P & "txtPass") = pass
+        browser.Post(form, P & "btnTest")
+        Assert.Contains(expected, browser.Text)
+        If expected = "535" Then Assert.Contains("Es konnte keine Verbindung zum Server hergestellt werden!", browser.Text)
+    End Sub
+
+    ' smtpTest: each method's exchange with the server; a method the server does not offer is an
+    ' IOException, a refused login an Exception with the server's reply.
+    <Fact>
+    Public Sub SmtpTestRunsEachMethod()
+        Assert.Contains("235", Tester("bob", "bob").AuthLoginTest().ToString)
+        Assert.Contains("250", Tester("", "").NoLoginTest().ToString)
+        Dim refused As Exception = Assert.ThrowsAny(Of Exception)(Function() Tester("bob", "alice").AuthLoginTest())
+        Assert.StartsWith("535", refused.Message)
+        Assert.IsNotType(Of IOException)(refused)
+        Assert.StartsWith("504", Assert.Throws(Of IOException)(Function() Tester("bob", "bob").NTLMTest()).Message)
+    End Sub
+
+    ' Members.aspx: the outbound members (element names of Outbound/UserFilterconfig.xml).
+    <Fact>
+    Public Sub MembersListsOutboundMembers()
+        Dim browser As New Site
+        browser.Open("/SMTPOUT/Members.aspx")
+        Assert.Contains("Filtername alice bob", browser.Text)
+    End Sub
+
+    ' Relay.aspx: the relay mode and the allowed computers.
+    <Fact>
+    Public Sub RelayShowsAllowedComputers()
+        Dim browser As New Site
+        browser.Open("/SMTPOUT/Relay.aspx")
+        Assert.Equal("on", Fields(browser)(P & "cblRelay$0"))
+        Assert.Contains("127.0.0.1 192.168.1.0/255.255.255.0", browser.Text)
+    End Sub
+
+    ' Uebermittlung.aspx: the retry settings, saved and shown again.
+    <Fact>
+    Public Sub UebermittlungSavesRetries()
+        Dim browser As New Site
+        browser.Open("/SMTPOUT/Uebermittlung.aspx")
+        Assert.Equal("15", Value(browser, "txtMins"))
+        Dim form As Dictionary(Of String, String) = Fields(browser)
+        form(P & "txtAttempt") = "7"
+        browser.Post(form, P & "btnSave")
+        Try
+            browser.Open("/SMTPOUT/Uebermittlung.aspx")
+            Assert.Equal("7", Value(browser, "txtAttempt"))
+            Assert.Equal("24", Value(browser, "txtHours"))
+        Finally
+            form(P & "txtAttempt") = "4"
+            browser.Post(form, P & "btnSave")
+        End Try
+    End Sub
+
+    ' connection.aspx "SMTP Test": inbound without SMTP AUTH (seed), outbound with CRAM-MD5.
+    <Theory>
+    <InlineData("Inbound", "250 PIPELINING")>
+    <InlineData("Outbound", "235 2.7.0 Logged in.")>
+    Public Sub ConnectionTestsSmtpRelay(ByVal type As String, ByVal expected As String)
+        Dim browser As New Site
+        browser.Open("/AdminTools/connection.aspx")
+        browser.Post(New Dictionary(Of String, String) From {{P & "ddltype", type}}, P & "btnSMTPTest")
+        Assert.Contains(expected, browser.Text)
+    End Sub
+End Class
