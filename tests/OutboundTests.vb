@@ -8,7 +8,8 @@ Public Class OutboundTests
 
     Private Const P As String = "ctl00$ContentPlaceHolder1$"
 
-    ' The form as a browser posts it: text boxes, ticked boxes and selected options.
+    ' The form as a browser posts it: text boxes, ticked boxes (their value, else "on") and selected
+    ' options.
     Private Shared Function Fields(ByVal browser As Site) As Dictionary(Of String, String)
         Dim form As New Dictionary(Of String, String)
         For Each m As Match In Regex.Matches(browser.Html, "<(input|textarea)[^>]*name=""([^""]*)""[^>]*>")
@@ -17,7 +18,7 @@ Public Class OutboundTests
             If m.Value.Contains("type=""text""") Then
                 form(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
             ElseIf m.Value.Contains("type=""checkbox""") AndAlso m.Value.Contains("checked=""checked""") Then
-                form(name) = "on"
+                form(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
             End If
         Next
         For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
@@ -59,6 +60,7 @@ Public Class OutboundTests
             browser.Open("/SMTPOUT/smtpout.aspx")
             Assert.Equal("example.net", Value(browser, "txtDomain"))
             Assert.Null(Value(browser, "CBPlain"))
+            Assert.NotNull(Value(browser, "CBLOptions$0"))
             browser.Open("/SMTPOUT/Relay.aspx")
             Assert.Contains("192.168.1.0/255.255.255.0", browser.Text)
         Finally
@@ -116,7 +118,7 @@ Public Class OutboundTests
     Public Sub RelayShowsAllowedComputers()
         Dim browser As New Site
         browser.Open("/SMTPOUT/Relay.aspx")
-        Assert.Equal("on", Fields(browser)(P & "cblRelay$0"))
+        Assert.NotNull(Value(browser, "cblRelay$0"))
         Assert.Contains("127.0.0.1 192.168.1.0/255.255.255.0", browser.Text)
     End Sub
 

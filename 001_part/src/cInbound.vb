@@ -474,7 +474,10 @@ Public Class cInbound
         Sub save()
             Dim document As New XmlDocument()
             document.Load(getServerpath() & "VisendoMCS.xml")
-
+            ' Writes what the proxy page sets: the gateway switch and the maximum mail count.
+            Dim proxyelement As XmlNode = document.GetElementsByTagName("InboundSmtp")(0)
+            proxyelement("InboundMX").Attributes("on").Value = CStr(InboundMX)
+            proxyelement("maxmailnumber").InnerText = CStr(MaxMailNumber)
             document.Save(getServerpath() & "VisendoMCS.xml")
         End Sub
 

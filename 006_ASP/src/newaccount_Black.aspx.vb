@@ -16,6 +16,13 @@ Public Class newaccountblack
     Protected WithEvents btnDelete As Global.System.Web.UI.WebControls.Button
     Protected WithEvents lblError As Global.System.Web.UI.WebControls.Label
     Protected WithEvents Infomessage As Global.System.Web.UI.WebControls.Label
+    Protected WithEvents MainMenu As Global.System.Web.UI.WebControls.Menu
+    Protected WithEvents LinkButton1 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton2 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton3 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton4 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton5 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton6 As Global.System.Web.UI.WebControls.LinkButton
 
     ''' <summary>
     ''' The grid is filled only on the first request; postbacks do not rebind it here.
@@ -38,8 +45,8 @@ Public Class newaccountblack
                 table.Columns.Add(myColumn)
 
                 ' Only index 0 selects the own list; any other index, including -1 when nothing is
-                ' selected, shows the public list.
-                If (RadioButtonList1.SelectedIndex = 0) Then
+                ' selected, shows the public list. A page without the list (SMTPIN) shows the own list.
+                If (RadioButtonList1 Is Nothing OrElse RadioButtonList1.SelectedIndex = 0) Then
 
                     For Each Entry As BlacklistEntry In list.getBlacklist
 

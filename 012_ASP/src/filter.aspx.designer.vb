@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Partial Public Class newaccountfilter
+Partial Public Class SMTPIN_Filter
 
     '''<summary>
     '''Steuerelement GVPlugin.

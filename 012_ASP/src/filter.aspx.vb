@@ -1,7 +1,7 @@
 Imports System.Web.UI.WebControls
 Imports System.Web.UI
 
-Partial Class newaccountfilter
+Partial Class SMTPIN_Filter
     Inherits System.Web.UI.Page
 
 #Region "Variablen"

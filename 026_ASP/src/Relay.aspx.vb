@@ -9,6 +9,12 @@ Imports System.Web.Security
 Public Class Relay
     Inherits Page
     Implements System.Web.SessionState.IRequiresSessionState
+    Protected WithEvents LinkButton1 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton2 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton3 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton4 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton5 As Global.System.Web.UI.WebControls.LinkButton
+    Protected WithEvents LinkButton6 As Global.System.Web.UI.WebControls.LinkButton
 
 
     Protected Sub Page_Load(sender As Object, e As EventArgs) Handles Me.Load

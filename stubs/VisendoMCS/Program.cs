@@ -36,6 +36,7 @@ namespace SettingsService
     {
         const string Settings = "VisendoMCS.xml";
         const string Filters = "LanmetorMCS.XML";
+        const string Keywords = "LanmetorMCSFilters.XML";
 
         static string Attr0(XmlElement e) { return e.Attributes.Count > 0 ? e.Attributes[0].Value : ""; }
         static string Attr1(XmlElement e) { return e.Attributes.Count > 1 ? e.Attributes[1].Value : ""; }
@@ -63,6 +64,9 @@ namespace SettingsService
             { "VisendoAntispam.Whitelist", new Section(Settings, "Whitelist", Mode.List, Attr0, Attr1) },
             { "VisendoAntispam.PublicWhitelist", new Section(Settings, "PublicWhitelist", Mode.List, Attr0, Attr1) },
             { "VisendoAntispam.Mailinglists", new Section(Settings, "Mailinglists", Mode.List, Attr0, Attr1) },
+            { "VisendoAntispam.Blacklist", new Section(Settings, "Blacklist", Mode.List, Attr0, Attr1) },
+            { "VisendoAntispam.PublicBlacklist", new Section(Settings, "PublicBlacklist", Mode.List, Attr0, Attr1) },
+            { "VisendoAntispam.PublicKeywords", new Section(Keywords, "PublicKeywords", Mode.List, Attr0, Attr1) },
             { "LanmetorAntispam.Filter", new Section(Filters, "Filter", Mode.Named) },
             { "LanmetorAntispam.WarningMail", new Section(Filters, "WarningEmail", Mode.Named) },
         };

@@ -4,7 +4,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()> _
 Public Class smtpin_filter_aspx
-    Inherits Global.newaccountfilter
+    Inherits Global.SMTPIN_Filter
     Implements System.Web.IHttpHandler
 
     Private Shared __initialized As Boolean

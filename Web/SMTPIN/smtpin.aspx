@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="false" CodeFile="smtpin.aspx.vb" Inherits="smtptarget" MasterPageFile="~/MasterPage.master" Title="SMTP Einstellungen" %>
+<%@ Page Language="VB" AutoEventWireup="false" Inherits="smtptarget" MasterPageFile="~/MasterPage.master" Title="SMTP Einstellungen" %>
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">
 
     <div style="width: 760px; height: 424px">

@@ -1,5 +1,5 @@
 <%@ Page Language="VB" MasterPageFile="~/MasterPage.master" AutoEventWireup="false"
-    CodeFile="Filter.aspx.vb" Inherits="newaccountfilter" Title="Filtereinstellung" %>
+    Inherits="SMTPIN_Filter" Title="Filtereinstellung" %>
 
 <script runat="server">
 
@@ -116,8 +116,8 @@
         border-collapse: collapse; height: 1px">
         <tr>
             <td colspan="8" rowspan="3" style="width: 574px; height: 15px">
-                <asp:LinkButton ID="LinkButton1" runat="server" Font-Bold="True" ForeColor="White" PostBackUrl="~/SMTPIN/proxy.aspx">Proxyeigenschaften</asp:LinkButton>&nbsp;
-                <asp:LinkButton ID="LinkButton2" runat="server" Font-Bold="True" ForeColor="57, 110, 170" PostBackUrl="~/SMTPIN/filter.aspx">Filtereigenschaften</asp:LinkButton>&nbsp;
+                <asp:LinkButton ID="LinkButton1" runat="server" Font-Bold="True" ForeColor="White" PostBackUrl="~/SMTPIN/Proxy.aspx">Proxyeigenschaften</asp:LinkButton>&nbsp;
+                <asp:LinkButton ID="LinkButton2" runat="server" Font-Bold="True" ForeColor="57, 110, 170" PostBackUrl="~/SMTPIN/Filter.aspx">Filtereigenschaften</asp:LinkButton>&nbsp;
                 <asp:LinkButton ID="LinkButton3" runat="server" Font-Bold="True" ForeColor="White" PostBackUrl="~/SMTPIN/Whitelist.aspx">Whitelist</asp:LinkButton>&nbsp;
                 <asp:LinkButton ID="LinkButton4" runat="server" Font-Bold="True" ForeColor="White" PostBackUrl="~/SMTPIN/Blacklist.aspx">Blacklist</asp:LinkButton>&nbsp;
                 <asp:LinkButton ID="LinkButton5" runat="server" Font-Bold="True" ForeColor="White" PostBackUrl="~/SMTPIN/Members.aspx">Mitglieder</asp:LinkButton>

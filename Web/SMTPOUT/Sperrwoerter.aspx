@@ -1,4 +1,4 @@
-<%@ Page Language="VB" Debug="true" AutoEventWireup="false" CodeFile="Keywords.aspx.vb" MasterPageFile="~/MasterPage.master" Inherits="SMTPOUT_Sperrwoerter" Title="Sperrwortfilter" %>
+<%@ Page Language="VB" Debug="true" AutoEventWireup="false" MasterPageFile="~/MasterPage.master" Inherits="SMTPOUT_Sperrwoerter" Title="Sperrwortfilter" %>
 <asp:Content runat="server" ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1">
     <table cellpadding="0" cellspacing="0" border="0" width="100%">
         <tr>

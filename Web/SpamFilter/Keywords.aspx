@@ -1,4 +1,4 @@
-<%@ Page Language="vb" AutoEventWireup="false"  MasterPageFile="~/MasterPage.master"  CodeFile="Keywords.aspx.vb" Inherits="SMTPOUT_Sperrwoerter" title="Sperrwortfilter"%>
+<%@ Page Language="vb" AutoEventWireup="false"  MasterPageFile="~/MasterPage.master" Inherits="SMTPOUT_Sperrwoerter" title="Sperrwortfilter"%>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">
 
