@@ -22,6 +22,7 @@ SVC=$RUN/service
 if [ ! -d "$SVC" ]; then
   mkdir -p "$SVC"
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
+  sed -i "s#>8587<#>$SMTP_PORT<#" "$SVC/VisendoMCS.xml"
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
   sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
   # The statistics' first seed day becomes today, so every interval of the statistics page has data.
