@@ -37,6 +37,7 @@ namespace SettingsService
     {
         const string Settings = "VisendoMCS.xml";
         const string Filters = "LanmetorMCS.XML";
+        const string Keywords = "LanmetorMCSFilters.XML";
 
         static string Attr0(XmlElement e) { return e.Attributes.Count > 0 ? e.Attributes[0].Value : ""; }
         static string Attr1(XmlElement e) { return e.Attributes.Count > 1 ? e.Attributes[1].Value : ""; }
@@ -58,11 +59,15 @@ namespace SettingsService
             { "VisendoAntispam.Archiving", new Section(Settings, "Archiving", Mode.Named) },
             { "VisendoAntispam.Inbound", new Section(Settings, "Inbound", Mode.Named) },
             { "VisendoAntispam.InboundSmtp", new Section(Settings, "InboundSmtp", Mode.Named) },
+            { "VisendoAntispam.Outbound", new Section(Settings, "Outbound", Mode.Named) },
             { "VisendoAntispam.Accounts", new Section(Settings, "accounts", Mode.Indexed) },
             { "VisendoAntispam.AccountInfo", new Section(Settings, "accounts", Mode.List, e => e.Name, AccountType) },
             { "VisendoAntispam.Whitelist", new Section(Settings, "Whitelist", Mode.List, Attr0, Attr1) },
             { "VisendoAntispam.PublicWhitelist", new Section(Settings, "PublicWhitelist", Mode.List, Attr0, Attr1) },
             { "VisendoAntispam.Mailinglists", new Section(Settings, "Mailinglists", Mode.List, Attr0, Attr1) },
+            { "VisendoAntispam.Blacklist", new Section(Settings, "Blacklist", Mode.List, Attr0, Attr1) },
+            { "VisendoAntispam.PublicBlacklist", new Section(Settings, "PublicBlacklist", Mode.List, Attr0, Attr1) },
+            { "VisendoAntispam.PublicKeywords", new Section(Keywords, "PublicKeywords", Mode.List, Attr0, Attr1) },
             { "LanmetorAntispam.Filter", new Section(Filters, "Filter", Mode.Named) },
             { "LanmetorAntispam.WarningMail", new Section(Filters, "WarningEmail", Mode.Named) },
             { "LanmetorAntispam.PublicAttachments", new Section("Plugins/attachmentfilter.xml", "VISENDOMCS", Mode.NamedList, Attr0, Attr1) },
