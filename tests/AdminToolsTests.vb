@@ -47,6 +47,20 @@ Public Class AdminToolsTests
         Assert.DoesNotContain("Delete me", browser.Text)
     End Sub
 
+    ' connection.aspx "POP3/IMAP Test": every account logs in to the mail server (alice over POP3,
+    ' bob over IMAP) and the transcript is added to the text box.
+    <Fact>
+    Public Sub MailboxTestOfAllAccounts()
+        Dim browser As New Site
+        browser.Open("/AdminTools/connection.aspx")
+        browser.Post(Nothing, P & "btnPOPTest")
+        Assert.Contains("---------------POP3----------------- Verbinde zu localhost,Konto: alice +OK Dovecot (Debian) ready. USER: alice +OK PASS: ******** +OK Logged in. STAT +OK 3 ", browser.Text)
+        Assert.Contains("Verbinde zu localhost,Konto: bob", browser.Text)
+        Assert.Contains("* 3 EXISTS", browser.Text)
+        Assert.Contains("a003 OK Logout completed", browser.Text)
+        Assert.Contains("Test beendet", browser.Text)
+    End Sub
+
     ' Serverlist.aspx pages through the clients (5 a page), adds one and edits it; clients.aspx
     ' lists it and deletes it when ticked.
     <Fact>
