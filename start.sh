@@ -28,6 +28,8 @@ if [ ! -d "$SVC" ]; then
   sed -i "s/2025-03-03/$(date +%F)/" "$SVC/Reports/VisendoAntispamStatistic.xml"
   # Log and mail archives go to the service folder's Archive; the seeded logs and mails are old.
   sed -i "s#<ArchiveFolder>Archive<#<ArchiveFolder>$SVC/Archive<#" "$SVC/VisendoMCS.xml"
+  # The training list names its mails by full path.
+  sed -i "s#filename=\"Training/#filename=\"$SVC/Training/#" "$SVC/Training/VisendoMCSTraining.xml"
   find "$SVC" -name "*.log" -o -name "*.eml" | xargs touch -d 2024-01-10
 fi
 # Today's logs of the service (Logs\VisendoMCS<Admin|Receive|Send>_yyyy-MM-dd.log).

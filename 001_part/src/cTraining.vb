@@ -27,6 +27,7 @@ Public Class cTraining
                         End If
 
                     Loop
+                    .Close()
                 End With
 
                 Return Me
@@ -46,7 +47,7 @@ Public Class cTraining
                 xmlDoc.Load(Globals.getServerpath & "Training\VisendoMCSTraining.xml")
                 xmlNodeList = xmlDoc.GetElementsByTagName("Message")
                 For Each xmlNode As Xml.XmlNode In xmlNodeList
-                    If xmlNode.Attributes(0).Value = filepath Then
+                    If xmlNode.Attributes.Count > 0 AndAlso xmlNode.Attributes(0).Value = filepath Then
                         xmlNode.RemoveAll()
                     End If
                 Next
@@ -148,9 +149,11 @@ Public Class cTraining
             End Sub
 
             Public Sub save()
-                Dim xmlWriter As XmlWriter = New XmlTextWriter(Globals.getServerpath & "Training\VisendoMCSTraining.xml", System.Text.Encoding.ASCII)
+                Dim xmlDoc As New XmlDocument
+                xmlDoc.Load(Globals.getServerpath & "Training\VisendoMCSTraining.xml")
+                Dim xmlWriter As XmlWriter = xmlDoc.DocumentElement.CreateNavigator().AppendChild()
                 With xmlWriter
-                    .WriteStartElement("Messages")
+                    .WriteStartElement("Message")
                     .WriteStartAttribute("filename")
                     .WriteValue(_filename)
                     .WriteEndAttribute()
@@ -173,7 +176,9 @@ Public Class cTraining
                     .WriteValue(_size)
                     .WriteEndAttribute()
                     .WriteEndElement()
+                    .Close()
                 End With
+                xmlDoc.Save(Globals.getServerpath & "Training\VisendoMCSTraining.xml")
             End Sub
 
         End Class
@@ -245,11 +250,11 @@ Public Class cTraining
             End Sub
 
             Public Sub LearnAsBad(ByVal filepath As String)
-                learn.LearnAdd(filepath, "BAD")
+                learn.LearnAdd(System.IO.File.ReadAllText(filepath), "BAD")
             End Sub
 
             Public Sub LearnAsGood(ByVal filepath As String)
-                learn.LearnAdd(filepath, "GOOD")
+                learn.LearnAdd(System.IO.File.ReadAllText(filepath), "GOOD")
             End Sub
         End Class
 

@@ -18,6 +18,7 @@ Partial Public Class SpamFilter_badkeylist
         Dim MSpam As PelraVo.MSPAMKEYWORD
         Try
             learning = New Learninglists
+            learning.GetLearningList()
             ' Column order must match the Row.Item indexes 0 to 3 below.
             Dim coladresses As DataColumn = New DataColumn("Nr.")
             table.Columns.Add(coladresses)

@@ -21,6 +21,7 @@ Partial Class SpamFilter_vergleich
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Postbacks keep the grid from view state.
         If Me.Page.IsPostBack = False Then
+            List.GetLearningList()
             GVVergleich.DataSource = compareLists(List.LoadGoodList, List.LoadBadList)
             GVVergleich.DataBind()
         End If
@@ -78,7 +79,7 @@ Partial Class SpamFilter_vergleich
         ' Rows holds only the rows of the page now shown, so only those words are removed.
         For Each rowNew In GVVergleich.Rows
             ' Words are joined with a trailing space each, for example "a b ".
-            sbNewList.Append(rowNew.Cells(0).Text + " ")
+            sbNewList.Append(Server.HtmlDecode(rowNew.Cells(0).Text) + " ")
         Next
         Learning.RemoveFromList(sbNewList.ToString, "GOOD")
     End Sub
@@ -87,7 +88,7 @@ Partial Class SpamFilter_vergleich
         Dim rowNew As GridViewRow
         Dim sbNewList As New StringBuilder
         For Each rowNew In GVVergleich.Rows
-            sbNewList.Append(rowNew.Cells(0).Text + " ")
+            sbNewList.Append(Server.HtmlDecode(rowNew.Cells(0).Text) + " ")
         Next
         Learning.RemoveFromList(sbNewList.ToString, "BAD")
     End Sub

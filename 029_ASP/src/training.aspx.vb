@@ -118,7 +118,7 @@ Partial Public Class training
             lblError.Text = ex.Message
         End Try
         train.SaveList()
-        Response.Redirect("Training.aspx")
+        Response.Redirect("training.aspx")
     End Sub
 
     Protected Sub btnSpam_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSpam.Click
@@ -137,7 +137,7 @@ Partial Public Class training
         Catch ex As Exception
             lblError.Text = ex.Message
         End Try
-        Response.Redirect("Training.aspx")
+        Response.Redirect("training.aspx")
     End Sub
 
     Protected Sub btnWhite_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnWhite.Click
@@ -156,7 +156,7 @@ Partial Public Class training
         Catch ex As Exception
             lblError.Text = ex.Message
         End Try
-        Response.Redirect("Training.aspx")
+        Response.Redirect("training.aspx")
     End Sub
 
     Protected Sub btnBlack_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBlack.Click
@@ -167,7 +167,7 @@ Partial Public Class training
                 If CType(gvr.Cells(0).FindControl("Check"), CheckBox).Checked Then
                     With gvr
                         If Open() Then
-                            train.InsertWhitelist(New cTraining.Training.TrainingItem(.Cells(1).Text, .Cells(2).Text, .Cells(3).Text, .Cells(4).Text, CDate(.Cells(5).Text), CDate(.Cells(6).Text), CInt(.Cells(7).Text)))
+                            train.InsertBlacklist(New cTraining.Training.TrainingItem(.Cells(1).Text, .Cells(2).Text, .Cells(3).Text, .Cells(4).Text, CDate(.Cells(5).Text), CDate(.Cells(6).Text), CInt(.Cells(7).Text)))
                             SaveChanges(gvr.Cells(1).Text)
                         End If
                     End With
@@ -178,7 +178,7 @@ Partial Public Class training
             lblError.Text = ex.Message
         End Try
 
-        Response.Redirect("Training.aspx")
+        Response.Redirect("training.aspx")
     End Sub
 #End Region
 

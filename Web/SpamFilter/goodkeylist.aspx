@@ -1,5 +1,5 @@
 <%@ Page Title="Learning List" Language="vb" MasterPageFile="~/MasterPage.master"
-    AutoEventWireup="false" CodeFile="goodkeylist.aspx.vb" Inherits="SpamFilter_LearningList" %>
+    AutoEventWireup="false" Inherits="SpamFilter_LearningList" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="server">
     <div class="content">

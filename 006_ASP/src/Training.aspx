@@ -1,2 +1,0 @@
-<%@ Page Language="VB" AutoEventWireup="false" CodeBehind="Training.aspx.vb" Inherits="training"
-    EnableSessionState="True" %>
