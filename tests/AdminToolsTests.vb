@@ -105,7 +105,7 @@ Public Class AdminToolsTests
             Assert.Contains(" backup 9999 Seite 1 von 1 // 2 Server", browser.Text)
             Dim page As String = browser.Html
             browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl03$checkserver", "on"}}, P & "btnUseServer")
-            Assert.Contains("NullReferenceException", browser.Html)
+            Assert.Contains("Config - backup", browser.Text)
             Assert.Contains("<Computers name=""backup"" port=""9999"" active=""True"" />", File.ReadAllText(Computers))
             browser.Html = page
             browser.Post(New Dictionary(Of String, String) From {{P & "GVServers$ctl02$checkserver", "on"}}, P & "btnUseServer")

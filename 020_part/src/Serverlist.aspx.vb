@@ -128,9 +128,9 @@ Partial Class Serverlist
                 ' made last.
                 VMCSServer.setActiveServer(GVServers.Rows(i).Cells(1).Text, CInt(GVServers.Rows(i).Cells(2).Text))
                 Dim TreeMenu As TreeView = CType(Master.FindControl("TreeMenu"), TreeView)
-                ' The caption takes the selected tree node's text, not the server name, and
-                ' assumes the menu has a second root node.
-                TreeMenu.Nodes(1).Text = "Lanmetor Antispam Config - " & TreeMenu.SelectedNode.Text
+                ' The caption names the activated server and assumes the menu has a second root
+                ' node.
+                TreeMenu.Nodes(1).Text = "Lanmetor Antispam Config - " & GVServers.Rows(i).Cells(1).Text
 
             End If
         Next
