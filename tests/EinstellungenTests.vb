@@ -11,45 +11,23 @@ Public Class EinstellungenTests
     Private Const P As String = "ctl00$ContentPlaceHolder1$"
     Private Shared ReadOnly Settings As String = Site.ServiceFolder & "VisendoMCS.xml"
 
-    ' The form as a browser sends it: text boxes and areas, ticked boxes and the chosen options.
-    Private Shared Function Form(ByVal html As String) As Dictionary(Of String, String)
-        Dim f As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(html, "<input[^>]*type=""(text|checkbox)""[^>]*>")
-            If m.Groups(1).Value = "checkbox" AndAlso Not m.Value.Contains("checked") Then Continue For
-            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
-            f(Regex.Match(m.Value, "name=""([^""]*)""").Groups(1).Value) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
-        Next
-        For Each m As Match In Regex.Matches(html, "<select name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim chosen As Match = Regex.Match(m.Groups(2).Value, "selected=""selected"" value=""([^""]*)""")
-            If chosen.Success Then f(m.Groups(1).Value) = HttpUtility.HtmlDecode(chosen.Groups(1).Value)
-        Next
-        For Each m As Match In Regex.Matches(html, "<textarea[^>]*name=""([^""]*)""[^>]*>\r?\n?(.*?)</textarea>", RegexOptions.Singleline)
-            f(m.Groups(1).Value) = HttpUtility.HtmlDecode(m.Groups(2).Value)
-        Next
-        Return f
-    End Function
-
-    Private Shared Function Label(ByVal html As String, ByVal id As String) As String
-        Return HttpUtility.HtmlDecode(Regex.Match(html, "id=""ctl00_ContentPlaceHolder1_" & id & """[^>]*>([^<]*)<").Groups(1).Value)
-    End Function
-
     ' Opens the page, changes the given fields, presses the button and opens the page again.
     Private Shared Function SaveAndReopen(ByVal page As String, ByVal changes As Dictionary(Of String, String), ByVal button As String) As Dictionary(Of String, String)
         Dim browser As New Site
-        Dim fields As Dictionary(Of String, String) = Form(browser.Open(page))
+        Dim fields As Dictionary(Of String, String) = Site.FormOf(browser.Open(page))
         For Each c As KeyValuePair(Of String, String) In changes
             If c.Value Is Nothing Then fields.Remove(c.Key) Else fields(c.Key) = c.Value
         Next
         browser.Post(fields, P & button)
-        Assert.Equal("", Label(browser.Html, "lblError"))
-        Return Form(New Site().Open(page))
+        Assert.Equal("", Site.LabelOf(browser.Html, "lblError"))
+        Return Site.FormOf(New Site().Open(page))
     End Function
 
     <Fact>
     Public Sub ParserShowsAndSavesHeadersAndTimeouts()
         Dim saved As String = File.ReadAllText(Settings)
         Try
-            Dim shown As Dictionary(Of String, String) = Form(New Site().Open("/Einstellungen/Parser.aspx"))
+            Dim shown As Dictionary(Of String, String) = Site.FormOf(New Site().Open("/Einstellungen/Parser.aspx"))
             Assert.Equal("To", shown(P & "CBLFilter1$0"))
             Assert.False(shown.ContainsKey(P & "CBLFilter1$2"))
             Assert.Equal("60", shown(P & "txtpop3Timeout"))
@@ -93,11 +71,11 @@ Public Class EinstellungenTests
         Next
         Try
             Dim browser As New Site
-            Dim fields As Dictionary(Of String, String) = Form(browser.Open("/Einstellungen/logging.aspx"))
+            Dim fields As Dictionary(Of String, String) = Site.FormOf(browser.Open("/Einstellungen/logging.aspx"))
             fields(P & "txtFolder") = target
             fields(P & "cbLogToday") = "on"
             browser.Post(fields, P & "btnArchiv")
-            Assert.Equal("Das Archivieren der Log-Dateien war erfolgreich!", Label(browser.Html, "lblInfo"))
+            Assert.Equal("Das Archivieren der Log-Dateien war erfolgreich!", Site.LabelOf(browser.Html, "lblInfo"))
 
             Dim zip As New NetZIP
             zip.OpenFile(Path.Combine(target, "VMCS_Logs_" & DateTime.Now.ToString("yyyy-MM-dd") & ".zip"))
@@ -126,9 +104,9 @@ Public Class EinstellungenTests
         Dim browser As New Site
         browser.Open("/Einstellungen/Logfile.aspx")
         For Each item As String In New String() {"1", "0"}
-            browser.Post(Form(browser.Html), "", P & "MainMenu", item)
+            browser.Post(Site.FormOf(browser.Html), "", P & "MainMenu", item)
             Dim name As String = If(item = "1", "VisendoMCSReceive_", "VisendoMCSAdmin_")
-            Assert.Equal(File.ReadAllText(Site.ServiceFolder & "Logs/" & name & today & ".log"), Form(browser.Html)(P & "txtLog"))
+            Assert.Equal(File.ReadAllText(Site.ServiceFolder & "Logs/" & name & today & ".log"), Site.FormOf(browser.Html)(P & "txtLog"))
         Next
         Assert.Contains("Service started", browser.Text)
     End Sub
@@ -171,17 +149,17 @@ Public Class EinstellungenTests
         listener.Start()
         Dim port As String = CStr(CType(listener.LocalEndpoint, IPEndPoint).Port)
         Dim browser As New Site
-        Dim fields As Dictionary(Of String, String) = Form(browser.Open("/Einstellungen/network.aspx"))
+        Dim fields As Dictionary(Of String, String) = Site.FormOf(browser.Open("/Einstellungen/network.aspx"))
         fields(P & "txtPortAdmin") = port
         browser.Post(fields, P & "btnPortAdmin")
-        Assert.NotEqual("", Label(browser.Html, "lblError"))
-        Assert.Equal("", Label(browser.Html, "lblInfo"))
+        Assert.NotEqual("", Site.LabelOf(browser.Html, "lblError"))
+        Assert.Equal("", Site.LabelOf(browser.Html, "lblInfo"))
 
         listener.Stop()
-        fields = Form(browser.Open("/Einstellungen/network.aspx"))
+        fields = Site.FormOf(browser.Open("/Einstellungen/network.aspx"))
         fields(P & "txtPortAdmin") = port
         browser.Post(fields, P & "btnPortAdmin")
-        Assert.Equal("", Label(browser.Html, "lblError"))
-        Assert.Equal("Der Port " & port & " ist frei und kann verwendet werden!", Label(browser.Html, "lblInfo"))
+        Assert.Equal("", Site.LabelOf(browser.Html, "lblError"))
+        Assert.Equal("Der Port " & port & " ist frei und kann verwendet werden!", Site.LabelOf(browser.Html, "lblInfo"))
     End Sub
 End Class

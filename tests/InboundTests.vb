@@ -8,46 +8,21 @@ Public Class InboundTests
 
     Private Const P As String = "ctl00$ContentPlaceHolder1$"
 
-    ' The form as a browser posts it: text boxes, ticked boxes (their value, else "on") and selected
-    ' options.
-    Private Shared Function Fields(ByVal browser As Site) As Dictionary(Of String, String)
-        Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(browser.Html, "<input[^>]*name=""([^""]*)""[^>]*>")
-            Dim name As String = HttpUtility.HtmlDecode(m.Groups(1).Value)
-            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
-            If m.Value.Contains("type=""text""") Then
-                form(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
-            ElseIf m.Value.Contains("type=""checkbox""") AndAlso m.Value.Contains("checked=""checked""") Then
-                form(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
-            End If
-        Next
-        For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
-            If selected.Success Then form(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
-        Next
-        Return form
-    End Function
-
-    Private Shared Function Value(ByVal browser As Site, ByVal id As String) As String
-        Dim form As Dictionary(Of String, String) = Fields(browser)
-        Return If(form.ContainsKey(P & id), form(P & id), Nothing)
-    End Function
-
     ' smtpin.aspx: the delivery target and SMTP AUTH settings, saved and shown again.
     <Fact>
     Public Sub SmtpInShowsAndSavesTarget()
         Dim browser As New Site
         browser.Open("/SMTPIN/smtpin.aspx")
-        Assert.Equal("localhost", Value(browser, "txtSmtp"))
-        Assert.Equal("alice", Value(browser, "txtBenutzer"))
-        Dim form As Dictionary(Of String, String) = Fields(browser)
+        Assert.Equal("localhost", browser.Value("txtSmtp"))
+        Assert.Equal("alice", browser.Value("txtBenutzer"))
+        Dim form As Dictionary(Of String, String) = browser.Form(True)
         form(P & "txtMaster") = "admin@example.org"
         form(P & "CblOptions$0") = "SSL verwenden"
         browser.Post(form, P & "btnSave")
         Try
             browser.Open("/SMTPIN/smtpin.aspx")
-            Assert.Equal("admin@example.org", Value(browser, "txtMaster"))
-            Assert.NotNull(Value(browser, "CblOptions$0"))
+            Assert.Equal("admin@example.org", browser.Value("txtMaster"))
+            Assert.NotNull(browser.Value("CblOptions$0"))
         Finally
             form(P & "txtMaster") = "postmaster@example.org"
             form.Remove(P & "CblOptions$0")
@@ -60,16 +35,16 @@ Public Class InboundTests
     Public Sub ProxySavesGatewayAndMaximum()
         Dim browser As New Site
         browser.Open("/SMTPIN/Proxy.aspx")
-        Assert.Null(Value(browser, "cbInboundGateway"))
-        Assert.Equal("100", Value(browser, "txtAmount"))
-        Dim form As Dictionary(Of String, String) = Fields(browser)
+        Assert.Null(browser.Value("cbInboundGateway"))
+        Assert.Equal("100", browser.Value("txtAmount"))
+        Dim form As Dictionary(Of String, String) = browser.Form(True)
         form(P & "cbInboundGateway") = "on"
         form(P & "txtAmount") = "250"
         browser.Post(form, P & "btnSave")
         Try
             browser.Open("/SMTPIN/Proxy.aspx")
-            Assert.Equal("on", Value(browser, "cbInboundGateway"))
-            Assert.Equal("250", Value(browser, "txtAmount"))
+            Assert.Equal("on", browser.Value("cbInboundGateway"))
+            Assert.Equal("250", browser.Value("txtAmount"))
         Finally
             form.Remove(P & "cbInboundGateway")
             form(P & "txtAmount") = "100"
@@ -83,9 +58,9 @@ Public Class InboundTests
         Dim browser As New Site
         browser.Open("/SMTPIN/Filter.aspx")
         Assert.Contains("Linksfilter 2 Charactersetfilter 3", browser.Text)
-        Assert.Equal("50%", Value(browser, "ddlSchwelle"))
-        Assert.NotNull(Value(browser, "CBLConfig$1"))
-        Assert.Null(Value(browser, "CBLConfig$0"))
+        Assert.Equal("50%", browser.Value("ddlSchwelle"))
+        Assert.NotNull(browser.Value("CBLConfig$1"))
+        Assert.Null(browser.Value("CBLConfig$0"))
     End Sub
 
     ' The list pages: each shows its list from the service folder.

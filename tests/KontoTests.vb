@@ -1,42 +1,9 @@
 Imports System.Text.RegularExpressions
 Imports System.Web
 
-''' <summary>Forms of the running site's pages as a browser posts them, for the Konto and AdminTools tests.</summary>
+''' <summary>Steps shared by the Konto and AdminTools tests.</summary>
 Friend Module PageForm
     Public Const P As String = "ctl00$ContentPlaceHolder1$"
-
-    ' Text boxes, ticked boxes and radio buttons (their value, else "on") and selected options;
-    ' disabled controls only when asked, as a browser does not post them.
-    Public Function Form(ByVal browser As Site, Optional ByVal withDisabled As Boolean = False) As Dictionary(Of String, String)
-        Dim fields As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(browser.Html, "<input[^>]*type=""(text|checkbox|radio)""[^>]*>")
-            If m.Value.Contains("disabled=") AndAlso Not withDisabled Then Continue For
-            Dim name As String = HttpUtility.HtmlDecode(Regex.Match(m.Value, "name=""([^""]*)""").Groups(1).Value)
-            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
-            If m.Groups(1).Value = "text" Then
-                fields(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
-            ElseIf m.Value.Contains("checked=""checked""") Then
-                fields(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
-            End If
-        Next
-        For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
-            If selected.Success Then fields(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
-        Next
-        Return fields
-    End Function
-
-    ' The shown value of the control whose name ends with id (disabled ones too); Nothing when unticked.
-    Public Function Value(ByVal browser As Site, ByVal id As String) As String
-        For Each f As KeyValuePair(Of String, String) In Form(browser, True)
-            If f.Key.EndsWith("$" & id) Then Return f.Value
-        Next
-        Return Nothing
-    End Function
-
-    Public Function Label(ByVal browser As Site, ByVal id As String) As String
-        Return HttpUtility.HtmlDecode(Regex.Match(browser.Html, "id=""ctl00_ContentPlaceHolder1_" & id & """[^>]*>([^<]*)<").Groups(1).Value)
-    End Function
 
     ' accounts.aspx: Edit on a row (0 = first) opens that account's settings.
     Public Sub OpenAccount(ByVal browser As Site, ByVal row As Integer)
@@ -64,10 +31,10 @@ Public Class KontoTests
         Assert.Contains("1 alice Einzelkonto Edit 2 bob Sammelkonto", browser.Text)
         browser.Post(Nothing, , P & "GVKonten", "Edit$1")
         Assert.EndsWith("/Konto/Accountconfig.aspx?name=bob", browser.Address)
-        Assert.Equal("bob@example.org", Value(browser, "txtAddress"))
-        Assert.Equal("143", Value(browser, "ddlServertype"))
-        Assert.Equal("Sammelkonto", Value(browser, "RBLKontenart"))
-        Assert.Equal("on", Value(browser, "CBMailsbehalten"))
+        Assert.Equal("bob@example.org", browser.Value("txtAddress"))
+        Assert.Equal("143", browser.Value("ddlServertype"))
+        Assert.Equal("Sammelkonto", browser.Value("RBLKontenart"))
+        Assert.Equal("on", browser.Value("CBMailsbehalten"))
     End Sub
 
     ' New account: without a licence Getinformation returns Nothing, the client count cannot be
@@ -78,7 +45,7 @@ Public Class KontoTests
         browser.Open("/Konto/accounts.aspx")
         browser.Post(New Dictionary(Of String, String) From {{P & "txtName", "carol"}}, P & "btnNew")
         Assert.EndsWith("/Konto/accounts.aspx", browser.Address)
-        Assert.Equal("Object reference not set to an instance of an object", Label(browser, "lblerror"))
+        Assert.Equal("Object reference not set to an instance of an object", browser.Label("lblerror"))
         Assert.DoesNotContain("<carol>", File.ReadAllText(Site.ServiceFolder & "VisendoMCS.xml"))
     End Sub
 
@@ -87,12 +54,12 @@ Public Class KontoTests
     Public Sub AccountSettingsSaveAndShowAgain()
         Dim browser As New Site
         OpenAccount(browser, 1)
-        Dim fields As Dictionary(Of String, String) = Form(browser)
+        Dim fields As Dictionary(Of String, String) = browser.Form()
         fields(P & "txtAddress") = "postbox@example.org"
         browser.Post(fields, P & "btnSave")
         OpenAccount(browser, 1)
-        Assert.Equal("postbox@example.org", Value(browser, "txtAddress"))
-        fields = Form(browser)
+        Assert.Equal("postbox@example.org", browser.Value("txtAddress"))
+        fields = browser.Form()
         fields(P & "txtAddress") = "bob@example.org"
         browser.Post(fields, P & "btnSave")
         Assert.Contains("<dest>bob@example.org</dest>", File.ReadAllText(Site.ServiceFolder & "VisendoMCS.xml"))
@@ -102,12 +69,12 @@ Public Class KontoTests
     Private Shared Function ConnectionTest(ByVal type As String, ByVal port As Integer, ByVal password As String) As String
         Dim browser As New Site
         OpenAccount(browser, 0)
-        Dim fields As Dictionary(Of String, String) = Form(browser)
+        Dim fields As Dictionary(Of String, String) = browser.Form()
         fields(P & "ddlServertype") = type
         fields(P & "txtPort") = CStr(port)
         fields(P & "txtPassword") = password
         browser.Post(fields, P & "btnConnTest")
-        Return Label(browser, "lblStatus") & Label(browser, "lblError")
+        Return browser.Label("lblStatus") & browser.Label("lblError")
     End Function
 
     <Fact>
@@ -132,17 +99,17 @@ Public Class KontoTests
         Dim browser As New Site
         OpenAccount(browser, 1)
         browser.Open("/Konto/accountzeit.aspx?name=bob")
-        Assert.Equal("Intervall in Minuten", Value(browser, "CBIntervall"))
-        Assert.Equal("15", Value(browser, "txtMins"))
-        Assert.Equal("Wöchentlich", Value(browser, "RBLTime"))
-        Assert.Equal("2048", Value(browser, "txtsize"))
-        Dim fields As Dictionary(Of String, String) = Form(browser)
+        Assert.Equal("Intervall in Minuten", browser.Value("CBIntervall"))
+        Assert.Equal("15", browser.Value("txtMins"))
+        Assert.Equal("Wöchentlich", browser.Value("RBLTime"))
+        Assert.Equal("2048", browser.Value("txtsize"))
+        Dim fields As Dictionary(Of String, String) = browser.Form()
         fields(P & "txtmailnumber") = "60"
         browser.Post(fields, P & "btnSave")
-        Assert.Equal("", Label(browser, "lblError"))
+        Assert.Equal("", browser.Label("lblError"))
         browser.Open("/Konto/accountzeit.aspx?name=bob")
-        Assert.Equal("60", Value(browser, "txtmailnumber"))
-        fields = Form(browser)
+        Assert.Equal("60", browser.Value("txtmailnumber"))
+        fields = browser.Form()
         fields(P & "txtmailnumber") = "50"
         browser.Post(fields, P & "btnSave")
     End Sub
@@ -155,13 +122,13 @@ Public Class KontoTests
         OpenAccount(browser, 1)
         browser.Open("/Konto/accountfilter.aspx?name=bob")
         Assert.Contains("Charactersetfilter 1 dnsblfilter 2 Linksfilter 3", browser.Text)
-        Assert.Equal("75%", Value(browser, "ddlSchwelle"))
-        Assert.NotNull(Value(browser, "CBLConfig$1"))
-        Assert.Null(Value(browser, "CBLConfig$2"))
-        Dim fields As Dictionary(Of String, String) = Form(browser)
+        Assert.Equal("75%", browser.Value("ddlSchwelle"))
+        Assert.NotNull(browser.Value("CBLConfig$1"))
+        Assert.Null(browser.Value("CBLConfig$2"))
+        Dim fields As Dictionary(Of String, String) = browser.Form()
         fields(P & "CBLConfig$2") = "on"
         browser.Post(fields, P & "btnSave")
-        Assert.Equal("", Label(browser, "lblError"))
+        Assert.Equal("", browser.Label("lblError"))
         Assert.Contains("<learnfriends>False</learnfriends>", Regex.Match(File.ReadAllText(Site.ServiceFolder & "VisendoMCS.xml"), "<bob>.*</bob>", RegexOptions.Singleline).Value)
     End Sub
 
@@ -173,7 +140,7 @@ Public Class KontoTests
         Assert.Contains("Support support@example.org Carol carol@example.net", browser.Text)
         browser.Post(New Dictionary(Of String, String) From {{P & "txtName", "X"}, {P & "txtMail", "x@example.org"}}, P & "btnInsert")
         Assert.Contains("Carol carol@example.net", browser.Text)
-        Assert.Equal("", Label(browser, "lblError"))
+        Assert.Equal("", browser.Label("lblError"))
     End Sub
 
     ' accountrss.aspx: an empty feed list; its add and delete handlers are empty.
@@ -184,7 +151,7 @@ Public Class KontoTests
         Assert.Contains("Keine RSS Felder eingetragen", browser.Text)
         browser.Post(New Dictionary(Of String, String) From {{P & "txtDescription", "News"}}, P & "btnAdd")
         Assert.Contains("Keine RSS Felder eingetragen", browser.Text)
-        Assert.Equal("", Label(browser, "lblError"))
+        Assert.Equal("", browser.Label("lblError"))
     End Sub
 
     ' Mailinglists.aspx: the sender and recipients of each mailing list.

@@ -8,31 +8,6 @@ Public Class OutboundTests
 
     Private Const P As String = "ctl00$ContentPlaceHolder1$"
 
-    ' The form as a browser posts it: text boxes, ticked boxes (their value, else "on") and selected
-    ' options.
-    Private Shared Function Fields(ByVal browser As Site) As Dictionary(Of String, String)
-        Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(browser.Html, "<(input|textarea)[^>]*name=""([^""]*)""[^>]*>")
-            Dim name As String = HttpUtility.HtmlDecode(m.Groups(2).Value)
-            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
-            If m.Value.Contains("type=""text""") Then
-                form(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
-            ElseIf m.Value.Contains("type=""checkbox""") AndAlso m.Value.Contains("checked=""checked""") Then
-                form(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
-            End If
-        Next
-        For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
-            If selected.Success Then form(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
-        Next
-        Return form
-    End Function
-
-    Private Shared Function Value(ByVal browser As Site, ByVal id As String) As String
-        Dim form As Dictionary(Of String, String) = Fields(browser)
-        Return If(form.ContainsKey(P & id), form(P & id), Nothing)
-    End Function
-
     Private Shared Function Tester(ByVal user As String, ByVal pass As String) As smtpTest
         Dim port As String = Environment.GetEnvironmentVariable("SMTP_PORT")
         Dim test As New smtpTest
@@ -49,23 +24,23 @@ Public Class OutboundTests
     Public Sub SmtpOutShowsAndSavesSettings()
         Dim browser As New Site
         browser.Open("/SMTPOUT/smtpout.aspx")
-        Assert.Equal("127.0.0.1", Value(browser, "txtIP"))
-        Assert.Equal("alice", Value(browser, "txtUser"))
-        Assert.Equal("CramMD5", Value(browser, "ddlMethode"))
-        Dim form As Dictionary(Of String, String) = Fields(browser)
+        Assert.Equal("127.0.0.1", browser.Value("txtIP"))
+        Assert.Equal("alice", browser.Value("txtUser"))
+        Assert.Equal("CramMD5", browser.Value("ddlMethode"))
+        Dim form As Dictionary(Of String, String) = browser.Form(True)
         form(P & "txtDomain") = "example.net"
         form.Remove(P & "CBPlain")
         browser.Post(form, P & "btnSave")
         Try
             browser.Open("/SMTPOUT/smtpout.aspx")
-            Assert.Equal("example.net", Value(browser, "txtDomain"))
-            Assert.Null(Value(browser, "CBPlain"))
-            Assert.NotNull(Value(browser, "CBLOptions$0"))
+            Assert.Equal("example.net", browser.Value("txtDomain"))
+            Assert.Null(browser.Value("CBPlain"))
+            Assert.NotNull(browser.Value("CBLOptions$0"))
             browser.Open("/SMTPOUT/Relay.aspx")
             Assert.Contains("192.168.1.0/255.255.255.0", browser.Text)
         Finally
             browser.Open("/SMTPOUT/smtpout.aspx")
-            form = Fields(browser)
+            form = browser.Form(True)
             form(P & "txtDomain") = "example.org"
             form(P & "CBPlain") = "on"
             browser.Post(form, P & "btnSave")
@@ -82,10 +57,10 @@ Public Class OutboundTests
     Public Sub SmtpOutTestsLogin(ByVal method As String, ByVal pass As String, ByVal expected As String)
         Dim browser As New Site
         browser.Open("/SMTPOUT/smtpout.aspx")
-        Dim form As Dictionary(Of String, String) = Fields(browser)
+        Dim form As Dictionary(Of String, String) = browser.Form(True)
         form(P & "CBAuth2") = "on"
         browser.Post(form, "", P & "CBAuth2")
-        form = Fields(browser)
+        form = browser.Form(True)
         form(P & "ddlMethode") = method
         form(P & "txtPass") = pass
         browser.Post(form, P & "btnTest")
@@ -118,7 +93,7 @@ Public Class OutboundTests
     Public Sub RelayShowsAllowedComputers()
         Dim browser As New Site
         browser.Open("/SMTPOUT/Relay.aspx")
-        Assert.NotNull(Value(browser, "cblRelay$0"))
+        Assert.NotNull(browser.Value("cblRelay$0"))
         Assert.Contains("127.0.0.1 192.168.1.0/255.255.255.0", browser.Text)
     End Sub
 
@@ -127,14 +102,14 @@ Public Class OutboundTests
     Public Sub UebermittlungSavesRetries()
         Dim browser As New Site
         browser.Open("/SMTPOUT/Uebermittlung.aspx")
-        Assert.Equal("15", Value(browser, "txtMins"))
-        Dim form As Dictionary(Of String, String) = Fields(browser)
+        Assert.Equal("15", browser.Value("txtMins"))
+        Dim form As Dictionary(Of String, String) = browser.Form(True)
         form(P & "txtAttempt") = "7"
         browser.Post(form, P & "btnSave")
         Try
             browser.Open("/SMTPOUT/Uebermittlung.aspx")
-            Assert.Equal("7", Value(browser, "txtAttempt"))
-            Assert.Equal("24", Value(browser, "txtHours"))
+            Assert.Equal("7", browser.Value("txtAttempt"))
+            Assert.Equal("24", browser.Value("txtHours"))
         Finally
             form(P & "txtAttempt") = "4"
             browser.Post(form, P & "btnSave")

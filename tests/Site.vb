@@ -94,4 +94,49 @@ Public Class Site
             Return Regex.Replace(HttpUtility.HtmlDecode(Regex.Replace(s, "<[^>]+>", " ")), "\s+", " ")
         End Get
     End Property
+    ''' <summary>The form as a browser posts it: text boxes and areas, ticked boxes and radio buttons
+    ''' (their value, else "on") and selected options; disabled controls only when asked.</summary>
+    Public Shared Function FormOf(ByVal page As String, Optional ByVal withDisabled As Boolean = False) As Dictionary(Of String, String)
+        Dim fields As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(page, "<input[^>]*type=""(text|checkbox|radio)""[^>]*>")
+            If m.Value.Contains("disabled=") AndAlso Not withDisabled Then Continue For
+            Dim name As String = HttpUtility.HtmlDecode(Regex.Match(m.Value, "name=""([^""]*)""").Groups(1).Value)
+            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
+            If m.Groups(1).Value = "text" Then
+                fields(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
+            ElseIf m.Value.Contains("checked=""checked""") Then
+                fields(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
+            End If
+        Next
+        For Each m As Match In Regex.Matches(page, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
+            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
+            If selected.Success Then fields(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
+        Next
+        For Each m As Match In Regex.Matches(page, "<textarea[^>]*name=""([^""]*)""[^>]*>\r?\n?(.*?)</textarea>", RegexOptions.Singleline)
+            fields(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(m.Groups(2).Value)
+        Next
+        Return fields
+    End Function
+
+    Public Function Form(Optional ByVal withDisabled As Boolean = False) As Dictionary(Of String, String)
+        Return FormOf(Html, withDisabled)
+    End Function
+
+    ''' <summary>The shown value of the control whose name ends with id (disabled ones too); Nothing
+    ''' for a box not ticked.</summary>
+    Public Function Value(ByVal id As String) As String
+        For Each f As KeyValuePair(Of String, String) In Form(True)
+            If f.Key.EndsWith("$" & id) Then Return f.Value
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The text of the label with this ID in the content area.</summary>
+    Public Shared Function LabelOf(ByVal page As String, ByVal id As String) As String
+        Return HttpUtility.HtmlDecode(Regex.Match(page, "id=""ctl00_ContentPlaceHolder1_" & id & """[^>]*>([^<]*)<").Groups(1).Value)
+    End Function
+
+    Public Function Label(ByVal id As String) As String
+        Return LabelOf(Html, id)
+    End Function
 End Class

@@ -7,34 +7,6 @@ Public Class SpamFilterTests
 
     Private Const P As String = "ctl00$ContentPlaceHolder1$"
 
-    ' The form as a browser would post it: text boxes, ticked boxes (their value, else "on") and
-    ' selected options.
-    Private Shared Function Fields(ByVal browser As Site) As Dictionary(Of String, String)
-        Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(browser.Html, "<input[^>]*type=""(text|checkbox)""[^>]*>")
-            Dim name As String = HttpUtility.HtmlDecode(Regex.Match(m.Value, "name=""([^""]*)""").Groups(1).Value)
-            Dim value As Match = Regex.Match(m.Value, "value=""([^""]*)""")
-            If m.Groups(1).Value = "text" Then
-                form(name) = HttpUtility.HtmlDecode(value.Groups(1).Value)
-            ElseIf m.Value.Contains("checked=""checked""") Then
-                form(name) = If(value.Success, HttpUtility.HtmlDecode(value.Groups(1).Value), "on")
-            End If
-        Next
-        For Each m As Match In Regex.Matches(browser.Html, "<select[^>]*name=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim selected As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
-            If selected.Success Then form(HttpUtility.HtmlDecode(m.Groups(1).Value)) = HttpUtility.HtmlDecode(selected.Groups(1).Value)
-        Next
-        Return form
-    End Function
-
-    ' The posted value of the control whose name ends with id; Nothing for a box not ticked.
-    Private Shared Function Value(ByVal browser As Site, ByVal id As String) As String
-        For Each f As KeyValuePair(Of String, String) In Fields(browser)
-            If f.Key.EndsWith("$" & id) Then Return f.Value
-        Next
-        Return Nothing
-    End Function
-
     ' Charakter.aspx: the blocked character sets of the plugin file and its probability.
     <Fact>
     Public Sub CharactersetFilterShowsBlockedSets()
@@ -42,7 +14,7 @@ Public Class SpamFilterTests
         browser.Open("/SpamFilter/Charakter.aspx")
         Assert.Contains("koi8-r Kyrillisch (KOI8-R)", browser.Text)
         Assert.Contains("euc-kr Koreanisch (EUC)", browser.Text)
-        Assert.Equal("80", Value(browser, "txtPropability"))
+        Assert.Equal("80", browser.Value("txtPropability"))
     End Sub
 
     ' DNSMX.aspx: the MX filter settings (element CheckEmailAddress, property CheckEmailAdress).
@@ -50,9 +22,9 @@ Public Class SpamFilterTests
     Public Sub MXFilterShowsSettings()
         Dim browser As New Site
         browser.Open("/SpamFilter/DNSMX.aspx")
-        Assert.Equal("on", Value(browser, "cbMXRequest"))
-        Assert.Equal("15", Value(browser, "txtRequest"))
-        Assert.Equal("60", Value(browser, "txtPropability"))
+        Assert.Equal("on", browser.Value("cbMXRequest"))
+        Assert.Equal("15", browser.Value("txtRequest"))
+        Assert.Equal("60", browser.Value("txtPropability"))
     End Sub
 
     ' Links.aspx: the links filter switches and limits.
@@ -60,11 +32,11 @@ Public Class SpamFilterTests
     Public Sub LinksFilterShowsSettings()
         Dim browser As New Site
         browser.Open("/SpamFilter/Links.aspx")
-        Assert.Equal("on", Value(browser, "cbSearchHTMLWeblinks"))
-        Assert.Null(Value(browser, "cbSearchHTMLEmaillinks"))
-        Assert.Equal("10", Value(browser, "txtLinksAmount"))
-        Assert.Equal("3", Value(browser, "txtMailAmount3"))
-        Assert.Equal("70", Value(browser, "txtProbability"))
+        Assert.Equal("on", browser.Value("cbSearchHTMLWeblinks"))
+        Assert.Null(browser.Value("cbSearchHTMLEmaillinks"))
+        Assert.Equal("10", browser.Value("txtLinksAmount"))
+        Assert.Equal("3", browser.Value("txtMailAmount3"))
+        Assert.Equal("70", browser.Value("txtProbability"))
     End Sub
 
     ' plugins.aspx: the regular-expression rules with their probability and header field.
@@ -98,8 +70,8 @@ Public Class SpamFilterTests
         Assert.InRange(text.IndexOf(".scr Extern"), 0, allowed)
         Assert.True(text.IndexOf(".pdf Global") > allowed)
         Assert.DoesNotContain(".pdf Extern", text)
-        Assert.Null(Value(browser, "cbAtt"))
-        Assert.Equal("90", Value(browser, "txtSpam"))
+        Assert.Null(browser.Value("cbAtt"))
+        Assert.Equal("90", browser.Value("txtSpam"))
     End Sub
 
     ' Pluginlist.aspx: the plugin DLLs of the Plugins folder with their version information.
@@ -131,20 +103,20 @@ Public Class SpamFilterTests
             Dim browser As New Site
             browser.Open("/SpamFilter/globalfilter.aspx")
             ' Code order: CBLFilter = blacklist, whitelist, recheck; CBLLists = plugin, word, HTML.
-            Assert.NotNull(Value(browser, "CBLFilter$0"))
-            Assert.Null(Value(browser, "CBLFilter$2"))
-            Assert.NotNull(Value(browser, "CBLLists$0"))
-            Assert.NotNull(Value(browser, "CBLLists$1"))
-            Assert.Null(Value(browser, "CBLLearning$3"))
+            Assert.NotNull(browser.Value("CBLFilter$0"))
+            Assert.Null(browser.Value("CBLFilter$2"))
+            Assert.NotNull(browser.Value("CBLLists$0"))
+            Assert.NotNull(browser.Value("CBLLists$1"))
+            Assert.Null(browser.Value("CBLLearning$3"))
 
-            browser.Post(Fields(browser), , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
-            Assert.Equal("stop", Value(browser, "ddlWhitelist"))
-            Assert.Equal("50%", Value(browser, "ddlSchwelle"))
-            Assert.Equal("14", Value(browser, "txtTage"))
-            Assert.Equal("10240", Value(browser, "txtSize"))
-            Assert.Equal("300", Value(browser, "txtSpamSize"))
+            browser.Post(browser.Form(True), , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
+            Assert.Equal("stop", browser.Value("ddlWhitelist"))
+            Assert.Equal("50%", browser.Value("ddlSchwelle"))
+            Assert.Equal("14", browser.Value("txtTage"))
+            Assert.Equal("10240", browser.Value("txtSize"))
+            Assert.Equal("300", browser.Value("txtSpamSize"))
 
-            Dim form As Dictionary(Of String, String) = Fields(browser)
+            Dim form As Dictionary(Of String, String) = browser.Form(True)
             form(P & "Wizard1$ddlWhitelist") = "continue"
             form(P & "Wizard1$ddlSchwelle") = "75%"
             form(P & "Wizard1$txtTage") = "7"
@@ -153,13 +125,13 @@ Public Class SpamFilterTests
 
             Dim again As New Site
             again.Open("/SpamFilter/globalfilter.aspx")
-            Assert.NotNull(Value(again, "CBLFilter$0"))
-            Assert.NotNull(Value(again, "CBLLists$0"))
-            again.Post(Fields(again), , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
-            Assert.Equal("continue", Value(again, "ddlWhitelist"))
-            Assert.Equal("75%", Value(again, "ddlSchwelle"))
-            Assert.Equal("7", Value(again, "txtTage"))
-            Assert.Equal("500", Value(again, "txtSpamSize"))
+            Assert.NotNull(again.Value("CBLFilter$0"))
+            Assert.NotNull(again.Value("CBLLists$0"))
+            again.Post(again.Form(True), , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
+            Assert.Equal("continue", again.Value("ddlWhitelist"))
+            Assert.Equal("75%", again.Value("ddlSchwelle"))
+            Assert.Equal("7", again.Value("txtTage"))
+            Assert.Equal("500", again.Value("txtSpamSize"))
         Finally
             IO.File.WriteAllText(file, seed)
         End Try
@@ -174,12 +146,12 @@ Public Class SpamFilterTests
         Try
             Dim browser As New Site
             browser.Open("/SpamFilter/spamnotify.aspx")
-            Assert.Equal("on", Value(browser, "cbActivateSpam"))
-            Assert.Equal("on", Value(browser, "cbBlacklist"))
-            Assert.Null(Value(browser, "cbKeywords"))
-            Assert.Equal("postmaster@example.org", Value(browser, "txtBlack"))
-            Assert.Equal("admin@example.org", Value(browser, "txtPlugin"))
-            Assert.Null(Value(browser, "cbAll"))
+            Assert.Equal("on", browser.Value("cbActivateSpam"))
+            Assert.Equal("on", browser.Value("cbBlacklist"))
+            Assert.Null(browser.Value("cbKeywords"))
+            Assert.Equal("postmaster@example.org", browser.Value("txtBlack"))
+            Assert.Equal("admin@example.org", browser.Value("txtPlugin"))
+            Assert.Null(browser.Value("cbAll"))
 
             Dim form As New Dictionary(Of String, String)
             form(P & "cbActivateSpam") = "on"
@@ -189,10 +161,10 @@ Public Class SpamFilterTests
 
             Dim again As New Site
             again.Open("/SpamFilter/spamnotify.aspx")
-            Assert.Equal("on", Value(again, "cbAll"))
-            Assert.Equal("spam@example.org", Value(again, "txtAll"))
-            Assert.Null(Value(again, "cbBlacklist"))
-            Assert.Null(Value(again, "cbPlugin"))
+            Assert.Equal("on", again.Value("cbAll"))
+            Assert.Equal("spam@example.org", again.Value("txtAll"))
+            Assert.Null(again.Value("cbBlacklist"))
+            Assert.Null(again.Value("cbPlugin"))
         Finally
             IO.File.WriteAllText(file, seed)
         End Try
