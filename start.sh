@@ -22,13 +22,15 @@ SVC=$RUN/service
 if [ ! -d "$SVC" ]; then
   mkdir -p "$SVC"
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
-  sed -i "s#>8587<#>$SMTP_PORT<#" "$SVC/VisendoMCS.xml"
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
-  sed -i "s#<port>8110</port>#<port>$POP3_PORT</port>#; s#<port>8143</port>#<port>$IMAP_PORT</port>#" "$SVC/VisendoMCS.xml"
+  # The seed's mail server ports follow the ports in use; log and mail archives go to the service
+  # folder's Archive.
+  sed -i -e "s#>8587<#>$SMTP_PORT<#" -e "s#<port>8110</port>#<port>$POP3_PORT</port>#" \
+    -e "s#<port>8143</port>#<port>$IMAP_PORT</port>#" -e "s#<ArchiveFolder>Archive<#<ArchiveFolder>$SVC/Archive<#" \
+    "$SVC/VisendoMCS.xml"
   # The statistics' first seed day becomes today, so every interval of the statistics page has data.
   sed -i "s/2025-03-03/$(date +%F)/" "$SVC/Reports/VisendoAntispamStatistic.xml"
-  # Log and mail archives go to the service folder's Archive; the seeded logs and mails are old.
-  sed -i "s#<ArchiveFolder>Archive<#<ArchiveFolder>$SVC/Archive<#" "$SVC/VisendoMCS.xml"
+  # The seeded logs and mails are old.
   # The training list names its mails by full path.
   sed -i "s#filename=\"Training/#filename=\"$SVC/Training/#" "$SVC/Training/VisendoMCSTraining.xml"
   find "$SVC" -name "*.log" -o -name "*.eml" | xargs touch -d 2024-01-10
