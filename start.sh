@@ -62,8 +62,15 @@ for box in stubs/mail/*; do
   [ -d "$RUN/mail/${box##*/}" ] || { mkdir -p "$RUN/mail/${box##*/}"/{cur,new,tmp}; cp -r "$box/." "$RUN/mail/${box##*/}/"; }
 done
 chown -R dovecot:dovecot "$RUN/mail"
-[ -f "$RUN/dovecot/cert.pem" ] || openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost \
-  -keyout "$RUN/dovecot/key.pem" -out "$RUN/dovecot/cert.pem" 2>/dev/null
+# Its certificate for localhost is signed by a local CA, made once, that joins the machine's trust
+# store (ca-certificates-mono passes it on to Mono's), as a real mail server's issuer would be trusted.
+D=$RUN/dovecot
+if [ ! -f "$D/ca.pem" ]; then
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=Local mail test CA" -keyout "$D/ca-key.pem" -out "$D/ca.pem" 2>/dev/null
+  openssl req -newkey rsa:2048 -nodes -subj /CN=localhost -keyout "$D/key.pem" 2>/dev/null | openssl x509 -req -days 3650 \
+    -CA "$D/ca.pem" -CAkey "$D/ca-key.pem" -extfile <(echo subjectAltName=DNS:localhost,IP:127.0.0.1) -out "$D/cert.pem" 2>/dev/null
+  cp "$D/ca.pem" /usr/local/share/ca-certificates/local-mail-test-ca.crt && update-ca-certificates >/dev/null 2>&1
+fi
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e "s#@IMAP_PORT@#$IMAP_PORT#" \
     -e "s#@POP3S_PORT@#$POP3S_PORT#" -e "s#@IMAPS_PORT@#$IMAPS_PORT#" -e "s#@SMTP_PORT@#$SMTP_PORT#" \
     stubs/dovecot.conf > "$RUN/dovecot.conf"

@@ -1,4 +1,3 @@
-Imports System.Security.Authentication
 Imports System.Text.RegularExpressions
 
 ''' <summary>The mailbox, client and server pages (~/AdminTools/, ~/Serverlist.aspx) on the running
@@ -59,6 +58,28 @@ Public Class AdminToolsTests
         Assert.Contains("* 3 EXISTS", browser.Text)
         Assert.Contains("a003 OK Logout completed", browser.Text)
         Assert.Contains("Test beendet", browser.Text)
+    End Sub
+
+    ' With alice on SPOP3 and bob on SIMAP (implicit TLS, the mail server's certificate checked
+    ' strictly): pop3admin lists bob's mails and connection.aspx's test logs alice in.
+    <Fact>
+    Public Sub SecureAccountsAreReadAndTested()
+        Dim settings As String = Site.ServiceFolder & "VisendoMCS.xml"
+        Dim saved As String = File.ReadAllText(settings)
+        Try
+            Dim secure As String = Regex.Replace(saved, "<servertype>POP3</servertype>(\s*)<port>\d+", "<servertype>SPOP3</servertype>$1<port>" & MailPort("pop3s"))
+            File.WriteAllText(settings, Regex.Replace(secure, "<servertype>IMAP</servertype>(\s*)<port>\d+", "<servertype>SIMAP</servertype>$1<port>" & MailPort("imaps")))
+            Dim browser As New Site
+            browser.Open("/AdminTools/pop3admin.aspx")
+            browser.Post(Pick("bob"), , P & "LBAccounts")
+            Assert.Contains(" Cheap pills", browser.Text)
+            Assert.Contains("In Ihrem Postfach befinden sich 3 Mails", browser.Text)
+            browser.Open("/AdminTools/connection.aspx")
+            browser.Post(Nothing, P & "btnPOPTest")
+            Assert.Contains("Verbinde zu localhost,Konto: alice +OK Dovecot (Debian) ready. USER: alice +OK PASS: ******** +OK Logged in. STAT +OK 3 ", browser.Text)
+        Finally
+            File.WriteAllText(settings, saved)
+        End Try
     End Sub
 
     ' Serverlist.aspx pages through the clients (5 a page), adds one and edits it; clients.aspx
@@ -184,8 +205,7 @@ Public Class AdminToolsTests
         Assert.False(wrong.anmelden())
     End Sub
 
-    ' The IMAP client: the mail count from the SELECT reply and the headers of each mail; over TLS
-    ' the mail server's self-signed certificate is refused.
+    ' The IMAP client: the mail count from the SELECT reply and the headers of each mail.
     <Fact>
     Public Sub ImapClientReadsHeaders()
         Dim bob As New imap With {.Server = "localhost", .Port = MailPort("imap"), .User = "bob", .Pass = "bob"}
@@ -200,7 +220,5 @@ Public Class AdminToolsTests
         Assert.Equal(" Cheap pills", mails.Tables(0).Rows(2)("Betreff"))
         Assert.Equal("206Bytes", mails.Tables(0).Rows(2)("Größe"))
         bob.Quit()
-        Dim secure As New imap With {.Server = "localhost", .Port = MailPort("imaps")}
-        Assert.Throws(Of AuthenticationException)(Function() secure.verbindenSSL())
     End Sub
 End Class

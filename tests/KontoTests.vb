@@ -84,14 +84,6 @@ Public Class KontoTests
         Assert.Equal("Fehler beim Anmelden am Server!", ConnectionTest("143", MailPort("imap"), "wrong"))
     End Sub
 
-    ' SPOP3 and SIMAP use implicit TLS and accept only certificates without policy errors, so the
-    ' mail server's self-signed certificate is refused.
-    <Fact>
-    Public Sub ConnectionTestRefusesSelfSignedCertificate()
-        Assert.Equal("Authentication failed, see inner exception.", ConnectionTest("995", MailPort("pop3s"), "alice"))
-        Assert.Equal("Authentication failed, see inner exception.", ConnectionTest("993", MailPort("imaps"), "alice"))
-    End Sub
-
     ' accountzeit.aspx: bob's schedule is shown; a changed number of mails per connection is saved
     ' and shown again.
     <Fact>
