@@ -17,11 +17,17 @@ dotnet build build/Admin.vbproj -nologo -v q
 dotnet build stubs/VisendoMCS/VisendoMCS.csproj -nologo -v q
 dotnet build stubs/Plugin/Plugin.csproj -nologo -v q
 
+# A library that holds only a file version (stubs/UpdateLibrary/Version.cs): lib <file> <version>.
+lib() { sed "s/1\.0\.0\.0/$2/" stubs/UpdateLibrary/Version.cs > "$RUN/Version.cs" && mcs -t:library -out:"$1" "$RUN/Version.cs"; }
+
 # The service folder starts from the seed files; what the pages save stays until run/ is removed.
 SVC=$RUN/service
 if [ ! -d "$SVC" ]; then
-  mkdir -p "$SVC"
+  mkdir -p "$SVC/Clients"
   cp -r stubs/VisendoMCS/seed/. "$SVC/"
+  # The service's other libraries whose versions the Info page shows; the client library is older
+  # than the one the update server offers.
+  lib "$SVC/VisendoAbout.dll" 1.0.0.0 && lib "$SVC/VisendoAntiSpamAdmin.dll" 1.0.0.0 && lib "$SVC/Clients/VisendoASDOX.dll" 0.9.0.0
   sed -i "s/port=\"8482\"/port=\"$SERVICE_PORT\"/" "$SVC/VisendoMCSComputers.XML"
   # The seed's mail server ports follow the ports in use; log and mail archives go to the service
   # folder's Archive.
@@ -64,9 +70,10 @@ done
 chown -R dovecot:dovecot "$RUN/mail"
 # Its certificate for localhost is signed by a local CA, made once, that joins the machine's trust
 # store (ca-certificates-mono passes it on to Mono's), as a real mail server's issuer would be trusted.
+# Its name is new each time, as Mono's store keeps the earlier ones.
 D=$RUN/dovecot
 if [ ! -f "$D/ca.pem" ]; then
-  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=Local mail test CA" -keyout "$D/ca-key.pem" -out "$D/ca.pem" 2>/dev/null
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=Local mail test CA $(date +%s)" -keyout "$D/ca-key.pem" -out "$D/ca.pem" 2>/dev/null
   openssl req -newkey rsa:2048 -nodes -subj /CN=localhost -keyout "$D/key.pem" 2>/dev/null | openssl x509 -req -days 3650 \
     -CA "$D/ca.pem" -CAkey "$D/ca-key.pem" -extfile <(echo subjectAltName=DNS:localhost,IP:127.0.0.1) -out "$D/cert.pem" 2>/dev/null
   cp "$D/ca.pem" /usr/local/share/ca-certificates/local-mail-test-ca.crt && update-ca-certificates >/dev/null 2>&1
@@ -81,9 +88,9 @@ dovecot -c "$RUN/dovecot.conf" < /dev/null > /dev/null 2>&1
 rm -rf "$RUN/updates" "$RUN/updates-build"; cp -r stubs/updates "$RUN/updates"; mkdir -p "$RUN/updates-build"
 sed 's/AssemblyFileVersion("1.0.0.0")/AssemblyFileVersion("1.0.1.0")/' stubs/VisendoMCS/Program.cs > "$RUN/updates-build/Program.cs"
 mcs -out:"$RUN/updates/VisendoMCS.exe" -r:System.Xml.dll "$RUN/updates-build/Program.cs"
-mcs -t:library -out:"$RUN/updates/VisendoASDOX.dll" stubs/UpdateLibrary/Version.cs
-mcs -t:library -out:"$RUN/updates-build/linksfilter.dll" stubs/UpdateLibrary/Version.cs
-python3 -m zipfile -c "$RUN/updates/linksfilter.zip" "$RUN/updates-build/linksfilter.dll"
+lib "$RUN/updates/VisendoASDOX.dll" 1.0.0.0
+lib "$RUN/updates-build/Linksfilter.dll" 1.3.0.0
+python3 -m zipfile -c "$RUN/updates/Linksfilter.zip" "$RUN/updates-build/Linksfilter.dll"
 
 mkdir -p "$RUN/nginx"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \

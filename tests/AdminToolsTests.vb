@@ -26,19 +26,22 @@ Public Class AdminToolsTests
         Assert.Contains("3 Prize Office <win@lottery.example> You have won", browser.Text)
     End Sub
 
-    ' pop3admin.aspx Delete Mail over POP3 (alice) and IMAP (bob): the ticked mail is deleted on the
-    ' mail server. The test delivers that mail itself.
+    ' pop3admin.aspx Delete Mail over POP3 (alice) and IMAP (bob): the two ticked mails, and only
+    ' those, are deleted on the mail server. The test delivers them itself.
     <Theory>
     <InlineData("alice")>
     <InlineData("bob")>
-    Public Sub TickedMailIsDeleted(ByVal account As String)
-        File.WriteAllText(Path.Combine(Site.Root, "run", "mail", account, "new", "1800000000.test.localhost"), "From: t@example.net" & vbLf & "Subject: Delete me" & vbLf & vbLf & "bye" & vbLf)
+    Public Sub TickedMailsAreDeleted(ByVal account As String)
+        For Each n As Integer In {1, 2}
+            File.WriteAllText(Path.Combine(Site.Root, "run", "mail", account, "new", "180000000" & n & ".test.localhost"), "From: t@example.net" & vbLf & "Subject: Delete me " & n & vbLf & vbLf & "bye" & vbLf)
+        Next
         Dim browser As New Site
         browser.Open("/AdminTools/pop3admin.aspx")
         browser.Post(Pick(account), , P & "LBAccounts")
-        Assert.Contains("4 t@example.net Delete me", browser.Text)
+        Assert.Contains("In Ihrem Postfach befinden sich 5 Mails", browser.Text)
         Dim fields As Dictionary(Of String, String) = Pick(account)
-        fields(Check(browser, "Check", "Delete me")) = "on"
+        fields(Check(browser, "Check", "Delete me 1")) = "on"
+        fields(Check(browser, "Check", "Delete me 2")) = "on"
         browser.Post(fields, , P & "btnDelete")
         browser.Post(Pick(account), , P & "LBVor")
         browser.Post(Pick(account), , P & "LBBack")
@@ -176,18 +179,21 @@ Public Class AdminToolsTests
     End Sub
 
     ' cClient: a client is an element of its name under Clients holding its date as yyyy-MM-dd;
-    ' removeClient takes it out again.
+    ' removeClient takes it out again. Two servers are listed first, ahead of Clients.
     <Fact>
     Public Sub ClientAddRemove()
         Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(dir)
         Globals.Serverpath = dir
         Globals.CreateComputersXML()
+        Dim servers As New cServer
+        servers.saveServer("alpha", 1001)
+        servers.saveServer("beta", 1002)
         Dim clients As New cClient
         clients.saveClient("ws1", New Date(2024, 2, 29))
         clients.saveClient("ws2", New Date(2024, 3, 1))
         clients.removeClient("ws1")
-        Assert.Equal("<VMCS><Computers/><Clients><ws2><Request>2024-03-01</Request></ws2></Clients><ActiveServer/></VMCS>", Regex.Replace(File.ReadAllText(dir & "VisendoMCSComputers.XML"), "\s", ""))
+        Assert.EndsWith("<Clients><ws2><Request>2024-03-01</Request></ws2></Clients><ActiveServer/></VMCS>", Regex.Replace(File.ReadAllText(dir & "VisendoMCSComputers.XML"), "\s", ""))
         Directory.Delete(dir, True)
     End Sub
 

@@ -7,10 +7,12 @@ Public Class FrameTests
         ' The tree lists the active server under "Servers" and the configuration node names it.
         Assert.Contains("Servers localhost", browser.Text)
         Assert.Contains("Config - localhost", browser.Text)
-        ' Versions come from the files in the service folder; a missing one is reported.
-        Dim version As String = FileVersionInfo.GetVersionInfo(Site.ServiceFolder & "VisendoMCS.exe").FileVersion
-        Assert.Contains("Server Version: " & version, browser.Text)
-        Assert.Contains("VisendoAbout.dll wurde nicht gefunden", browser.Text)
+        ' Versions come from the files in the service folder.
+        For Each shown As String() In {New String() {"lblServer", "VisendoMCS.exe"}, New String() {"lblAbout", "VisendoAbout.dll"},
+                                       New String() {"lblAdmin", "VisendoAntiSpamAdmin.dll"}, New String() {"lblPlugin", "Clients/VisendoASDOX.dll"}}
+            Assert.Equal(FileVersionInfo.GetVersionInfo(Site.ServiceFolder & shown(1)).FileVersion, browser.Label(shown(0)))
+        Next
+        Assert.Contains("Server Version: 1.0.0.0", browser.Text)
     End Sub
 
     <Fact>

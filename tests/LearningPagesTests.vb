@@ -62,6 +62,7 @@ Public Class LearningPagesTests
         browser.Open("/SpamFilter/badkeylist.aspx")
         Assert.Contains("1 angebot 80 4", browser.Text)
         Assert.Contains("4 viagra 100 5", browser.Text)
+        Assert.Contains("2 gebühr ", browser.Text)
         Assert.Contains(">4</span>", browser.Html)
     End Sub
 

@@ -102,14 +102,21 @@ Public Class SpamFilterTests
         Try
             Dim browser As New Site
             browser.Open("/SpamFilter/globalfilter.aspx")
-            ' Code order: CBLFilter = blacklist, whitelist, recheck; CBLLists = plugin, word, HTML.
             Assert.NotNull(browser.Value("CBLFilter$0"))
             Assert.Null(browser.Value("CBLFilter$2"))
             Assert.NotNull(browser.Value("CBLLists$0"))
             Assert.NotNull(browser.Value("CBLLists$1"))
             Assert.Null(browser.Value("CBLLearning$3"))
 
-            browser.Post(browser.Form(True), , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
+            ' Of the two filter lists only "Blacklist aktivieren" and "Ignoriere HTML-Tags" are ticked.
+            Dim first As Dictionary(Of String, String) = browser.Form(True)
+            For Each box As String In first.Keys.Where(Function(k) k.Contains("$CBLFilter$") OrElse k.Contains("$CBLLists$")).ToList()
+                first.Remove(box)
+            Next
+            For Each caption As String In {"Blacklist aktivieren", "Ignoriere HTML-Tags"}
+                first(Regex.Match(browser.Html, "name=""([^""]*)""[^>]*value=""" & caption & """").Groups(1).Value) = caption
+            Next
+            browser.Post(first, , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
             Assert.Equal("stop", browser.Value("ddlWhitelist"))
             Assert.Equal("50%", browser.Value("ddlSchwelle"))
             Assert.Equal("14", browser.Value("txtTage"))
@@ -122,11 +129,15 @@ Public Class SpamFilterTests
             form(P & "Wizard1$txtTage") = "7"
             form(P & "Wizard1$txtSpamSize") = "500"
             browser.Post(form, , P & "Wizard1$FinishNavigationTemplateContainerID$FinishLink")
+            Dim options As String = Regex.Match(IO.File.ReadAllText(file), "<Options [^>]*>").Value
+            For Each setting As String In {"Blacklist=""True""", "Whitelist=""False""", "ReCheckFriends=""False""", "Plugin_Filter=""False""", "Word_Filter=""False""", "Ignore_HTMLtags=""True"""}
+                Assert.Contains(setting, options)
+            Next
 
             Dim again As New Site
             again.Open("/SpamFilter/globalfilter.aspx")
             Assert.NotNull(again.Value("CBLFilter$0"))
-            Assert.NotNull(again.Value("CBLLists$0"))
+            Assert.NotNull(again.Value("CBLLists$2"))
             again.Post(again.Form(True), , P & "Wizard1$StartNavigationTemplateContainerID$StartNextLink")
             Assert.Equal("continue", again.Value("ddlWhitelist"))
             Assert.Equal("75%", again.Value("ddlSchwelle"))

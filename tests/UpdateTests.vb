@@ -26,18 +26,20 @@ Public Class UpdateTests
         Directory.Delete(dir, True)
     End Sub
 
-    ' Info.aspx offers the files that are missing or older than the offered version (the service
-    ' stand-in 1.0.0.0 < 1.0.1.0); the ticked client library is downloaded into Clients and, at the
-    ' same version now, no longer offered.
+    ' Info.aspx offers the files that are older than the offered version (the service stand-in
+    ' 1.0.0.0 < 1.0.1.0, the client library 0.9.0.0 < 1.0.0.0, the plugin in Plugins 1.2.0.0 <
+    ' 1.3.0.0); the ticked client library is downloaded into Clients and, at the same version now,
+    ' no longer offered.
     <Fact>
     Public Sub TickedUpdateIsInstalledAndNoLongerOffered()
         Dim installed As String = Site.ServiceFolder & "Clients/VisendoASDOX.dll"
-        If File.Exists(installed) Then File.Delete(installed)
+        Dim before As Byte() = File.ReadAllBytes(installed)
         Try
             Dim browser As New Site
             browser.Open("/Info/Info.aspx")
             Assert.Contains("VisendoMCS.exe Dienst (Server) 1.0.1.0", browser.Text)
             Assert.Contains("VisendoASDOX.dll Client-Erweiterung 1.0.0.0", browser.Text)
+            Assert.Contains("Linksfilter.dll Link-Filter (Plugin) 1.3.0.0", browser.Text)
 
             Dim row As Match = Regex.Match(browser.Html, "name=""([^""]*Check)"" />\s*</td><td>VisendoASDOX.dll<")
             browser.Post(New Dictionary(Of String, String) From {{row.Groups(1).Value, "on"}}, "ctl00$ContentPlaceHolder1$btnInstall")
@@ -46,7 +48,7 @@ Public Class UpdateTests
             Assert.DoesNotContain("VisendoASDOX.dll", browser.Text)
             Assert.Contains("VisendoMCS.exe Dienst (Server) 1.0.1.0", browser.Text)
         Finally
-            If File.Exists(installed) Then File.Delete(installed)
+            File.WriteAllBytes(installed, before)
         End Try
     End Sub
 

@@ -37,9 +37,7 @@ Public Class cClient
         Dim xDoc As New XmlDocument()
         xDoc.XmlResolver = Nothing
         xDoc.Load(Globals.getServerpath() & "VisendoMCSComputers.XML")
-        ' Relies on Clients being the second child of the root, with no XML declaration before the
-        ' root, as CreateComputersXML lays the file out.
-        Dim xRoot As XmlNode = xDoc.ChildNodes(0).ChildNodes(1)
+        Dim xRoot As XmlNode = xDoc.GetElementsByTagName("Clients")(0)
         ' The client name becomes the element name, so it must be a valid XML name or
         ' CreateElement throws.
         Dim xNodeSw As XmlNode = xDoc.CreateElement(name)
@@ -80,7 +78,7 @@ Public Class cClient
 
         ' Throws unless the first element with this name anywhere in the file is a direct child of
         ' Clients.
-        xDoc.ChildNodes(0).ChildNodes(1).RemoveChild(xNode)
+        xDoc.GetElementsByTagName("Clients")(0).RemoveChild(xNode)
         xDoc.Save(Globals.getServerpath & "VisendoMCSComputers.XML")
     End Sub
 End Class

@@ -224,7 +224,9 @@ Partial Public Class pop3admin
                     .anmelden()
 
                     Dim I As Integer
-                    For I = 0 To GVAdmin.Rows.Count - 1
+                    ' From the last row to the first: each delete expunges, which moves the later
+                    ' mails' numbers down by one.
+                    For I = GVAdmin.Rows.Count - 1 To 0 Step -1
                         If CType(GVAdmin.Rows(I).Cells(0).FindControl("Check"), CheckBox).Checked = True Then
                             ' For IMAP that cell's text must parse as an integer. If it does not,
                             ' CInt throws, the remaining rows are skipped, and Finally still calls

@@ -10,12 +10,12 @@
                 <asp:Label ID="Label1" runat="server" Text="Setzen Sie hier bitte Ihre Filtereinstellungen die für alle Konten gelten" /><br />
                 <asp:CheckBox ID="cbExpert" runat="server" AutoPostBack="True" Text="Aktiviere Experteneinstellungen (Globaler Filter wird deaktiviert und Einstellungen müssen pro Konto gesetzt werden)" /><br />
                 <asp:Label ID="Label2" runat="server" Text="Filter:" />
-                <asp:CheckBoxList ID="CBLLists" runat="server">
+                <asp:CheckBoxList ID="CBLFilter" runat="server">
                     <asp:ListItem>Blacklist aktivieren</asp:ListItem>
                     <asp:ListItem>Whitelist aktivieren</asp:ListItem>
                     <asp:ListItem>Unbekannte überprüfen</asp:ListItem>
                 </asp:CheckBoxList>
-                <asp:CheckBoxList ID="CBLFilter" runat="server">
+                <asp:CheckBoxList ID="CBLLists" runat="server">
                     <asp:ListItem>Plugin-Filter aktivieren</asp:ListItem>
                     <asp:ListItem>Sperrwort-Filer aktivieren</asp:ListItem>
                     <asp:ListItem>Ignoriere HTML-Tags</asp:ListItem>
