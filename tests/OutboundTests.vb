@@ -18,6 +18,15 @@ Public Class OutboundTests
         Return test
     End Function
 
+    ' Filter.aspx: the outbound plugin filters from Outbound\Filterconfig.xml, the active ones ticked.
+    <Fact>
+    Public Sub FilterListsOutboundPluginsWithActiveTicked()
+        Dim browser As New Site
+        browser.Open("/SMTPOUT/Filter.aspx")
+        Assert.Contains("Filtername Beschreibung dnsblfilter 1 Linksfilter 2 Charactersetfilter 3", browser.Text)
+        Assert.Equal({"ctl02", "ctl04"}, Regex.Matches(browser.Html, "GVPlugin\$(ctl\d+)\$Check"" checked").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
+    End Sub
+
     ' smtpout.aspx: the outbound settings; a save rebuilds the Outbound element and keeps what the
     ' page does not show (the relay list, the retries).
     <Fact>

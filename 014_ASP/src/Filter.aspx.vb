@@ -8,7 +8,7 @@ Namespace ASP
     ''' </summary>
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class smtpout_filter_aspx
-        Inherits Global.newaccountfilter
+        Inherits Global.SMTPOUT_Filter
         Implements System.Web.IHttpHandler
 
         ''' <summary>

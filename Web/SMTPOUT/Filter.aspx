@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="false" MasterPageFile="~/MasterPage.master" Title="Filtereinstellung" %>
+<%@ Page Language="VB" AutoEventWireup="false" MasterPageFile="~/MasterPage.master" Inherits="SMTPOUT_Filter" Title="Filtereinstellung" %>
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" runat="Server">
     <asp:GridView ID="GVPlugin" runat="server" AllowSorting="True" BorderColor="White" BorderStyle="None"
         BorderWidth="0px" CellPadding="2" PageSize="5" Width="100%" AllowPaging="True">
