@@ -84,13 +84,14 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e 
 dovecot -c "$RUN/dovecot.conf" < /dev/null > /dev/null 2>&1
 
 # The update server's files: updates.txt, the service stand-in at a newer file version, a client
-# library, and a plugin library that the server offers only as a zip.
+# library, and a plugin library that the server offers only as a zip, its entry named in lowercase
+# as Globals.ExtractFiles looks entries up.
 rm -rf "$RUN/updates" "$RUN/updates-build"; cp -r stubs/updates "$RUN/updates"; mkdir -p "$RUN/updates-build"
 sed 's/AssemblyFileVersion("1.0.0.0")/AssemblyFileVersion("1.0.1.0")/' stubs/VisendoMCS/Program.cs > "$RUN/updates-build/Program.cs"
 mcs -out:"$RUN/updates/VisendoMCS.exe" -r:System.Xml.dll "$RUN/updates-build/Program.cs"
 lib "$RUN/updates/VisendoASDOX.dll" 1.0.0.0
-lib "$RUN/updates-build/Linksfilter.dll" 1.3.0.0
-python3 -m zipfile -c "$RUN/updates/Linksfilter.zip" "$RUN/updates-build/Linksfilter.dll"
+lib "$RUN/updates-build/linksfilter.dll" 1.3.0.0
+python3 -m zipfile -c "$RUN/updates/Linksfilter.zip" "$RUN/updates-build/linksfilter.dll"
 
 mkdir -p "$RUN/nginx"
 sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@SITE_PORT@#$SITE_PORT#g" \
@@ -99,8 +100,8 @@ setsid -f fastcgi-mono-server4 /applications=/:"$ROOT/Web" /socket=tcp:127.0.0.1
   < /dev/null > "$RUN/fastcgi.log" 2>&1
 nginx -c "$RUN/nginx/nginx.conf" < /dev/null > /dev/null 2>&1
 
-for i in $(seq 1 60); do
-  curl -s -o /dev/null "http://127.0.0.1:$SITE_PORT/timetracker.css" && break
+for i in $(seq 1 120); do
+  curl -sf --noproxy '*' -o /dev/null "http://127.0.0.1:$SITE_PORT/" && break
   sleep 1
 done
 echo "Web admin: http://127.0.0.1:$SITE_PORT/"

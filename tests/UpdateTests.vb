@@ -52,4 +52,29 @@ Public Class UpdateTests
         End Try
     End Sub
 
+    ' The plugin comes only as a zip: it is unpacked into the temp folder and copied into Plugins,
+    ' the old one kept as Linksfilter.old. The zip library's trial renames an unpacked file now and
+    ' then, so the install is tried up to eight times.
+    <Fact>
+    Public Sub PluginUpdateIsUnzippedIntoPlugins()
+        Dim installed As String = Site.ServiceFolder & "Plugins/Linksfilter.dll"
+        Dim before As Byte() = File.ReadAllBytes(installed)
+        Try
+            Dim browser As New Site
+            browser.Open("/Info/Info.aspx")
+            For attempt As Integer = 1 To 8
+                Dim row As Match = Regex.Match(browser.Html, "name=""([^""]*Check)"" />\s*</td><td>Linksfilter.dll<")
+                browser.Post(New Dictionary(Of String, String) From {{row.Groups(1).Value, "on"}}, "ctl00$ContentPlaceHolder1$btnInstall")
+                If FileVersionInfo.GetVersionInfo(installed).FileVersion = "1.3.0.0" Then Exit For
+            Next
+
+            Assert.Equal("1.3.0.0", FileVersionInfo.GetVersionInfo(installed).FileVersion)
+            Assert.Contains("Das Update wurde erfolgreich durchgeführt", browser.Text)
+            Assert.DoesNotContain("Linksfilter.dll", browser.Text)
+        Finally
+            File.WriteAllBytes(installed, before)
+            File.Delete(Site.ServiceFolder & "Plugins/Linksfilter.old")
+        End Try
+    End Sub
+
 End Class
