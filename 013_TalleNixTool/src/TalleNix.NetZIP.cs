@@ -614,7 +614,10 @@ namespace TalleNix.Tool
 					if (!IsStringInStrings(ze.getName(),FileNames))
 					{
 						java.io.InputStream IS=Zip_File.getInputStream(ze);
-						ZipTemp.putNextEntry(ze);
+						java.util.zip.ZipEntry zeNew=new java.util.zip.ZipEntry(ze.getName());
+						zeNew.setTime(ze.getTime());
+						zeNew.setComment(ze.getComment());
+						ZipTemp.putNextEntry(zeNew);
 						CopyStream(IS, ZipTemp);
 						IS.close();
                     
@@ -665,7 +668,7 @@ namespace TalleNix.Tool
 
 				string[] FileNamesNew=new string[FileNames.Length];
 				for(int i=0;i<FileNames.Length;i++)
-					FileNamesNew[i]=FileNames[i];
+					FileNamesNew[i]=CreateOriginalPath ? FileNames[i].Remove(0,System.IO.Path.GetPathRoot(FileNames[i]).Length) : FileNames[i];
 				if(!CreateOriginalPath)
 					FileNamesNew=FullFilesToNames(FileNamesNew);
 
@@ -674,7 +677,10 @@ namespace TalleNix.Tool
 					if(OverWrite && IsStringInStrings(ze.getName(),FileNamesNew))
 						continue;
 					java.io.InputStream IS=Zip_File.getInputStream(ze);
-					ZipTemp.putNextEntry(ze);
+					java.util.zip.ZipEntry zeNew=new java.util.zip.ZipEntry(ze.getName());
+					zeNew.setTime(ze.getTime());
+					zeNew.setComment(ze.getComment());
+					ZipTemp.putNextEntry(zeNew);
 					CopyStream(IS, ZipTemp);
 					IS.close();
 

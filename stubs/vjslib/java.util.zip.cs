@@ -10,6 +10,8 @@ namespace java.util.zip
 	{
 		private string name;
 		private int method = -1;
+		private long time = -1;
+		private string comment;
 		internal ZipArchiveEntry entry;
 
 		public ZipEntry(string name)
@@ -36,6 +38,28 @@ namespace java.util.zip
 		internal int getMethod()
 		{
 			return method;
+		}
+
+		// milliseconds since 1970, -1 when not known
+		public long getTime()
+		{
+			return entry != null ? entry.LastWriteTime.ToUnixTimeMilliseconds() : time;
+		}
+
+		public void setTime(long time)
+		{
+			this.time = time;
+		}
+
+		// System.IO.Compression does not read entry comments, so a read entry has none
+		public string getComment()
+		{
+			return comment;
+		}
+
+		public void setComment(string comment)
+		{
+			this.comment = comment;
 		}
 	}
 
@@ -113,8 +137,8 @@ namespace java.util.zip
 		{
 			closeEntry();
 			ZipArchiveEntry a = archive.CreateEntry(ze.getName(), ze.getMethod() == 0 ? CompressionLevel.NoCompression : CompressionLevel.Optimal);
-			if (ze.entry != null)
-				a.LastWriteTime = ze.entry.LastWriteTime;
+			if (ze.getTime() != -1)
+				a.LastWriteTime = DateTimeOffset.FromUnixTimeMilliseconds(ze.getTime()).ToLocalTime();
 			s = a.Open();
 		}
 
