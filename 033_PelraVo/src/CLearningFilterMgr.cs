@@ -198,6 +198,7 @@ namespace PelraVo
 					}
 					finally
 					{
+						m_bLocked = false;
 						str.Dispose();
 					}
 				}
