@@ -60,7 +60,7 @@ namespace ValdeFen
         /// Always returns false and never sets m_bConnected, so IsConnected stays false after
         /// calling it.
         /// </summary>
-        public bool Connect(String m_strServername, Int32 m_nServerPort)
+        public bool Connect(String serverName, Int32 serverPort)
         {
             return false;
         }

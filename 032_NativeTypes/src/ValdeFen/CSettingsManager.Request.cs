@@ -25,7 +25,7 @@ namespace ValdeFen
             }
             finally
             {
-                ((System.IDisposable)host).Dispose();
+                host.Dispose();
             }
         }
 

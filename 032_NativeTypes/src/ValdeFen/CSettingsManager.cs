@@ -32,23 +32,22 @@ namespace ValdeFen
         {
             // this() has already run, so pXMLSettingsClient exists before the connect call uses
             // it. It is null if the allocation returned null.
-            StringUtilities.StringConvertor soap_tagname = null;
+            StringUtilities.StringConvertor host = null;
             try
             {
                 // The convertor is disposed on both the success and the failure path, so it is
                 // released even when the connect throws.
-                StringUtilities.StringConvertor tmpStringConVar07 = new StringUtilities.StringConvertor(serverName);
+                host = new StringUtilities.StringConvertor(serverName);
                 try
                 {
-                    soap_tagname = (StringUtilities.StringConvertor)tmpStringConVar07;
-                    NativeModule.ConnectXmlRpcClient(pXMLSettingsClient, soap_tagname.NativeCharPtr, serverPort);
+                    NativeModule.ConnectXmlRpcClient(pXMLSettingsClient, host.NativeCharPtr, serverPort);
                 }
                 catch
                 {
-                    ((System.IDisposable)soap_tagname).Dispose();
+                    host.Dispose();
                     throw;
                 }
-                ((System.IDisposable)soap_tagname).Dispose();
+                host.Dispose();
             }
             catch (Exception Ex)
             {
