@@ -22,7 +22,7 @@ namespace StringUtilities
 			NativeTypes.NativeBuffer2* tmp_vec_bstr = default(NativeTypes.NativeBuffer2*);
 			NativeTypes.NativeBuffer2* tmp_vec_hglobal = default(NativeTypes.NativeBuffer2*);
 
-			NativeTypes.NativeBuffer2* engine_selector;
+			NativeTypes.NativeBuffer2* allocated;
 
 			try
 			{
@@ -34,10 +34,10 @@ namespace StringUtilities
 					*(int*)((byte*)tmp_vec_hglobal + 4) = 0;
 					*(int*)((byte*)tmp_vec_hglobal + 8) = 0;
 					*(int*)((byte*)tmp_vec_hglobal + 12) = 0;
-					engine_selector = tmp_vec_hglobal;
+					allocated = tmp_vec_hglobal;
 				}
 				else
-					engine_selector = null;
+					allocated = null;
 			}
 			catch
 			{
@@ -46,7 +46,7 @@ namespace StringUtilities
 			}
 			// A null allocation is stored as null without throwing, so either field may be null
 			// after InternalInit.
-			m_vec_hglobal = engine_selector;
+			m_vec_hglobal = allocated;
 
 			try
 			{
@@ -56,17 +56,17 @@ namespace StringUtilities
 					*(int*)((byte*)tmp_vec_bstr + 4) = 0;
 					*(int*)((byte*)tmp_vec_bstr + 8) = 0;
 					*(int*)((byte*)tmp_vec_bstr + 12) = 0;
-					engine_selector = tmp_vec_bstr;
+					allocated = tmp_vec_bstr;
 				}
 				else
-					engine_selector = null;
+					allocated = null;
 			}
 			catch
 			{
 				NativeModule.delete(tmp_vec_bstr);
 				throw;
 			}
-			m_vec_bstr = engine_selector;
+			m_vec_bstr = allocated;
 
 
 		}
