@@ -15,7 +15,7 @@ namespace StringUtilities
 		{
 			get
 			{
-				char* p = (char*)NativeTypes.NativeBuffer2.Alloc(m_vec_hglobal, (m_String.Length + 1) * sizeof(char));
+				char* p = (char*)NativeTypes.NativeBlockList.Alloc(m_vec_hglobal, (m_String.Length + 1) * sizeof(char));
 				for (int i = 0; i < m_String.Length; i++)
 					p[i] = m_String[i];
 				p[m_String.Length] = '\0';

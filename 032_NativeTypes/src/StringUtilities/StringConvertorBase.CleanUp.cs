@@ -10,13 +10,13 @@ namespace StringUtilities
 		{
 			if (m_vec_hglobal != null)
 			{
-				NativeTypes.NativeBuffer2.Clear(m_vec_hglobal);
+				NativeTypes.NativeBlockList.Clear(m_vec_hglobal);
 				NativeModule.delete(m_vec_hglobal);
 				m_vec_hglobal = null;
 			}
 			if (m_vec_bstr != null)
 			{
-				NativeTypes.NativeBuffer2.Clear(m_vec_bstr);
+				NativeTypes.NativeBlockList.Clear(m_vec_bstr);
 				NativeModule.delete(m_vec_bstr);
 				m_vec_bstr = null;
 			}

@@ -9,8 +9,8 @@ namespace StringUtilities
 {
 	internal abstract partial class StringConvertorBase: System.IDisposable
 	{
-		protected unsafe NativeTypes.NativeBuffer2* m_vec_hglobal = default(NativeTypes.NativeBuffer2*);
-		protected unsafe NativeTypes.NativeBuffer2* m_vec_bstr = default(NativeTypes.NativeBuffer2*);
+		protected unsafe NativeTypes.NativeBlockList* m_vec_hglobal = default(NativeTypes.NativeBlockList*);
+		protected unsafe NativeTypes.NativeBlockList* m_vec_bstr = default(NativeTypes.NativeBlockList*);
 
 		protected StringConvertorBase()
 		{
@@ -19,16 +19,16 @@ namespace StringUtilities
 
 		protected unsafe void InternalInit()
 		{
-			NativeTypes.NativeBuffer2* tmp_vec_bstr = default(NativeTypes.NativeBuffer2*);
-			NativeTypes.NativeBuffer2* tmp_vec_hglobal = default(NativeTypes.NativeBuffer2*);
+			NativeTypes.NativeBlockList* tmp_vec_bstr = default(NativeTypes.NativeBlockList*);
+			NativeTypes.NativeBlockList* tmp_vec_hglobal = default(NativeTypes.NativeBlockList*);
 
-			NativeTypes.NativeBuffer2* allocated;
+			NativeTypes.NativeBlockList* allocated;
 
 			try
 			{
-				// Allocates raw memory sized for NativeBuffer2 and zeroes the int fields at
+				// Allocates raw memory sized for NativeBlockList and zeroes the int fields at
 				// offsets 4, 8 and 12. The first four bytes keep whatever @new returned.
-				tmp_vec_hglobal = (NativeTypes.NativeBuffer2*) NativeModule.@new((uint)sizeof(NativeTypes.NativeBuffer2));
+				tmp_vec_hglobal = (NativeTypes.NativeBlockList*) NativeModule.@new((uint)sizeof(NativeTypes.NativeBlockList));
 				if (tmp_vec_hglobal != null)
 				{
 					*(int*)((byte*)tmp_vec_hglobal + 4) = 0;
@@ -50,7 +50,7 @@ namespace StringUtilities
 
 			try
 			{
-				tmp_vec_bstr = (NativeTypes.NativeBuffer2*) NativeModule.@new((uint)sizeof(NativeTypes.NativeBuffer2));
+				tmp_vec_bstr = (NativeTypes.NativeBlockList*) NativeModule.@new((uint)sizeof(NativeTypes.NativeBlockList));
 				if (tmp_vec_bstr != null)
 				{
 					*(int*)((byte*)tmp_vec_bstr + 4) = 0;

@@ -9,7 +9,7 @@ namespace NativeTypes
 	/// offsets 4 to 15 start as zero (StringConvertorBase.InternalInit).
 	/// </summary>
 	[StructLayout(LayoutKind.Sequential, Size = 16)]
-	internal unsafe struct NativeBuffer2
+	internal unsafe struct NativeBlockList
 	{
 		public int m_nReserved;
 		public int m_nCount;
@@ -18,7 +18,7 @@ namespace NativeTypes
 		/// <summary>
 		/// Returns a new block of size bytes, freed by Clear.
 		/// </summary>
-		public static void* Alloc(NativeBuffer2* b, int size)
+		public static void* Alloc(NativeBlockList* b, int size)
 		{
 			IntPtr block = Marshal.AllocHGlobal(IntPtr.Size + size);
 			*(IntPtr*)block = b->m_pFirst;
@@ -27,7 +27,7 @@ namespace NativeTypes
 			return (byte*)block + IntPtr.Size;
 		}
 
-		public static void Clear(NativeBuffer2* b)
+		public static void Clear(NativeBlockList* b)
 		{
 			while (b->m_pFirst != IntPtr.Zero)
 			{
