@@ -9,8 +9,8 @@ namespace PelraVo
 		public unsafe void LoadLearningLists(string serverpath)
 		{
 			m_sServerpath = serverpath;
-			Module1.LoadKeyWords(_words->m_pSearchForList, serverpath + "Training\\good.keywordlist");
-			Module1.LoadKeyWords(_words->m_pReplaceWithList, serverpath + "Training\\bad.keywordlist");
+			KeyWordEngine.LoadKeyWords(_words->m_pSearchForList, serverpath + "Training\\good.keywordlist");
+			KeyWordEngine.LoadKeyWords(_words->m_pReplaceWithList, serverpath + "Training\\bad.keywordlist");
 			m_bLearningLoaded = true;
 			m_bLearningListsChanged = false;
 		}
@@ -21,15 +21,15 @@ namespace PelraVo
 		public unsafe object[] GetLearningList(string flag)
 		{
 			if (flag == "BAD")
-				return Module1.GetKeyWords(_words->m_pReplaceWithList, _words->m_pSearchForList);
-			return Module1.GetKeyWords(_words->m_pSearchForList, _words->m_pReplaceWithList);
+				return KeyWordEngine.GetKeyWords(_words->m_pReplaceWithList, _words->m_pSearchForList);
+			return KeyWordEngine.GetKeyWords(_words->m_pSearchForList, _words->m_pReplaceWithList);
 		}
 
 		protected virtual unsafe void Dispose(bool disposing)
 		{
 			if (_words != null)
 			{
-				Module1.delete(_words);
+				KeyWordEngine.delete(_words);
 				_words = null;
 			}
 		}

@@ -16,20 +16,20 @@ namespace PelraVo
 			{
 				// If the allocation returns null, _words is left null; if construction throws, the
 				// finally block frees the raw block.
-				CSpamKeyWords* p1 = (CSpamKeyWords*)Module1.@new(12u);
+				CSpamKeyWords* p1 = (CSpamKeyWords*)KeyWordEngine.@new(12u);
 				bool constructed = false;
 				try
 				{
 					if (p1 == null)
 						this._words = (CSpamKeyWords*) 0;
 					else
-						this._words = Module1.ConstructSpamKeyWords(p1);
+						this._words = KeyWordEngine.ConstructSpamKeyWords(p1);
 					constructed = true;
 				}
 				finally
 				{
 					if (!constructed)
-						Module1.delete((void*)p1);
+						KeyWordEngine.delete((void*)p1);
 				}
 			}
 
@@ -43,20 +43,20 @@ namespace PelraVo
 
 			unsafe
 			{
-				CSpamKeyWords* p1 = (CSpamKeyWords*)Module1.@new(12u);
+				CSpamKeyWords* p1 = (CSpamKeyWords*)KeyWordEngine.@new(12u);
 				bool constructed = false;
 				try
 				{
 					if (p1 == null)
 						this._words = (CSpamKeyWords*) 0;
 					else
-						this._words = Module1.ConstructSpamKeyWords(p1);
+						this._words = KeyWordEngine.ConstructSpamKeyWords(p1);
 					constructed = true;
 				}
 				finally
 				{
 					if (!constructed)
-						Module1.delete((void*)p1);
+						KeyWordEngine.delete((void*)p1);
 				}
 			}
 			m_bGoodLoaded = true;
@@ -75,8 +75,8 @@ namespace PelraVo
 
 				// Frees the native memory of both lists; clearing the flag below makes a repeat
 				// call do nothing until more learning happens.
-				Module1.FreeCStringMemory(_words->m_pSearchForList);
-				Module1.FreeCStringMemory(_words->m_pReplaceWithList);
+				KeyWordEngine.FreeCStringMemory(_words->m_pSearchForList);
+				KeyWordEngine.FreeCStringMemory(_words->m_pReplaceWithList);
 
 				m_bLearningListsChanged = false;
 			}
@@ -114,7 +114,7 @@ namespace PelraVo
 			
 					try
 					{
-						Module1.Learn(_words, str.NativeCharPtr, (SPAMWORDFLAG) flag_type);
+						KeyWordEngine.Learn(_words, str.NativeCharPtr, (SPAMWORDFLAG) flag_type);
 						// Set only after Learn returns, so a throwing Learn leaves the changed
 						// flag as it was.
 						m_bLearningListsChanged = true;
@@ -158,7 +158,7 @@ namespace PelraVo
 				try
 				{
 					m_bLocked = true;
-					Module1.RemoveKeyWord(_words, str.NativeCharPtr, (SPAMWORDFLAG) flag_type);
+					KeyWordEngine.RemoveKeyWord(_words, str.NativeCharPtr, (SPAMWORDFLAG) flag_type);
 					m_bLocked = false;
 				}
 				finally
@@ -194,7 +194,7 @@ namespace PelraVo
 					try
 					{
 						m_bLocked = true;
-						Module1.RemoveKeyWord(_words,str.NativeCharPtr,(SPAMWORDFLAG)flag_type);
+						KeyWordEngine.RemoveKeyWord(_words,str.NativeCharPtr,(SPAMWORDFLAG)flag_type);
 					}
 					finally
 					{

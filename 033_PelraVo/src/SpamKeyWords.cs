@@ -17,7 +17,7 @@ namespace PelraVo
 
 	/// <summary>
 	/// One keyword of a learning list: the word, how often it was learned in that list, and its
-	/// probability in percent (see Module1.GetKeyWords).
+	/// probability in percent (see KeyWordEngine.GetKeyWords).
 	/// </summary>
 	public struct MSPAMKEYWORD
 	{
@@ -45,7 +45,7 @@ namespace PelraVo
 	/// A word is a run of letters or digits, lower-cased; runs shorter than 3 or longer than 30
 	/// characters are not learned.
 	/// </summary>
-	internal static unsafe class Module1
+	internal static unsafe class KeyWordEngine
 	{
 		private class KeyWordList
 		{

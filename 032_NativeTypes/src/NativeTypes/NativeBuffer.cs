@@ -16,13 +16,13 @@ namespace NativeTypes
 		[System.Runtime.CompilerServices.SpecialName]
 		public static unsafe void Copy(NativeBuffer* b, NativeBuffer* c)
 		{
-			Module1.CopyNativeBuffer(b, c);
+			NativeStructs.CopyNativeBuffer(b, c);
 		}
 
 		[System.Runtime.CompilerServices.SpecialName]
 		public static unsafe void Destroy(NativeBuffer* b)
 		{
-			Module1.DestroyNativeBuffer(b);
+			NativeStructs.DestroyNativeBuffer(b);
 		}
 	}
 }

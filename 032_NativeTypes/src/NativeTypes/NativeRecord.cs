@@ -9,7 +9,7 @@ namespace NativeTypes
 		[System.Runtime.CompilerServices.SpecialName]
 		public static unsafe void Duplicate(NativeRecord* b, NativeRecord* c)
 		{
-			Module1.DuplicateNativeRecord(b, c);
+			NativeStructs.DuplicateNativeRecord(b, c);
 		}
 	}
 }

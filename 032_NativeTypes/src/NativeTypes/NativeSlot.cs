@@ -9,7 +9,7 @@ namespace NativeTypes
 		[System.Runtime.CompilerServices.SpecialName]
 		public static unsafe void Clone(NativeSlot* b, NativeSlot* c)
 		{
-			Module1.CloneNativeSlot(b, c);
+			NativeStructs.CloneNativeSlot(b, c);
 		}
 	}
 }

@@ -15,13 +15,13 @@ namespace dalvaRo
 		public static unsafe void Assign(XmlRpcValue* b, XmlRpcValue* c)
 		{
 			*(int*)b = 0;
-			Module1.AssignXmlRpcValue(b, c);
+			NativeStructs.AssignXmlRpcValue(b, c);
 		}
 
 		[System.Runtime.CompilerServices.SpecialName]
 		public static unsafe void Release(XmlRpcValue* b)
 		{
-			Module1.ReleaseXmlRpcValue(b);
+			NativeStructs.ReleaseXmlRpcValue(b);
 		}
 	}
 }

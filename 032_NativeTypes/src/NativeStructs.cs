@@ -2,7 +2,7 @@
 /// The global functions behind the NativeTypes and dalvaRo structs (managed). The structs own no
 /// memory of their own, so copying is a plain copy of their bytes and releasing clears them.
 /// </summary>
-internal static unsafe class Module1
+internal static unsafe class NativeStructs
 {
 	public static void CopyNativeBuffer(NativeTypes.NativeBuffer* b, NativeTypes.NativeBuffer* c)
 	{
