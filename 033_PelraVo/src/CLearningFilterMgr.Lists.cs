@@ -9,8 +9,8 @@ namespace PelraVo
 		public unsafe void LoadLearningLists(string serverpath)
 		{
 			m_sServerpath = serverpath;
-			KeyWordEngine.LoadKeyWords(_words->m_pSearchForList, serverpath + "Training\\good.keywordlist");
-			KeyWordEngine.LoadKeyWords(_words->m_pReplaceWithList, serverpath + "Training\\bad.keywordlist");
+			KeyWordEngine.LoadKeyWords(_words->m_nGoodList, serverpath + "Training\\good.keywordlist");
+			KeyWordEngine.LoadKeyWords(_words->m_nBadList, serverpath + "Training\\bad.keywordlist");
 			m_bLearningLoaded = true;
 			m_bLearningListsChanged = false;
 		}
@@ -21,8 +21,8 @@ namespace PelraVo
 		public unsafe object[] GetLearningList(string flag)
 		{
 			if (flag == "BAD")
-				return KeyWordEngine.GetKeyWords(_words->m_pReplaceWithList, _words->m_pSearchForList);
-			return KeyWordEngine.GetKeyWords(_words->m_pSearchForList, _words->m_pReplaceWithList);
+				return KeyWordEngine.GetKeyWords(_words->m_nBadList, _words->m_nGoodList);
+			return KeyWordEngine.GetKeyWords(_words->m_nGoodList, _words->m_nBadList);
 		}
 
 		protected virtual unsafe void Dispose(bool disposing)

@@ -73,10 +73,10 @@ namespace PelraVo
 
 				}
 
-				// Frees the native memory of both lists; clearing the flag below makes a repeat
+				// Writes both lists back to their files; clearing the flag below makes a repeat
 				// call do nothing until more learning happens.
-				KeyWordEngine.FreeCStringMemory(_words->m_pSearchForList);
-				KeyWordEngine.FreeCStringMemory(_words->m_pReplaceWithList);
+				KeyWordEngine.SaveKeyWords(_words->m_nGoodList);
+				KeyWordEngine.SaveKeyWords(_words->m_nBadList);
 
 				m_bLearningListsChanged = false;
 			}

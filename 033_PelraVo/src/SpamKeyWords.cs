@@ -33,8 +33,8 @@ namespace PelraVo
 	[System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential, Size = 12)]
 	public struct CSpamKeyWords
 	{
-		public int m_pSearchForList;
-		public int m_pReplaceWithList;
+		public int m_nGoodList;
+		public int m_nBadList;
 	}
 
 	/// <summary>
@@ -77,14 +77,14 @@ namespace PelraVo
 
 		public static CSpamKeyWords* ConstructSpamKeyWords(CSpamKeyWords* p)
 		{
-			p->m_pSearchForList = (int)SPAMWORDFLAG.GOOD;
-			p->m_pReplaceWithList = (int)SPAMWORDFLAG.BAD;
+			p->m_nGoodList = (int)SPAMWORDFLAG.GOOD;
+			p->m_nBadList = (int)SPAMWORDFLAG.BAD;
 			return p;
 		}
 
 		private static int ListOf(CSpamKeyWords* p, SPAMWORDFLAG flag)
 		{
-			return flag == SPAMWORDFLAG.BAD ? p->m_pReplaceWithList : p->m_pSearchForList;
+			return flag == SPAMWORDFLAG.BAD ? p->m_nBadList : p->m_nGoodList;
 		}
 
 		public static void LoadKeyWords(int list, string file)
@@ -129,7 +129,7 @@ namespace PelraVo
 
 		/// <summary>
 		/// Counts every word of the message in the list of flag; the list is written by
-		/// FreeCStringMemory.
+		/// SaveKeyWords.
 		/// </summary>
 		public static void Learn(CSpamKeyWords* p, char* msg, SPAMWORDFLAG flag)
 		{
@@ -175,7 +175,7 @@ namespace PelraVo
 		/// <summary>
 		/// Hands a list back after learning: writes it to its file if it changed since it was loaded.
 		/// </summary>
-		public static void FreeCStringMemory(int list)
+		public static void SaveKeyWords(int list)
 		{
 			lock (s_Lists)
 			{
