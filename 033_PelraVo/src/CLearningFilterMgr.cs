@@ -16,12 +16,12 @@ namespace PelraVo
 			{
 				// If the allocation returns null, _words is left null; if construction throws, the
 				// finally block frees the raw block.
-				CSpamKeyWords* p1 = (CSpamKeyWords*)KeyWordEngine.@new(12u);
+				CSpamKeyWords* p1 = (CSpamKeyWords*)KeyWordEngine.@new((uint)sizeof(CSpamKeyWords));
 				bool constructed = false;
 				try
 				{
 					if (p1 == null)
-						this._words = (CSpamKeyWords*) 0;
+						this._words = null;
 					else
 						this._words = KeyWordEngine.ConstructSpamKeyWords(p1);
 					constructed = true;
@@ -29,7 +29,7 @@ namespace PelraVo
 				finally
 				{
 					if (!constructed)
-						KeyWordEngine.delete((void*)p1);
+						KeyWordEngine.delete(p1);
 				}
 			}
 
@@ -43,12 +43,12 @@ namespace PelraVo
 
 			unsafe
 			{
-				CSpamKeyWords* p1 = (CSpamKeyWords*)KeyWordEngine.@new(12u);
+				CSpamKeyWords* p1 = (CSpamKeyWords*)KeyWordEngine.@new((uint)sizeof(CSpamKeyWords));
 				bool constructed = false;
 				try
 				{
 					if (p1 == null)
-						this._words = (CSpamKeyWords*) 0;
+						this._words = null;
 					else
 						this._words = KeyWordEngine.ConstructSpamKeyWords(p1);
 					constructed = true;
@@ -56,7 +56,7 @@ namespace PelraVo
 				finally
 				{
 					if (!constructed)
-						KeyWordEngine.delete((void*)p1);
+						KeyWordEngine.delete(p1);
 				}
 			}
 			m_bGoodLoaded = true;
@@ -91,14 +91,14 @@ namespace PelraVo
 				StringUtilities.StringConvertor str = null;
 
 				// Any flag other than "GOOD" or "BAD" keeps type 0 and is learned as legitimate.
-				uint flag_type=0;
+				SPAMWORDFLAG flag_type=SPAMWORDFLAG.GOOD;
 				// to check the  the keyword attached with true or false
 				// as we know  0 for unspam and 1 for spam 
 				if (flag =="GOOD")
-					flag_type=0;
+					flag_type=SPAMWORDFLAG.GOOD;
 
 				if (flag =="BAD")
-					flag_type= 1;
+					flag_type=SPAMWORDFLAG.BAD;
 
 				
 
@@ -114,7 +114,7 @@ namespace PelraVo
 			
 					try
 					{
-						KeyWordEngine.Learn(_words, str.NativeCharPtr, (SPAMWORDFLAG) flag_type);
+						KeyWordEngine.Learn(_words, str.NativeCharPtr, flag_type);
 						// Set only after Learn returns, so a throwing Learn leaves the changed
 						// flag as it was.
 						m_bLearningListsChanged = true;
@@ -144,21 +144,21 @@ namespace PelraVo
 			{
 				StringUtilities.StringConvertor str = null;
 
-				uint flag_type=0;
+				SPAMWORDFLAG flag_type=SPAMWORDFLAG.GOOD;
 					// to check the  the keyword attached with true or false
 					// as we know  0 for unspam and 1 for spam 
 					if (flag =="GOOD")
-						flag_type=0;
+						flag_type=SPAMWORDFLAG.GOOD;
 
 					if (flag =="BAD")
-						flag_type= 1;
+						flag_type=SPAMWORDFLAG.BAD;
 
 					str = new StringUtilities.StringConvertor(pMsg); 
 		
 				try
 				{
 					m_bLocked = true;
-					KeyWordEngine.RemoveKeyWord(_words, str.NativeCharPtr, (SPAMWORDFLAG) flag_type);
+					KeyWordEngine.RemoveKeyWord(_words, str.NativeCharPtr, flag_type);
 					m_bLocked = false;
 				}
 				finally
@@ -170,31 +170,31 @@ namespace PelraVo
 			return true;
 		}
 
-	public bool RemoveFromList(string m_Keywords,string flag)
+	public bool RemoveFromList(string keywords,string flag)
 		{
 
 
 			  unsafe
 				{
 					StringUtilities.StringConvertor str = null;
-					uint flag_type=0;
+					SPAMWORDFLAG flag_type=SPAMWORDFLAG.GOOD;
 						// to check the  the keyword attached with true or false
 						// as we know  0 for unspam and 1 for spam 
 						if (flag =="GOOD")
-							flag_type=0;
+							flag_type=SPAMWORDFLAG.GOOD;
 
 						if (flag =="BAD")
-							flag_type= 1;
+							flag_type=SPAMWORDFLAG.BAD;
 
 
 
 				
 
-				str = new StringUtilities.StringConvertor(m_Keywords); 
+				str = new StringUtilities.StringConvertor(keywords); 
 					try
 					{
 						m_bLocked = true;
-						KeyWordEngine.RemoveKeyWord(_words,str.NativeCharPtr,(SPAMWORDFLAG)flag_type);
+						KeyWordEngine.RemoveKeyWord(_words,str.NativeCharPtr,flag_type);
 					}
 					finally
 					{
