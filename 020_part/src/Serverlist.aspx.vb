@@ -249,28 +249,28 @@ Partial Class Serverlist
 
     Private Sub openServerXML()
         Try
-            Dim xsbReader3 As XmlReader
-            xsbReader3 = New XmlTextReader(getServerpath() & "VisendoMCSComputers.XML")
+            Dim reader As XmlReader
+            reader = New XmlTextReader(getServerpath() & "VisendoMCSComputers.XML")
             ' With no resolver, external DTDs and entities named in the file are not fetched.
-            DirectCast(xsbReader3, XmlTextReader).XmlResolver = Nothing
-            Dim tsbTemp1 As System.Data.DataTable = New System.Data.DataTable
-            Dim dsbMain As DataSet = New DataSet
-            Dim tsbTemp2 As System.Data.DataTable = New System.Data.DataTable
-            Dim dcbTemp As DataColumn
-            Dim tsbChild1 As DataRow
-            dcbTemp = New DataColumn("Server")
-            tsbTemp1.Columns.Add(dcbTemp)
-            dcbTemp = New DataColumn("Port")
-            tsbTemp1.Columns.Add(dcbTemp)
-            dcbTemp = New DataColumn("Client")
-            tsbTemp2.Columns.Add(dcbTemp)
-            dcbTemp = New DataColumn("Datum")
-            tsbTemp2.Columns.Add(dcbTemp)
+            DirectCast(reader, XmlTextReader).XmlResolver = Nothing
+            Dim serverTable As System.Data.DataTable = New System.Data.DataTable
+            Dim ds As DataSet = New DataSet
+            Dim clientTable As System.Data.DataTable = New System.Data.DataTable
+            Dim column As DataColumn
+            Dim row As DataRow
+            column = New DataColumn("Server")
+            serverTable.Columns.Add(column)
+            column = New DataColumn("Port")
+            serverTable.Columns.Add(column)
+            column = New DataColumn("Client")
+            clientTable.Columns.Add(column)
+            column = New DataColumn("Datum")
+            clientTable.Columns.Add(column)
             Dim fileserver As New FileInfo(getServerpath() & "VisendoMCSComputers.XML")
             ' When the file is missing, neither grid is bound and the counts keep their earlier
             ' text.
             If fileserver.Exists Then
-                With xsbReader3
+                With reader
                     Try
 
                         While .Read
@@ -278,19 +278,19 @@ Partial Class Serverlist
                                 If (.AttributeCount > 0) Then
 
 
-                                    If xsbReader3.LocalName = "Computers" Then
-                                        tsbChild1 = tsbTemp1.NewRow
+                                    If reader.LocalName = "Computers" Then
+                                        row = serverTable.NewRow
 
 
                                         ' Attributes are read by position: the first is the server
                                         ' and the second the port, so their order in the file
                                         ' matters.
                                         If .MoveToFirstAttribute Then
-                                            tsbChild1.Item(0) = .ReadContentAsString
+                                            row.Item(0) = .ReadContentAsString
                                             ' Move to next attribute
                                             .MoveToNextAttribute()
-                                            tsbChild1.Item(1) = .ReadContentAsString
-                                            tsbTemp1.Rows.Add(tsbChild1)
+                                            row.Item(1) = .ReadContentAsString
+                                            serverTable.Rows.Add(row)
 
                                         End If
                                     End If
@@ -308,17 +308,17 @@ Partial Class Serverlist
                                     ' Any element at depth 2 other than port is a client: its name
                                     ' is the client and its content the date.
                                     If .LocalName <> "port" Then
-                                        tsbChild1 = tsbTemp2.NewRow
-                                        tsbChild1.Item(0) = .LocalName
+                                        row = clientTable.NewRow
+                                        row.Item(0) = .LocalName
                                         ' Cuts a fixed 9 leading and 10 trailing characters, e.g.
                                         ' trimmed content of 29 characters keeps characters 9 to
                                         ' 18. Content under 19 characters throws, and the catch
                                         ' ends the whole read.
-                                        Dim tsbrct As String = .ReadInnerXml().Trim.Remove(0, 9)
-                                        tsbChild1.Item(1) = tsbrct.Remove(tsbrct.Length - 10, 10)
+                                        Dim content As String = .ReadInnerXml().Trim.Remove(0, 9)
+                                        row.Item(1) = content.Remove(content.Length - 10, 10)
 
 
-                                        tsbTemp2.Rows.Add(tsbChild1)
+                                        clientTable.Rows.Add(row)
                                     End If
                                 End If
 
@@ -327,24 +327,23 @@ Partial Class Serverlist
                     Catch ex As Exception
                         lblError.Text = ex.Message
                     Finally
-                        xsbReader3.Close()
+                        reader.Close()
                     End Try
                 End With
-                dsbMain.Tables.Add(tsbTemp1)
-                GVServers.DataSource = dsbMain.Tables.Item(0)
+                ds.Tables.Add(serverTable)
+                GVServers.DataSource = ds.Tables.Item(0)
                 GVServers.DataBind()
-                lblServerNumber.Text = CStr(dsbMain.Tables.Item(0).Rows.Count) & " Server"
-                ' The divisor 5 must match the grid's page size: 12 servers give "Seite 1 von 3",
-                ' and none give "von 0".
-                lblPageServer.Text = "Seite " & CStr(GVServers.PageIndex + 1) & " von " & Math.Ceiling(dsbMain.Tables.Item(0).Rows.Count / 5) & " //"
+                lblServerNumber.Text = CStr(ds.Tables.Item(0).Rows.Count) & " Server"
+                ' 12 servers give "Seite 1 von 3", and none give "von 0".
+                lblPageServer.Text = "Seite " & CStr(GVServers.PageIndex + 1) & " von " & Math.Ceiling(ds.Tables.Item(0).Rows.Count / GVServers.PageSize) & " //"
                 ' The table slot is reused so index 0 now holds the clients.
-                dsbMain.Tables.Clear()
-                dsbMain.Tables.Add(tsbTemp2)
+                ds.Tables.Clear()
+                ds.Tables.Add(clientTable)
 
-                GVClients.DataSource = dsbMain.Tables.Item(0)
+                GVClients.DataSource = ds.Tables.Item(0)
                 GVClients.DataBind()
-                lblClientNumber.Text = CStr(dsbMain.Tables.Item(0).Rows.Count) & " Clients"
-                lblPageClient.Text = "Seite " & CStr(GVClients.PageIndex + 1) & " von " & Math.Ceiling(dsbMain.Tables.Item(0).Rows.Count / 5) & " //"
+                lblClientNumber.Text = CStr(ds.Tables.Item(0).Rows.Count) & " Clients"
+                lblPageClient.Text = "Seite " & CStr(GVClients.PageIndex + 1) & " von " & Math.Ceiling(ds.Tables.Item(0).Rows.Count / GVClients.PageSize) & " //"
 
             End If
 

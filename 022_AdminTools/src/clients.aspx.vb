@@ -70,8 +70,8 @@ Public Class clients
             GVClients.DataSource = ds.Tables(0)
             GVClients.DataBind()
             lblClientNumber.Text = ds.Tables(0).Rows.Count & " Clients"
-            ' The 20 must match the grid's PageSize; 41 clients give "Seite 1 von 3".
-            lblPageClient.Text = "Seite " & (GVClients.PageIndex + 1) & " von " & Math.Ceiling((ds.Tables(0).Rows.Count / 20)) & " //"
+            ' 41 clients give "Seite 1 von 3".
+            lblPageClient.Text = "Seite " & (GVClients.PageIndex + 1) & " von " & Math.Ceiling((ds.Tables(0).Rows.Count / GVClients.PageSize)) & " //"
         End If
     End Sub
 #End Region
