@@ -96,13 +96,12 @@ Public Class Globals
             Dim filekey As TalleNix.Tool.NetZIP.FileProperty = CType(fileEntry.Value, TalleNix.Tool.NetZIP.FileProperty)
 
             If filekey.IsDirectory = False Then
-                Dim filename As String = filekey.GetName
-                arrs.Add(filename)
+                arrs.Add(filekey.GetName)
             End If
         Next
         Dim zielpfad As String = targetpath
         For i As Integer = 0 To arrs.Count - 1
-            Dim temp As String = arrs.Item(i).ToString
+            Dim temp As String = arrs(i)
             ' Entries that resolve outside the target folder, such as "..\a.txt", are skipped
             ' without error.
             If IsInsideFolder(zielpfad, temp.ToLower) Then
@@ -154,13 +153,11 @@ Public Class Globals
     ''' </summary>
     Public Shared Function EncodeBase64(ByVal input As String) As String
         Dim byt As Byte() = System.Text.Encoding.UTF8.GetBytes(input)
-        Dim s As String = Convert.ToBase64String(byt)
-        Return s
+        Return Convert.ToBase64String(byt)
     End Function
     Public Shared Function DecodeBase64(ByVal input As String) As String
         Dim byt As Byte() = Convert.FromBase64String(input)
-        Dim s As String = System.Text.Encoding.UTF8.GetString(byt)
-        Return s
+        Return System.Text.Encoding.UTF8.GetString(byt)
     End Function
     Private Shared Sub connectService()
         ' Target server and port come from the computers file on each call; with no active entry

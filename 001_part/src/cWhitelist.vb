@@ -1,7 +1,7 @@
 Public Class cWhitelist
     Inherits List(Of WhitelistEntry)
     Public Sub Add(ByVal item As WhitelistEntry)
-        MyBase.Add(CType(item, WhitelistEntry))
+        MyBase.Add(item)
     End Sub
 
     Public Overloads Function getWhitelist() As cWhitelist

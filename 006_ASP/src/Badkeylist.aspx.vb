@@ -37,7 +37,7 @@ Partial Public Class SpamFilter_badkeylist
                 Row = table.NewRow
                 ' Running number starts at 1; after the loop Numrows equals the keyword count.
                 Row.Item(0) = Numrows
-                Row.Item(1) = Convert.ToString(MSpam.word)
+                Row.Item(1) = MSpam.word
                 Row.Item(2) = MSpam.probability
                 Row.Item(3) = MSpam.count
                 table.Rows.Add(Row)

@@ -78,7 +78,7 @@ Public Class newaccount
 
 
     Protected Sub GVKonten_RowEditing(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewEditEventArgs) Handles GVKonten.RowEditing
-        Session("Index") = CType(Me.GVKonten.Rows(e.NewEditIndex).Cells(1).Text, String)
+        Session("Index") = Me.GVKonten.Rows(e.NewEditIndex).Cells(1).Text
         Response.Redirect("~/Konto/Accountconfig.aspx?name=" & Me.GVKonten.Rows(e.NewEditIndex).Cells(2).Text)
     End Sub
 

@@ -121,7 +121,7 @@ Partial Class Einzelkonto
         Dim kontoimap As New imap
 
         Try
-            Select Case CInt(ddlServertype.SelectedIndex)
+            Select Case ddlServertype.SelectedIndex
                 Case 0
                     '  Konto-Objekt füllen
                     With kontopop3

@@ -53,7 +53,7 @@ Public Class registrieren
             Dim info As New VisendoAntiSpamInfo
             Dim account As New cAccount
             Dim daten As Integer
-            daten = CType(account.getAllAccounts, List(Of cAccount)).Count
+            daten = account.getAllAccounts.Count
             If info.Registered Then
                 Me.lblstatus.Text = String.Format("Registrierte Version {0}", info.Version)
                 Me.lbldate.Text = info.Registrationdate
