@@ -505,15 +505,15 @@ Public Class cServer
         Dim xSelect As XmlNodeList = x.GetElementsByTagName("Computers")
         For Each xNode As XmlNode In xSelect
             If xNode.Attributes.Item(0).Value = oldname AndAlso xNode.Attributes.Item(1).Value = oldport Then
-                Dim xNode2 As XmlNode
-                xNode2 = x.CreateNode(XmlNodeType.Element, "Computers", Nothing)
+                Dim xNew As XmlNode
+                xNew = x.CreateNode(XmlNodeType.Element, "Computers", Nothing)
                 Dim xName As XmlAttribute = x.CreateAttribute("name")
                 xName.Value = newname
                 Dim xPort As XmlAttribute = x.CreateAttribute("port")
                 xPort.Value = newport
-                xNode2.Attributes.Append(xName)
-                xNode2.Attributes.Append(xPort)
-                x.ChildNodes(0).ReplaceChild(xNode2, xNode)
+                xNew.Attributes.Append(xName)
+                xNew.Attributes.Append(xPort)
+                x.ChildNodes(0).ReplaceChild(xNew, xNode)
 
 
                 x.Save(Globals.getServerpath & "VisendoMCSComputers.XML")
