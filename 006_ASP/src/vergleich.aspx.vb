@@ -31,16 +31,14 @@ Partial Class SpamFilter_vergleich
     ''' Builds one row per word found in both lists. Columns are untyped, so counts and
     ''' probabilities are stored as text.
     ''' </summary>
-    Private Function compareLists(ByVal List1, ByVal List2) As DataTable
+    Private Function compareLists(ByVal goodList, ByVal badList) As DataTable
         Dim dtCompareTable As New DataTable()
         Dim dcColumn As DataColumn
         Dim drRow As DataRow
         Dim List As New List(Of MSPAMKEYWORD)
 
-        'GoodList
-        Dim Goodlist As MSPAMKEYWORD
-        'BadList
-        Dim BadList As MSPAMKEYWORD
+        Dim goodWord As MSPAMKEYWORD
+        Dim badWord As MSPAMKEYWORD
         'Neue Tabelle erstellen, die das Ergbnis enthaellt.
         'Spalten fuer die Tabelle erstellen
         dcColumn = New DataColumn("Sperrwort")
@@ -55,17 +53,17 @@ Partial Class SpamFilter_vergleich
         dtCompareTable.Columns.Add(dcColumn)
         ' Each good entry is checked against every bad entry, so the cost grows with the product
         ' of the two list sizes.
-        For Each Goodlist In List1
-            For Each Badlist In List2
+        For Each goodWord In goodList
+            For Each badWord In badList
                 ' Words equal to Nothing are skipped. A word listed twice in either list gives one
                 ' row per matching pair.
-                If Goodlist.word = Badlist.word AndAlso Goodlist.word <> Nothing Then
+                If goodWord.word = badWord.word AndAlso goodWord.word <> Nothing Then
                     drRow = dtCompareTable.NewRow()
-                    drRow(0) = Goodlist.word
-                    drRow(1) = Goodlist.count
-                    drRow(2) = Badlist.count
-                    drRow(3) = Goodlist.probability
-                    drRow(4) = Badlist.probability
+                    drRow(0) = goodWord.word
+                    drRow(1) = goodWord.count
+                    drRow(2) = badWord.count
+                    drRow(3) = goodWord.probability
+                    drRow(4) = badWord.probability
                     dtCompareTable.Rows.Add(drRow)
                 End If
             Next
