@@ -48,8 +48,9 @@ Public Class EinstellungenTests
         Dim saved As String = File.ReadAllText(Settings)
         Try
             Dim again As Dictionary(Of String, String) = SaveAndReopen("/Einstellungen/logging.aspx", New Dictionary(Of String, String) From {
-                {P & "txtSize", "2000"}, {P & "ddlLog", "Detail"}}, "btnSave")
+                {P & "txtSize", "2000"}, {P & "ddlLog", "Detail"}, {P & "cbDelete", "on"}}, "btnSave")
             Assert.Equal("2000", again(P & "txtSize"))
+            Assert.Equal("on", again(P & "cbDelete"))
             Assert.Equal("Detail", again(P & "ddlLog"))
             Assert.Equal("7", again(P & "ddlTime"))
             Assert.Equal(Site.ServiceFolder & "Archive", again(P & "txtFolder"))
@@ -116,8 +117,9 @@ Public Class EinstellungenTests
         Dim saved As String = File.ReadAllText(Settings)
         Try
             Dim again As Dictionary(Of String, String) = SaveAndReopen("/Einstellungen/MailArchiving.aspx", New Dictionary(Of String, String) From {
-                {P & "ddlTime", "30"}, {P & "cbKeepMails", "on"}, {P & "cbActivate", "on"}}, "btnSave")
+                {P & "ddlTime", "30"}, {P & "cbKeepMails", "on"}, {P & "cbActivate", "on"}, {P & "cbDelete", "on"}}, "btnSave")
             Assert.Equal("30", again(P & "ddlTime"))
+            Assert.Equal("on", again(P & "cbDelete"))
             Assert.Equal("on", again(P & "cbKeepMails"))
             Assert.Equal("on", again(P & "cbActivate"))
             Assert.Equal(Site.ServiceFolder & "Archive", again(P & "txtFolder"))

@@ -377,6 +377,7 @@ Public Class cFurtherSettings
             nodeList(0).ChildNodes(5).InnerText = CStr(_ArchivingKeepDaily)
             nodeList(0).ChildNodes(6).InnerText = CStr(_ArchivingPeriod)
             nodeList(0).ChildNodes(7).InnerText = _ArchiveFolder
+            nodeList(0).Item("ArchivingDelete").InnerText = CStr(_ArchivingDelete)
 
 
             document.Save(getServerpath() & "VisendoMCS.xml")
@@ -467,6 +468,7 @@ Public Class cFurtherSettings
             nodeList(0).ChildNodes(1).InnerText = CStr(_ArchivingKeepDaily)
             nodeList(0).ChildNodes(2).InnerText = CStr(_ArchivingPeriod)
             nodeList(0).ChildNodes(3).InnerText = _ArchivingFolder
+            nodeList(0).Item("ArchivingDelete").InnerText = CStr(_ArchivingDelete)
 
 
             document.Save(getServerpath() & "VisendoMCS.xml")

@@ -42,6 +42,7 @@ Partial Public Class Einstellungen_MailArchiving
         archivingSettings.ArchivingKeepDaily = Me.cbKeepMails.Checked
         archivingSettings.ArchivingFolder = Me.txtFolder.Text
         archivingSettings.UseArchiving = Me.cbActivate.Checked
+        archivingSettings.ArchivingDelete = Me.cbDelete.Checked
         Select Case Me.ddlTime.SelectedIndex
             Case 0
                 archivingSettings.Archivingperiod = CInt(Me.ddlTime.SelectedItem.Value)

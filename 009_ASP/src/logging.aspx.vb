@@ -54,6 +54,7 @@ Partial Class logging
             .ArchivingKeepDaily = cbLogToday.Checked
             .ArchiveFolder = txtFolder.Text
             .UseArchiving = cbActivateArchiving.Checked
+            .ArchivingDelete = cbDelete.Checked
             Select Case ddlTime.SelectedIndex
                 Case 0
                     .ArchivingPeriod = CInt(ddlTime.SelectedItem.Value)
