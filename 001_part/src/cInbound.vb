@@ -142,13 +142,14 @@ Public Class cInbound
         ''' added again, and a root with no children gives an empty list.
         ''' </summary>
         Function getInboundMembers() As ArrayList
-            Dim reader As XmlReader = New XmlTextReader(getServerpath() & "Inbound/UserFilterconfig.xml")
             Dim membersarray As New ArrayList
-            While reader.Read
-                If (reader.NodeType = XmlNodeType.Element And reader.Depth = 1) Then
-                    membersarray.Add(reader.Name)
-                End If
-            End While
+            Using reader As XmlReader = New XmlTextReader(getServerpath() & "Inbound/UserFilterconfig.xml")
+                While reader.Read
+                    If (reader.NodeType = XmlNodeType.Element And reader.Depth = 1) Then
+                        membersarray.Add(reader.Name)
+                    End If
+                End While
+            End Using
             Return membersarray
         End Function
 

@@ -273,14 +273,14 @@ Public Class cOutbound
         ''' order, as cInbound.SMTPServer.getInboundMembers reads the inbound ones.
         ''' </summary>
         Function getOutboundMembers() As ArrayList
-            Dim reader As XmlReader = New XmlTextReader(getServerpath() & "Outbound/UserFilterconfig.xml")
             Dim membersarray As New ArrayList
-            While reader.Read
-                If (reader.NodeType = XmlNodeType.Element And reader.Depth = 1) Then
-                    membersarray.Add(reader.Name)
-                End If
-            End While
-            reader.Close()
+            Using reader As XmlReader = New XmlTextReader(getServerpath() & "Outbound/UserFilterconfig.xml")
+                While reader.Read
+                    If (reader.NodeType = XmlNodeType.Element And reader.Depth = 1) Then
+                        membersarray.Add(reader.Name)
+                    End If
+                End While
+            End Using
             Return membersarray
         End Function
 
