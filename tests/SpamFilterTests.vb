@@ -48,7 +48,7 @@ Public Class SpamFilterTests
         Assert.Contains("Casino Online-Casino casino\s+bonus 70 1", browser.Text)
     End Sub
 
-    ' DNSBlacklistFilter.aspx: the lists with their active flag as a ticked box.
+    ' DNSBlacklistFilter.aspx: the lists with their active flag as a ticked box, one row a list.
     <Fact>
     Public Sub DNSBlacklistFilterShowsLists()
         Dim browser As New Site
@@ -56,6 +56,7 @@ Public Class SpamFilterTests
         Assert.Contains("Example DNSBL dnsbl.example.org http://dnsbl.example.org/ Bekannte Spam-Quellen", browser.Text)
         Assert.Contains("Example Dialups dul.example.net", browser.Text)
         Assert.Equal(1, Regex.Matches(browser.Html, "type=""checkbox""[^>]*checked=""checked""").Count)
+        Assert.Equal(2, Regex.Matches(browser.Html, "type=""checkbox""").Count)
     End Sub
 
     ' Attachment.aspx: the section read through the settings channel is split into spam and

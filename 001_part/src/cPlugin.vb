@@ -216,7 +216,7 @@ Public Class cPlugin
 
             For Each dra In diar1
 
-                If dra.Name.ToLower <> "attachmentfilter.xml" AndAlso dra.Name.ToLower <> "charactersetfilter.xml" AndAlso dra.Name.ToLower <> "dnsblfilter.xml" AndAlso dra.Name.ToLower <> "dnsblfiltercache.xml" AndAlso dra.Name.ToLower <> "dnsblfilterstatistic.xml" AndAlso dra.Name.ToLower <> "linksfilter.xml" AndAlso dra.Name.ToLower <> "mxfilter" AndAlso dra.Name.ToLower <> "regexpfilter.xml" Then
+                If dra.Name.ToLower <> "attachmentfilter.xml" AndAlso dra.Name.ToLower <> "charactersetfilter.xml" AndAlso dra.Name.ToLower <> "dnsblfilter.xml" AndAlso dra.Name.ToLower <> "dnsblfiltercache.xml" AndAlso dra.Name.ToLower <> "dnsblfilterstatistic.xml" AndAlso dra.Name.ToLower <> "linksfilter.xml" AndAlso dra.Name.ToLower <> "mxfilter.xml" AndAlso dra.Name.ToLower <> "regexpfilter.xml" Then
 
                 End If
 
@@ -369,12 +369,11 @@ Public Class cPlugin
                 ' InvalidCastException.
                 _aggressivity = xmlNodelist(0).InnerText
                 xmlNodelist = xdoc.GetElementsByTagName("BlockedCharacterSet")
-                ' ReDim takes an upper bound, not a length, so both arrays get Count + 1 slots and
-                ' the last slot stays Nothing. With three BlockedCharacterSet elements, indexes 0
-                ' to 2 are filled and index 3 is empty, so a caller looping to Length - 1 sees
-                ' that extra entry.
-                ReDim _Cset(xmlNodelist.Count)
-                ReDim _description(xmlNodelist.Count)
+                ' ReDim takes an upper bound, not a length, so Count - 1 gives both arrays exactly
+                ' Count slots. With three BlockedCharacterSet elements, indexes 0 to 2 are
+                ' filled.
+                ReDim _Cset(xmlNodelist.Count - 1)
+                ReDim _description(xmlNodelist.Count - 1)
                 For i = 0 To xmlNodelist.Count - 1
                     ' Attribute 0 is the character set name and attribute 1 its description, both
                     ' read by position.
@@ -477,14 +476,13 @@ Public Class cPlugin
                 xmlNodelist = xdoc.GetElementsByTagName("Aggressivity")
                 aggressivity = xmlNodelist(0).InnerText
                 xmlNodelist = xdoc.GetElementsByTagName("DNSBLENTRY")
-                ' As in the other readers, ReDim gives Count + 1 slots, so the last index of every
-                ' array keeps its default (False for _active, Nothing for the strings). All five
+                ' As in the other readers, ReDim gives Count slots, one per entry. All five
                 ' arrays share one index per DNSBLENTRY element.
-                ReDim _active(xmlNodelist.Count)
-                ReDim _name(xmlNodelist.Count)
-                ReDim _domain(xmlNodelist.Count)
-                ReDim _url(xmlNodelist.Count)
-                ReDim _comment(xmlNodelist.Count)
+                ReDim _active(xmlNodelist.Count - 1)
+                ReDim _name(xmlNodelist.Count - 1)
+                ReDim _domain(xmlNodelist.Count - 1)
+                ReDim _url(xmlNodelist.Count - 1)
+                ReDim _comment(xmlNodelist.Count - 1)
                 For i = 0 To xmlNodelist.Count - 1
                     ' Attribute positions are 0 active, 1 name, 2 domain, 3 URL and 4 comment. The
                     ' active text is converted to Boolean implicitly; text that does not convert
@@ -577,10 +575,10 @@ Public Class cPlugin
                 goodupdate = xmlNodelist(0).InnerText
 
                 xmlNodelist = xdoc.GetElementsByTagName("GOODDNSCACHE")
-                ' _IP and _Datum are parallel, one index per GOODDNSCACHE element, with Count + 1
-                ' slots each. The last slot stays Nothing and the default Date.
-                ReDim _IP(xmlNodelist.Count)
-                ReDim _Datum(xmlNodelist.Count)
+                ' _IP and _Datum are parallel, one index per GOODDNSCACHE element, with Count
+                ' slots each.
+                ReDim _IP(xmlNodelist.Count - 1)
+                ReDim _Datum(xmlNodelist.Count - 1)
 
                 For i = 0 To xmlNodelist.Count - 1
 
@@ -1013,15 +1011,14 @@ Public Class cPlugin
                 datum = xmlNodelist(0).Attributes(0).Value
                 xmlNodelist = xdoc.GetElementsByTagName("EXPRESSION")
                 ' The seven arrays are parallel: index i in each describes the same EXPRESSION
-                ' element. ReDim makes each one Count + 1 long, so the last slot keeps its default
-                ' (Nothing, 0 or False).
-                ReDim _name(xmlNodelist.Count)
-                ReDim _description(xmlNodelist.Count)
-                ReDim _regexp(xmlNodelist.Count)
-                ReDim _propability(xmlNodelist.Count)
-                ReDim _active(xmlNodelist.Count)
-                ReDim _field(xmlNodelist.Count)
-                ReDim _type(xmlNodelist.Count)
+                ' element. ReDim makes each one Count long.
+                ReDim _name(xmlNodelist.Count - 1)
+                ReDim _description(xmlNodelist.Count - 1)
+                ReDim _regexp(xmlNodelist.Count - 1)
+                ReDim _propability(xmlNodelist.Count - 1)
+                ReDim _active(xmlNodelist.Count - 1)
+                ReDim _field(xmlNodelist.Count - 1)
+                ReDim _type(xmlNodelist.Count - 1)
                 For i = 0 To xmlNodelist.Count - 1
                     ' Attribute positions are 0 name, 1 description, 2 pattern, 3 probability, 4
                     ' active, 5 field and 6 type. Probability, field and type must convert to
