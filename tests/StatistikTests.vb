@@ -23,6 +23,20 @@ Public Class StatistikTests
         Assert.Equal(1111, sum(days.GetAllMails("alice")))
     End Sub
 
+    ' "gesamt" over 32 to 180 rows draws weeks: four days across a new year make one week that
+    ' holds every day, the last one included, dated by its end.
+    <Fact>
+    Public Sub WeeksSumEveryDayAcrossTheYearEnd()
+        Dim days As New StatistikItemcollection
+        For Each day As Date In New Date() {New Date(2023, 12, 30), New Date(2023, 12, 31), New Date(2024, 1, 1), New Date(2024, 1, 2)}
+            days.Add(New Statistikitem("alice", day, 10, 1, 0, 0))
+        Next
+        Dim week As Statistikitem = Assert.Single(days.GetAllMailsAsWeeks("alice"))
+        Assert.Equal(40, week.TotalDayEmails)
+        Assert.Equal(4, week.SpamEmails)
+        Assert.Equal(New Date(2024, 1, 2), week.datum)
+    End Sub
+
     ' A user's whole record from the seed file: the summary shows spam and normal mails, the
     ' history one pair (total, spam) per day.
     <Fact>

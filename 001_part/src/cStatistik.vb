@@ -303,48 +303,48 @@ Public Class StatistikItemcollection
 
         For Each item As Statistikitem In Me
             If item.User = Username Then
-                If item.datum.Year = Date.Now.Year Then
-                    If item.datum.Month = Date.Now.Month Then
+                If item.datum.Date >= Date.Now.Date.AddDays(-6) Then
+                    If item.datum.Date <= Date.Now.Date.AddDays(6) Then
                         Select Case Date.Now.DayOfWeek
                             Case DayOfWeek.Monday
-                                If Date.Now.Day <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date.AddDays(6) Then
                                         output.Add(item)
                                     End If
                                 End If
                             Case DayOfWeek.Tuesday
-                                If Date.Now.Day - 1 <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date.AddDays(-1) <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date.AddDays(5) Then
                                         output.Add(item)
                                     End If
                                 End If
                             Case DayOfWeek.Wednesday
-                                If Date.Now.Day - 2 <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date.AddDays(-2) <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date.AddDays(4) Then
                                         output.Add(item)
                                     End If
                                 End If
                             Case DayOfWeek.Thursday
-                                If Date.Now.Day - 3 <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date.AddDays(-3) <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date.AddDays(3) Then
                                         output.Add(item)
                                     End If
                                 End If
                             Case DayOfWeek.Friday
-                                If Date.Now.Day - 4 <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date.AddDays(-4) <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date.AddDays(2) Then
                                         output.Add(item)
                                     End If
                                 End If
                             Case DayOfWeek.Saturday
-                                If Date.Now.Day - 5 <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date.AddDays(-5) <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date.AddDays(1) Then
                                         output.Add(item)
                                     End If
                                 End If
                             Case DayOfWeek.Sunday
-                                If Date.Now.Day - 6 <= item.datum.Day Then
-                                    If item.datum.Day <= item.datum.Day + 6 Then
+                                If Date.Now.Date.AddDays(-6) <= item.datum.Date Then
+                                    If item.datum.Date <= Date.Now.Date Then
                                         output.Add(item)
                                     End If
                                 End If
@@ -421,6 +421,7 @@ Public Class StatistikItemcollection
         Dim NormaleMail As Integer
         Dim SpamMailsize As Integer
         Dim NormaleMailsize As Integer
+        Dim offen As Boolean
 
         ' The scan runs one day at a time from the earliest to the latest date, and sums all rows
         ' falling on each day into a weekly bucket.
@@ -429,7 +430,7 @@ Public Class StatistikItemcollection
         datumZwischen = Date1
         datumZwischen = datumZwischen.AddDays(7)
 
-        Do Until Date1 = Date2
+        Do Until Date1 > Date2
 
 
             For Each item As Statistikitem In Me
@@ -442,14 +443,15 @@ Public Class StatistikItemcollection
                     SpamMailsize = SpamMailsize + item.Spamsize
                 End If
             Next
+            offen = True
             ' The boundary day is summed before the bucket is closed, so it belongs to the bucket
             ' it ends. Starting on day 1, the first bucket is days 1 to 8, and the next boundary
             ' is day 15.
             If Date1 = datumZwischen Then
                 If NormaleMail = 0 AndAlso SpamMails = 0 AndAlso NormaleMailsize = 0 AndAlso SpamMailsize = 0 Then
-                    output.Add(New Statistikitem(Username, Date.Now.Date, 0, 0, 0, 0))
+                    output.Add(New Statistikitem(Username, Date1, 0, 0, 0, 0))
                 Else
-                    output.Add(New Statistikitem(Username, Date.Now.Date, NormaleMail, SpamMails, NormaleMailsize, SpamMailsize))
+                    output.Add(New Statistikitem(Username, Date1, NormaleMail, SpamMails, NormaleMailsize, SpamMailsize))
                 End If
 
                 ' Reset so that each bucket holds only its own days.
@@ -457,6 +459,7 @@ Public Class StatistikItemcollection
                 SpamMails = 0
                 NormaleMailsize = 0
                 SpamMailsize = 0
+                offen = False
 
                 ' The next boundary is set relative to the day that closed this bucket, so buckets
                 ' stay seven days apart.
@@ -465,6 +468,10 @@ Public Class StatistikItemcollection
             Date1 = Date1.Date.AddDays(1)
 
         Loop
+
+        If offen Then
+            output.Add(New Statistikitem(Username, Date2, NormaleMail, SpamMails, NormaleMailsize, SpamMailsize))
+        End If
 
         Return output
     End Function
@@ -486,7 +493,7 @@ Public Class StatistikItemcollection
     End Function
 
     ''' <summary>
-    ''' Year, month and day are each reduced separately over all rows.
+    ''' Returns the earliest row date without its time of day; an empty collection gives today.
     ''' </summary>
     Public Function GetMinDate() As DateTime
 
@@ -495,20 +502,19 @@ Public Class StatistikItemcollection
         Dim lngTag As Integer = 99
 
         For zaehler As Integer = 0 To Me.Count - 1
-            If Me(zaehler).datum.Year < lngJahr Then
+            If Me(zaehler).datum.Year * 10000 + Me(zaehler).datum.Month * 100 + Me(zaehler).datum.Day < lngJahr * 10000 + lngMonat * 100 + lngTag Then
                 lngJahr = Me(zaehler).datum.Year
-            End If
-            If Me(zaehler).datum.Month < lngMonat Then
                 lngMonat = Me(zaehler).datum.Month
-            End If
-            If Me(zaehler).datum.Day < lngTag Then
                 lngTag = Me(zaehler).datum.Day
             End If
         Next
 
-        ' The string is built as day, month, year and parsed with the current culture's date
-        ' order.
-        Return Date.Parse(lngTag & "," & lngMonat & "," & lngJahr)
+        If Me.Count = 0 Then
+            Return Date.Now.Date
+        End If
+
+        ' The date is built from year, month and day, independent of the current culture.
+        Return New Date(lngJahr, lngMonat, lngTag)
 
     End Function
 
@@ -519,19 +525,19 @@ Public Class StatistikItemcollection
         Dim lngTag As Integer = 0
 
         For zaehler As Integer = 0 To Me.Count - 1
-            If Me(zaehler).datum.Year > lngJahr Then
+            If Me(zaehler).datum.Year * 10000 + Me(zaehler).datum.Month * 100 + Me(zaehler).datum.Day > lngJahr * 10000 + lngMonat * 100 + lngTag Then
                 lngJahr = Me(zaehler).datum.Year
-            End If
-            If Me(zaehler).datum.Month > lngMonat Then
                 lngMonat = Me(zaehler).datum.Month
-            End If
-            If Me(zaehler).datum.Day > lngTag Then
                 lngTag = Me(zaehler).datum.Day
             End If
         Next
 
-        ' Same culture-dependent parse as GetMinDate.
-        Return Date.Parse(lngTag & "," & lngMonat & "," & lngJahr)
+        If Me.Count = 0 Then
+            Return Date.Now.Date
+        End If
+
+        ' Same culture-independent construction as GetMinDate.
+        Return New Date(lngJahr, lngMonat, lngTag)
 
     End Function
 
