@@ -111,7 +111,12 @@ Public Class imap
         sslstream = New SslStream(client.GetStream(), False, _
             callback)
         ' Client als authentifiziert kennzeichnen  
-        sslstream.AuthenticateAsClient(_server)
+        Try
+            sslstream.AuthenticateAsClient(_server)
+        Catch
+            client.Close()
+            Throw
+        End Try
 
         If sslstream.IsAuthenticated = True Then
             _verbunden = True

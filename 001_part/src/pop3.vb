@@ -168,7 +168,12 @@ Public Class pop3
         ' The callback rejects any certificate with policy errors, so in that case
         ' AuthenticateAsClient throws instead of returning. The server name given here is checked
         ' against the certificate.
-        sslstream.AuthenticateAsClient(_server)
+        Try
+            sslstream.AuthenticateAsClient(_server)
+        Catch
+            Client.Close()
+            Throw
+        End Try
         If sslstream.IsAuthenticated Then
             _verbunden = True
         Else
@@ -218,11 +223,13 @@ Public Class pop3
         End If
         Dim temp As String
         Dim message As String = nreader.ReadLine()
-        ' Returns False on an error reply. Otherwise it returns the status line followed by every
-        ' line up to and including the terminating ".".
+        ' Returns False on an error reply or when the connection ends early. Otherwise it returns
+        ' the status line followed by every line up to and including the terminating ".".
         If message.Substring(0, 3) = "-ER" Then Return False
+        message = message & vbNewLine
         While temp <> "."
             temp = nreader.ReadLine()
+            If temp Is Nothing Then Return False
             message = message & temp & vbNewLine
         End While
         Return message
@@ -251,10 +258,13 @@ Public Class pop3
                 sslstream.Write(System.Text.Encoding.ASCII.GetBytes(sendData), 0, System.Text.Encoding.ASCII.GetBytes(sendData).Length)
                 sslstream.Close()
             End If
+        End If
+        If _verbunden = True Then
             nreader.Close()
             Client.Close()
-
         End If
+        _verbunden = False
+        _angemeldet = False
     End Sub
 
     Public Function ReadOutHeader(ByVal Table As DataTable, ByVal start As Integer, ByVal ende As Integer) As DataSet
@@ -266,10 +276,15 @@ Public Class pop3
         Dim values() As String
 
         If Not _verbunden Then
-            verbinden()
+            If _usessl Then
+                verbindenSSL()
+            Else
+                verbinden()
+            End If
+            If Not _verbunden Then Return Nothing
         End If
         If Not _angemeldet Then
-            anmelden()
+            If Not anmelden() Then Return Nothing
         End If
 
         ' start and ende are 1-based message numbers, and ende is capped at the mail count.
@@ -281,18 +296,22 @@ Public Class pop3
             sendData = "TOP " & i & " 0" & vbNewLine
 
             If _usessl = False Then
-                nreader = New StreamReader(nst)
+                If nreader Is Nothing Then nreader = New StreamReader(nst)
                 nst.Write(System.Text.Encoding.ASCII.GetBytes(sendData), 0, System.Text.Encoding.ASCII.GetBytes(sendData).Length)
             Else
                 sslstream.Write(System.Text.Encoding.ASCII.GetBytes(sendData), 0, System.Text.Encoding.ASCII.GetBytes(sendData).Length)
-                nreader = New StreamReader(sslstream)
+                If nreader Is Nothing Then nreader = New StreamReader(sslstream)
             End If
+            header = ""
             Do
                 tmp = nreader.ReadLine()
                 whole = tmp & vbNewLine
                 header = header & whole
 
             Loop While tmp.Length <> 0
+            Do
+                tmp = nreader.ReadLine()
+            Loop While tmp IsNot Nothing AndAlso tmp <> "."
             ' Table must already have the columns Email, Betreff, Absender, Datum and Größe.
             ' Values keep the text after the first colon, including its leading space.
             tabzeile = Table.NewRow()
