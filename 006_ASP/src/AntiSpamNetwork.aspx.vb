@@ -70,7 +70,28 @@ Partial Public Class SMTPOUT_Sperrwoerter
     Protected Sub GVSperr_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVSperr.PageIndexChanging
         ' A grid bound through DataSource throws on paging unless this event is handled.
         GVSperr.PageIndex = e.NewPageIndex  'NewPageIndex
+        Try
+            GVSperr.DataSource = BuildKeywordTable()
+            GVSperr.DataBind()
+        Catch ex As Exception
+            lblError.Text = ex.Message
+        End Try
     End Sub
+
+    Private Function BuildKeywordTable() As DataTable
+        Dim listTable As New DataTable
+        listTable.Columns.Add(New DataColumn("Name"))
+        listTable.Columns.Add(New DataColumn("Wahrscheinlichkeit"))
+        Dim filters As New cFilter.Keywordlist
+        filters = filters.getPublicKeywordlist
+        For Each keyword As cFilter.Keyword In filters
+            Dim row As DataRow = listTable.NewRow
+            row(0) = keyword.Keyword
+            row(1) = keyword.Propability
+            listTable.Rows.Add(row)
+        Next
+        Return listTable
+    End Function
 
 
 End Class
