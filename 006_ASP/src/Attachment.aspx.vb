@@ -35,11 +35,11 @@ Partial Class SpamFilter_Attachment
 
             spam_attachments.Tables.Add(list_values)
 
-            GVFilter.DataSource = spam_attachments.Tables(0)
+            GVFilter.DataSource = spam_attachments.Tables(0).Copy()
 
             GVFilter.DataBind()
 
-            ' Only after GVFilter is bound can the shared table be emptied. Removing it from the
+            ' GVFilter holds its own copy, so the shared table can be emptied. Removing it from the
             ' DataSet is required because Tables.Add at 191 throws if the table still belongs to
             ' it.
             list_values.Rows.Clear()
@@ -112,6 +112,7 @@ Partial Class SpamFilter_Attachment
     Protected Sub GVFilter_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVFilter.PageIndexChanging
 
         GVFilter.PageIndex = e.NewPageIndex
+        GVFilter.DataBind()
     End Sub
 
     Protected Sub GVFilter2_Sorting(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewSortEventArgs) Handles GVFilter2.Sorting
@@ -120,6 +121,7 @@ Partial Class SpamFilter_Attachment
 
     Protected Sub GVFilter2_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVFilter2.PageIndexChanging
         GVFilter2.PageIndex = e.NewPageIndex
+        GVFilter2.DataBind()
     End Sub
 
 
