@@ -54,6 +54,7 @@ Partial Public Class SpamFilter_badkeylist
     ''' index.
     ''' </summary>
     Protected Sub Page_LoadComplete(ByVal sender As Object, ByVal e As EventArgs) Handles Me.LoadComplete
+        If dataset.Tables.Count = 0 Then Return
         GVBad.DataSource = dataset.Tables(0)
         GVBad.DataBind()
     End Sub
