@@ -55,8 +55,10 @@ Partial Class SpamFilter_LearningList
     Protected Sub Page_LoadComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LoadComplete
         ' Binding happens here rather than in Page_Load so that it comes after PageIndexChanging.
         ' Tables(0) exists only if Page_Load reached dataset.Tables.Add.
-        Me.GVGood.DataSource = dataset.Tables(0)
-        Me.GVGood.DataBind()
+        If dataset.Tables.Count > 0 Then
+            Me.GVGood.DataSource = dataset.Tables(0)
+            Me.GVGood.DataBind()
+        End If
     End Sub
 
 
@@ -69,7 +71,7 @@ Partial Class SpamFilter_LearningList
         GVGood.PageIndex = e.NewPageIndex
     End Sub
 
-    Protected Sub Page_Unload(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Unload
+    Protected Sub Page_PreRender(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.PreRender
         Try
             List.save()
         Catch ex As Exception
