@@ -57,6 +57,22 @@ Partial Public Class newaccountwhite
 
     Protected Sub GVWhite_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVWhite.PageIndexChanging
         GVWhite.PageIndex = e.NewPageIndex
+        Dim myWhiteList As New cWhitelist()
+        Try
+            Dim dt As New DataTable()
+            dt.Columns.Add(New DataColumn("Name"))
+            dt.Columns.Add(New DataColumn("Email"))
+            For Each element As WhitelistEntry In myWhiteList.getWhitelist()
+                Dim dr As DataRow = dt.NewRow()
+                dr(0) = element.Name
+                dr(1) = element.Email
+                dt.Rows.Add(dr)
+            Next
+            GVWhite.DataSource = dt
+            GVWhite.DataBind()
+        Catch ex As Exception
+            Me.lblError.Text = ex.Message
+        End Try
     End Sub
 
 End Class
