@@ -150,7 +150,7 @@ Public Class SpamFilterTests
     End Sub
 
     ' spamnotify.aspx: shows the warning mail settings per reason; saved with "all in one mail",
-    ' the next visit infers that mode from the cleared boxes and shows the one address.
+    ' the per-reason flags are cleared, so the next visit infers that mode and shows the one address.
     <Fact>
     Public Sub WarningMailShowsAndSavesSettings()
         Dim file As String = Site.ServiceFolder & "LanmetorMCS.XML"
@@ -165,9 +165,11 @@ Public Class SpamFilterTests
             Assert.Equal("admin@example.org", browser.Value("txtPlugin"))
             Assert.Null(browser.Value("cbAll"))
 
-            Dim form As New Dictionary(Of String, String)
-            form(P & "cbActivateSpam") = "on"
+            ' Ticking "all in one mail" posts back and locks the per-reason boxes, still ticked.
+            Dim form As Dictionary(Of String, String) = browser.Form()
             form(P & "cbAll") = "on"
+            browser.Post(form, "", P & "cbAll")
+            form = browser.Form()
             form(P & "txtAll") = "spam@example.org"
             browser.Post(form, P & "btnSave")
 

@@ -83,6 +83,10 @@ Partial Public Class spamnotify
             .Plugin = cbPlugin.Checked
             .PluginEmail = txtPlugin.Text
             If (cbAll.Checked) Then
+                .Black = False
+                .keyword = False
+                .Learn = False
+                .Plugin = False
                 .BlackEmail = txtAll.Text
             End If
             Try
