@@ -189,7 +189,7 @@ Public Class newaccountzeit
             account.Start = txtConnectAt.Text
             ' CInt throws on empty or non-numeric text, and the error is shown in lblError.
             account.Checktime = CInt(txtMins.Text)
-            account.Start = txtIntervallBegin.Text
+            If account.Intervall Then account.Start = txtIntervallBegin.Text
             account.Stopp = txtIntervallEnd.Text
 
             ' All three flags are cleared first, so exactly one is true after the choice below.
