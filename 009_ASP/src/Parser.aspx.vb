@@ -52,11 +52,11 @@ Partial Class Parser
         par.Received = Me.CBLFilter1.Items(10).Selected
         par.XLyris = Me.CBLFilter1.Items(11).Selected
 
-        par.PopTimeout = CInt(Me.txtpop3Timeout.Text)
-        par.SMTPTimeout = CInt(Me.txtSMTPTimeout.Text)
-        par.ConnectTimeout = CInt(Me.txtConnTimeout.Text)
-
         Try
+            par.PopTimeout = CInt(Me.txtpop3Timeout.Text)
+            par.SMTPTimeout = CInt(Me.txtSMTPTimeout.Text)
+            par.ConnectTimeout = CInt(Me.txtConnTimeout.Text)
+
             par.save()
         Catch ex As Exception
             Me.lblError.Text = ex.Message

@@ -48,7 +48,6 @@ Partial Class logging
 
         With log
             .ShortenLog = cbLogKürzen.Checked
-            .Length = CInt(txtSize.Text)
             .OldLogFormat = cbDetail.Checked
             .LogLevel = ddlLog.SelectedIndex
             .ArchivingKeepDaily = cbLogToday.Checked
@@ -64,6 +63,7 @@ Partial Class logging
                     .ArchivingPeriod = CInt(ddlTime.SelectedItem.Value)
             End Select
             Try
+                .Length = CInt(txtSize.Text)
                 .save()
             Catch ex As Exception
                 lblError.Text = ex.Message
