@@ -14,7 +14,7 @@ Partial Public Class network
                 n = n.getNetworkConfiguration()
                 txtPortPlugin.Text = n.ConfigPort
                 txtPortAdmin.Text = n.Remoteport
-                ' The list holds only the saved address. Selecting it up front gives btnSave_Click
+                ' The saved address is added first. Selecting it up front gives btnSave_Click
                 ' a SelectedItem.
                 ddlIP.Items.Add(n.IP)
                 ddlIP.Items(0).Selected = True
@@ -23,6 +23,9 @@ Partial Public Class network
                 Dim myhost As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(Dns.GetHostName())
                 If myhost.AddressList.Length > 1 Then
                     'Es wurde mehr als eine IP gefunden - Also ComboBox aktivieren
+                    For Each addr As IPAddress In myhost.AddressList
+                        If ddlIP.Items.FindByText(addr.ToString()) Is Nothing Then ddlIP.Items.Add(addr.ToString())
+                    Next
                     ddlIP.Enabled = True
                     cbIP.Enabled = True
                 Else
@@ -50,21 +53,23 @@ Partial Public Class network
     End Sub
 
     Protected Sub btnPortPlugin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPortPlugin.Click
-        ' The text is converted to Integer at the call, so non-numeric input fails before
-        ' checkport runs.
-        checkport(txtPortPlugin.Text)
+        ' The text is parsed to Integer at the call, so non-numeric input does not reach
+        ' checkport.
+        Dim port As Integer
+        If Integer.TryParse(txtPortPlugin.Text, port) Then checkport(port)
     End Sub
 
     Protected Sub btnPortAdmin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPortAdmin.Click
-        checkport(txtPortAdmin.Text)
+        Dim port As Integer
+        If Integer.TryParse(txtPortAdmin.Text, port) Then checkport(port)
     End Sub
 
     Private Sub checkport(ByVal port As Integer)
-        ' Both port fields must be filled and nonzero, whichever button was pressed.
-        If txtPortAdmin.Text.Length = 0 OrElse txtPortAdmin.Text = 0 Then
+        ' Both port fields must hold a nonzero number, whichever button was pressed.
+        If Not IsNumeric(txtPortAdmin.Text) OrElse txtPortAdmin.Text = 0 Then
             Exit Sub
         End If
-        If txtPortPlugin.Text.Length = 0 OrElse txtPortPlugin.Text = 0 Then
+        If Not IsNumeric(txtPortPlugin.Text) OrElse txtPortPlugin.Text = 0 Then
             Exit Sub
         End If
         Dim myhost As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(Dns.GetHostName())
@@ -73,12 +78,15 @@ Partial Public Class network
 
         Try
             ' If Bind succeeds, no other socket holds the port. The socket is closed in Finally so
-            ' the check releases it. It is IPv4, so AddressList(0) must be an IPv4 address.
-            Server = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            ' the check releases it. It uses the address family of AddressList(0).
+            Server = New Socket(IPa.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
             Dim ListenPoint As IPEndPoint = New IPEndPoint(IPa, port)
             If cbIP.Checked = True Then
                 For Each lItem As ListItem In ddlIP.Items
-                    Server.Bind(ListenPoint)
+                    Dim ItemIP As IPAddress = IPAddress.Parse(lItem.Text)
+                    Using ItemServer As New Socket(ItemIP.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
+                        ItemServer.Bind(New IPEndPoint(ItemIP, port))
+                    End Using
                 Next
                 lblInfo.Text = String.Format("Der Port {0} steht für alle IP Adressen frei zur Verfügung!", port)
             Else
