@@ -56,13 +56,14 @@ Public Class OutboundTests
         End Try
     End Sub
 
-    ' smtpout.aspx "SMTP Einstellungen testen": logs in at the direct server with the method of the
-    ' list (enabled by ticking "SMTP Authentifizierung"); a refused login shows the failure text.
+    ' smtpout.aspx "SMTP Einstellungen testen": logs in at the direct server with the method of its
+    ' own login boxes, whatever the smart host's list (enabled by its "SMTP Authentifizierung")
+    ' says; a refused login shows the failure text.
     <Theory>
-    <InlineData("CramMD5", "alice", "erfolgreich hergestellt")>
-    <InlineData("CramMD5", "wrong", "535")>
-    <InlineData("LoginPlain", "alice", "erfolgreich hergestellt")>
-    <InlineData("LoginPlain", "wrong", "535")>
+    <InlineData("CBCram", "alice", "erfolgreich hergestellt")>
+    <InlineData("CBCram", "wrong", "535")>
+    <InlineData("CBPlain", "alice", "erfolgreich hergestellt")>
+    <InlineData("CBPlain", "wrong", "535")>
     Public Sub SmtpOutTestsLogin(ByVal method As String, ByVal pass As String, ByVal expected As String)
         Dim browser As New Site
         browser.Open("/SMTPOUT/smtpout.aspx")
@@ -70,7 +71,10 @@ Public Class OutboundTests
         form(P & "CBAuth2") = "on"
         browser.Post(form, "", P & "CBAuth2")
         form = browser.Form(True)
-        form(P & "ddlMethode") = method
+        form(P & "ddlMethode") = "NoLogin"
+        form.Remove(P & "CBCram")
+        form.Remove(P & "CBPlain")
+        form(P & method) = "on"
         form(P & "txtPass") = pass
         browser.Post(form, P & "btnTest")
         Assert.Contains(expected, browser.Text)

@@ -86,6 +86,7 @@ Partial Public Class SMTPOUT_smtpout
             Try
                 Dim retVal As String
                 Dim tinyTest As New smtpTest
+                Dim method As Integer = ddlMethode.SelectedIndex
                 ' Without the smart host, the direct server, port and login are tested. Otherwise
                 ' the smart host fields are tested.
                 If CBSmart.Checked = False Then
@@ -93,6 +94,13 @@ Partial Public Class SMTPOUT_smtpout
                     tinyTest.Port = txtPort.Text
                     tinyTest.User = txtUser.Text
                     tinyTest.Pass = txtPass.Text
+                    If CBCram.Checked = True Then
+                        method = 1
+                    ElseIf CBPlain.Checked = True Then
+                        method = 3
+                    Else
+                        method = 2
+                    End If
                 Else
                     tinyTest.Server = txtHost.Text
                     tinyTest.Port = txtPort2.Text
@@ -101,10 +109,10 @@ Partial Public Class SMTPOUT_smtpout
                 End If
 
 
-                ' The login method always comes from ddlMethode, also when the direct server is
-                ' tested. An index outside 0 to 4 runs no test, and the success text below is
-                ' still set.
-                Select Case ddlMethode.SelectedIndex
+                ' The login method comes from ddlMethode for the smart host and from the direct
+                ' login settings for the direct server. An index outside 0 to 4 runs no test, and
+                ' the success text below is still set.
+                Select Case method
                     Case 0
                         retVal = tinyTest.NoLoginTest.ToString
                         Exit Select
