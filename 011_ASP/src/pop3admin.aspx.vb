@@ -142,10 +142,14 @@ Partial Public Class pop3admin
                 GVAdmin.DataBind()
 
             Catch ex As Exception
+                lblerror.Text = ex.Message
+                lblMails.Text = String.Empty
+                GVAdmin.DataSource = Nothing
+                GVAdmin.DataBind()
             Finally
                 ' The connection opened in FillGrid is closed here whether reading succeeds or
-                ' fails. A read error is swallowed, so lblMails and the grid keep their earlier
-                ' content.
+                ' fails. A read error is shown in lblerror, and lblMails and the grid are
+                ' cleared.
                 Account.schließen()
             End Try
         ElseIf UserAccount.Accounttyp = "IMAP" Or UserAccount.Accounttyp = "SIMAP" Then
@@ -156,6 +160,10 @@ Partial Public Class pop3admin
                 GVAdmin.DataBind()
 
             Catch ex As Exception
+                lblerror.Text = ex.Message
+                lblMails.Text = String.Empty
+                GVAdmin.DataSource = Nothing
+                GVAdmin.DataBind()
             Finally
                 imapAccount.Quit()
             End Try
@@ -169,6 +177,9 @@ Partial Public Class pop3admin
 
         Dim selectedAccount As cAccount = New cAccount
         ' The account is looked up again, because the UserAccount field is empty on this postback.
+        If LBAccounts.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         selectedAccount = UserAccount.getAccount(LBAccounts.SelectedItem.Text, LBAccounts.SelectedIndex + 1)
 
         If selectedAccount.Accounttyp = "POP3" Or selectedAccount.Accounttyp = "SPOP3" Then
@@ -187,7 +198,10 @@ Partial Public Class pop3admin
                         .verbindenSSL()
                     End If
 
-                    .anmelden()
+                    If Not .anmelden() Then
+                        lblerror.Text = "Es ist ein Fehler beim Anmelden am Server aufgetreten."
+                        Exit Sub
+                    End If
 
                     Dim I As Integer
                     For I = 0 To GVAdmin.Rows.Count - 1
@@ -199,7 +213,8 @@ Partial Public Class pop3admin
                             .löschen(GVAdmin.Rows(I).Cells(1).Text)
                         End If
                     Next
-                Catch
+                Catch ex As Exception
+                    lblerror.Text = ex.Message
                 Finally
                     .schließen()
                 End Try
@@ -221,7 +236,10 @@ Partial Public Class pop3admin
                         .verbindenSSL()
                     End If
 
-                    .anmelden()
+                    If Not .anmelden() Then
+                        lblerror.Text = "Es ist ein Fehler beim Anmelden am Server aufgetreten."
+                        Exit Sub
+                    End If
 
                     Dim I As Integer
                     ' From the last row to the first: each delete expunges, which moves the later
@@ -234,7 +252,8 @@ Partial Public Class pop3admin
                             .delete(CInt(GVAdmin.Rows(I).Cells(1).Text))
                         End If
                     Next
-                Catch
+                Catch ex As Exception
+                    lblerror.Text = ex.Message
                 Finally
                     .Quit()
                 End Try
@@ -270,8 +289,10 @@ Partial Public Class pop3admin
 
         Try
             ' This moves the window back by 20, so messages 21 to 40 become 1 to 20.
-            Session("start") = Session("start") - 20
-            Session("end") = Session("end") - 20
+            If CInt(Session("start")) > 20 Then
+                Session("start") = Session("start") - 20
+                Session("end") = Session("end") - 20
+            End If
             FillGrid()
             CreateTable(CInt(Session("start")), CInt(Session("end")))
         Catch ex As Exception
