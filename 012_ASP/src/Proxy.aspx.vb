@@ -29,9 +29,14 @@ Partial Public Class Proxy
 
         Dim pFilterBO As New cInbound.Proxy
         pFilterBO.InboundMX = cbInboundGateway.Checked
-        ' CInt throws on empty, non-numeric or out-of-range text. Nothing here catches it, so save
+        ' CInt throws on empty, non-numeric or out-of-range text. The message is shown and save
         ' is not reached.
-        pFilterBO.MaxMailNumber = CInt(txtAmount.Text)
+        Try
+            pFilterBO.MaxMailNumber = CInt(txtAmount.Text)
+        Catch ex As Exception
+            lblError.Text = ex.Message
+            Exit Sub
+        End Try
         pFilterBO.save()
 
     End Sub
