@@ -78,6 +78,27 @@ Public Class InboundTests
         Assert.Contains(expected, browser.Text)
     End Sub
 
+    ' Members.aspx pages its grid of ten rows: the second page shows the members after the tenth.
+    <Fact>
+    Public Sub MembersGridShowsItsSecondPage()
+        Dim file As String = Site.ServiceFolder & "Inbound/UserFilterconfig.xml"
+        Dim seed As String = IO.File.ReadAllText(file)
+        Try
+            Dim members As New Text.StringBuilder("<UserFilterconfig>")
+            For i As Integer = 1 To 12
+                members.Append("<member" & i & " />")
+            Next
+            IO.File.WriteAllText(file, members.Append("</UserFilterconfig>").ToString)
+            Dim browser As New Site
+            browser.Open("/SMTPIN/Members.aspx")
+            browser.Post(Nothing, "", P & "GVMember", "Page$2")
+            Assert.Contains("Filtername member11 member12", browser.Text)
+            Assert.DoesNotContain("member10", browser.Text)
+        Finally
+            IO.File.WriteAllText(file, seed)
+        End Try
+    End Sub
+
     ' cBlacklist and cFilter: the own and the public blacklist are separate lists of name and
     ' address; a keyword's probability is a number.
     <Fact>

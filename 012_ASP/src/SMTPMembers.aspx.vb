@@ -29,34 +29,39 @@ Public Class SMTPMembers
         ' The member list is built and bound only on the first request; postbacks do not reach
         ' this code.
         If Not Page.IsPostBack Then
-            Try
-                Dim oDatatable As New DataTable
-                Dim oDataColumn As DataColumn
-                Dim oDataRow As DataRow
-                Dim oDataSet As DataSet
-                oDataSet = New DataSet
-                oDataColumn = New DataColumn("Filtername")
-                oDatatable.Columns.Add(oDataColumn)
-
-                Dim members As cInbound.SMTPServer = New cInbound.SMTPServer
-                ' An empty member list gives a table with no rows, and the grid binds with nothing
-                ' to show.
-                For Each currentMem As String In members.getInboundMembers()
-                    oDataRow = oDatatable.NewRow()
-                    ' Each member string fills the single Filtername column, at index 0.
-                    oDataRow(0) = currentMem.ToString()
-                    oDatatable.Rows.Add(oDataRow)
-                Next
-                oDataSet.Tables.Add(oDatatable)
-                GVMember.DataSource = oDataSet.Tables(0)
-                GVMember.DataBind()
-
-            Catch ex As Exception
-                ' Any failure while reading members, including a Nothing list from For Each, ends
-                ' the load here, so the grid stays unbound and only the message is shown.
-                lblError.Text = ex.Message
-            End Try
+            FillGrid()
         End If
+    End Sub
+
+    ''' <summary>Binds the grid's current page with the inbound members.</summary>
+    Private Sub FillGrid()
+        Try
+            Dim oDatatable As New DataTable
+            Dim oDataColumn As DataColumn
+            Dim oDataRow As DataRow
+            Dim oDataSet As DataSet
+            oDataSet = New DataSet
+            oDataColumn = New DataColumn("Filtername")
+            oDatatable.Columns.Add(oDataColumn)
+
+            Dim members As cInbound.SMTPServer = New cInbound.SMTPServer
+            ' An empty member list gives a table with no rows, and the grid binds with nothing
+            ' to show.
+            For Each currentMem As String In members.getInboundMembers()
+                oDataRow = oDatatable.NewRow()
+                ' Each member string fills the single Filtername column, at index 0.
+                oDataRow(0) = currentMem.ToString()
+                oDatatable.Rows.Add(oDataRow)
+            Next
+            oDataSet.Tables.Add(oDatatable)
+            GVMember.DataSource = oDataSet.Tables(0)
+            GVMember.DataBind()
+
+        Catch ex As Exception
+            ' Any failure while reading members, including a Nothing list from For Each, ends
+            ' the load here, so the grid stays unbound and only the message is shown.
+            lblError.Text = ex.Message
+        End Try
     End Sub
 
     Protected Sub GVMember_Sorting(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewSortEventArgs) Handles GVMember.Sorting
@@ -64,6 +69,7 @@ Public Class SMTPMembers
 
     Protected Sub GVMember_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVMember.PageIndexChanging
         GVMember.PageIndex = e.NewPageIndex
+        FillGrid()
     End Sub
 
 End Class

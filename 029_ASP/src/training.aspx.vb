@@ -20,57 +20,62 @@ Partial Public Class training
 #Region "Pageload"
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Me.Page.IsPostBack = False Then
+            FillGrid()
+        End If
+    End Sub
+
+    ''' <summary>Binds the grid's current page with the training mails.</summary>
+    Private Sub FillGrid()
+        Try
+            'füllt das Whitelistarray
+            Learn.GetLearningList()
+            Dim traininglist As New cTraining.Training.Traininglist
+            Dim TrainingItem As New cTraining.Training.TrainingItem
+            Dim Spalte As Data.DataColumn
+            Dim Zeile As Data.DataRow
+
+            Spalte = New Data.DataColumn("Datei Name")
+            Table.Columns.Add(Spalte)
+            Spalte = New Data.DataColumn("Sender Name")
+            Table.Columns.Add(Spalte)
+            Spalte = New Data.DataColumn("Sender Email")
+            Table.Columns.Add(Spalte)
+            Spalte = New Data.DataColumn("Betreff")
+            Table.Columns.Add(Spalte)
+            Spalte = New Data.DataColumn("Empfangsdatum")
+            Table.Columns.Add(Spalte)
+            Spalte = New Data.DataColumn("Empfangszeit")
+            Table.Columns.Add(Spalte)
+            Spalte = New Data.DataColumn("Größe")
+            Table.Columns.Add(Spalte)
+
             Try
-                'füllt das Whitelistarray
-                Learn.GetLearningList()
-                Dim traininglist As New cTraining.Training.Traininglist
-                Dim TrainingItem As New cTraining.Training.TrainingItem
-                Dim Spalte As Data.DataColumn
-                Dim Zeile As Data.DataRow
-
-                Spalte = New Data.DataColumn("Datei Name")
-                Table.Columns.Add(Spalte)
-                Spalte = New Data.DataColumn("Sender Name")
-                Table.Columns.Add(Spalte)
-                Spalte = New Data.DataColumn("Sender Email")
-                Table.Columns.Add(Spalte)
-                Spalte = New Data.DataColumn("Betreff")
-                Table.Columns.Add(Spalte)
-                Spalte = New Data.DataColumn("Empfangsdatum")
-                Table.Columns.Add(Spalte)
-                Spalte = New Data.DataColumn("Empfangszeit")
-                Table.Columns.Add(Spalte)
-                Spalte = New Data.DataColumn("Größe")
-                Table.Columns.Add(Spalte)
-
-                Try
-                    traininglist = traininglist.LoadList
-                Catch ex As Exception
-                    lblError.Text = ex.Message
-                End Try
-
-                For i As Integer = 0 To traininglist.Count - 1
-                    Dim Item As cTraining.Training.TrainingItem
-                    Item = traininglist(i)
-                    Zeile = Table.NewRow
-                    Zeile.Item(0) = Item.filename
-                    Zeile.Item(1) = Item.sender
-                    Zeile.Item(2) = Item.Mail
-                    Zeile.Item(3) = Item.Subject
-                    Zeile.Item(4) = Item.Datum
-                    Zeile.Item(5) = Item.Time
-                    Zeile.Item(6) = Item.Size
-                    Table.Rows.Add(Zeile)
-                    Item = Nothing
-                Next
-
-                DS.Tables.Add(Table)
-                GVTraining.DataSource = DS.Tables(0)
-                GVTraining.DataBind()
+                traininglist = traininglist.LoadList
             Catch ex As Exception
                 lblError.Text = ex.Message
             End Try
-        End If
+
+            For i As Integer = 0 To traininglist.Count - 1
+                Dim Item As cTraining.Training.TrainingItem
+                Item = traininglist(i)
+                Zeile = Table.NewRow
+                Zeile.Item(0) = Item.filename
+                Zeile.Item(1) = Item.sender
+                Zeile.Item(2) = Item.Mail
+                Zeile.Item(3) = Item.Subject
+                Zeile.Item(4) = Item.Datum
+                Zeile.Item(5) = Item.Time
+                Zeile.Item(6) = Item.Size
+                Table.Rows.Add(Zeile)
+                Item = Nothing
+            Next
+
+            DS.Tables.Add(Table)
+            GVTraining.DataSource = DS.Tables(0)
+            GVTraining.DataBind()
+        Catch ex As Exception
+            lblError.Text = ex.Message
+        End Try
     End Sub
 
 #End Region
@@ -190,6 +195,7 @@ Partial Public Class training
 
     Protected Sub GVTraining_PageIndexChanging(ByVal sender As Object, ByVal e As GridViewPageEventArgs) Handles GVTraining.PageIndexChanging
         GVTraining.PageIndex = e.NewPageIndex
+        FillGrid()
     End Sub
 #End Region
 
