@@ -15,35 +15,7 @@ Partial Class SMTPIN_Filter
         ' would overwrite the user's selections.
         If Not Page.IsPostBack Then
             Try
-                Dim gvRow As GridViewRow
-                Dim dt As New DataTable
-                Dim ds As New DataSet
-                Dim bc As DataColumn = New DataColumn("Filtername")
-                dt.Columns.Add(bc)
-                bc = New DataColumn("Beschreibung")
-                dt.Columns.Add(bc)
-                Dim plugin As New cPlugin.Pluginlist
-                Dim dr As DataRow
-                plugin = plugin.getInboundPluginConfiguration()
-                For Each item As cPlugin.PluginItem In plugin
-                    dr = dt.NewRow
-                    dr.Item(0) = item.Filtername
-                    dr.Item(1) = item.Filtertype
-                    dt.Rows.Add(dr)
-                Next
-                ds.Tables.Add(dt)
-                GVPlugin.DataSource = ds.Tables(0)
-                GVPlugin.DataBind()
-
-                For Each item As cPlugin.PluginItem In plugin
-                    For Each gvRow In GVPlugin.Rows
-                        ' Rows are matched by the name text in cell 1, so that column must stay in
-                        ' place.
-                        If gvRow.Cells(1).Text = item.Filtername Then
-                            CType(gvRow.Cells(0).FindControl("Check"), CheckBox).Checked = item.Filteractive
-                        End If
-                    Next
-                Next
+                FillGrid()
                 Dim inboundProxy As New cInbound.Proxy
                 inboundProxy.getProxyConfiguration()
                 ' Only 0, 25, 50, 75 and 100 map to list positions 0 to 4; any other value leaves
@@ -67,7 +39,7 @@ Partial Class SMTPIN_Filter
                     If .Ignorehtmltags Then CBLConfig.Items(4).Selected = True
                     If .Learnblocked Then CBLConfig.Items(2).Selected = True
                     If .Learnfriends Then CBLConfig.Items(1).Selected = True
-                    If .Learnresend Then CBLConfig.Items(4).Selected = True
+                    If .Learnresend Then CBLConfig.Items(3).Selected = True
                     If .Sendspam Then CBLConfig.Items(0).Selected = True
                 End With
             Catch ex As Exception
@@ -86,6 +58,44 @@ Partial Class SMTPIN_Filter
     Protected Sub GVPlugin_PageIndexChanging(sender As Object, e As GridViewPageEventArgs) Handles GVPlugin.PageIndexChanging
 
         GVPlugin.PageIndex = e.NewPageIndex
+        Try
+            FillGrid()
+        Catch ex As Exception
+            lblError.Text = ex.Message
+        End Try
+    End Sub
+
+    ''' <summary>Binds the grid's current page with the inbound plugins and ticks the active ones.</summary>
+    Private Sub FillGrid()
+        Dim gvRow As GridViewRow
+        Dim dt As New DataTable
+        Dim ds As New DataSet
+        Dim bc As DataColumn = New DataColumn("Filtername")
+        dt.Columns.Add(bc)
+        bc = New DataColumn("Beschreibung")
+        dt.Columns.Add(bc)
+        Dim plugin As New cPlugin.Pluginlist
+        Dim dr As DataRow
+        plugin = plugin.getInboundPluginConfiguration()
+        For Each item As cPlugin.PluginItem In plugin
+            dr = dt.NewRow
+            dr.Item(0) = item.Filtername
+            dr.Item(1) = item.Filtertype
+            dt.Rows.Add(dr)
+        Next
+        ds.Tables.Add(dt)
+        GVPlugin.DataSource = ds.Tables(0)
+        GVPlugin.DataBind()
+
+        For Each item As cPlugin.PluginItem In plugin
+            For Each gvRow In GVPlugin.Rows
+                ' Rows are matched by the name text in cell 1, so that column must stay in
+                ' place.
+                If gvRow.Cells(1).Text = item.Filtername Then
+                    CType(gvRow.Cells(0).FindControl("Check"), CheckBox).Checked = item.Filteractive
+                End If
+            Next
+        Next
     End Sub
 #End Region
 End Class
