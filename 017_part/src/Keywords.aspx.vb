@@ -12,45 +12,46 @@ Public Class SMTPOUT_Sperrwoerter
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        ' The grid is filled only on the first request; postbacks keep the rows the grid already
-        ' holds instead of reloading the list.
+        ' Page_Load fills the grid only on the first request; a page change reloads the list in
+        ' GVSperr_PageIndexChanging.
         If Page.IsPostBack = False Then
-            Dim dt As DataTable = New DataTable()
-            Dim ds As DataSet = New DataSet()
-            Try
-                Dim thereader As System.Xml.XmlReader = New System.Xml.XmlTextReader(Globals.getServerpath + "LanmetorMCSFilters.XML")
-                Dim col As DataColumn = New DataColumn("Name")
-                dt.Columns.Add(col)
-                ' Rows are filled by column index, so "Name" must stay the first column added and
-                ' "Wahrscheinlichkeit" the second.
-                col = New DataColumn("Wahrscheinlichkeit")
-                dt.Columns.Add(col)
-
-                Dim kwl As cFilter.Keywordlist = New cFilter.Keywordlist()
-                ' The list this call returns replaces the empty instance created above.
-                kwl = kwl.getPublicKeywordlist()
-
-                For Each k As cFilter.Keyword In kwl
-                    Dim row As DataRow = dt.NewRow
-                    row(0) = k.Keyword
-                    row(1) = k.Propability
-                    dt.Rows.Add(row)
-                Next
-
-                ds.Tables.Add(dt)
-                GVSperr.DataSource = ds.Tables(0)
-                GVSperr.DataBind()
-
-            Catch ex As Exception
-                ' Any failure while loading puts only the exception message in lblError, and the
-                ' grid is not bound.
-                lblError.Text = ex.Message()
-            End Try
-
-
+            FillGrid()
         End If
+    End Sub
 
+    ''' <summary>Binds the grid's current page with the public keyword list.</summary>
+    Private Sub FillGrid()
+        Dim dt As DataTable = New DataTable()
+        Dim ds As DataSet = New DataSet()
+        Try
+            Dim thereader As System.Xml.XmlReader = New System.Xml.XmlTextReader(Globals.getServerpath + "LanmetorMCSFilters.XML")
+            Dim col As DataColumn = New DataColumn("Name")
+            dt.Columns.Add(col)
+            ' Rows are filled by column index, so "Name" must stay the first column added and
+            ' "Wahrscheinlichkeit" the second.
+            col = New DataColumn("Wahrscheinlichkeit")
+            dt.Columns.Add(col)
 
+            Dim kwl As cFilter.Keywordlist = New cFilter.Keywordlist()
+            ' The list this call returns replaces the empty instance created above.
+            kwl = kwl.getPublicKeywordlist()
+
+            For Each k As cFilter.Keyword In kwl
+                Dim row As DataRow = dt.NewRow
+                row(0) = k.Keyword
+                row(1) = k.Propability
+                dt.Rows.Add(row)
+            Next
+
+            ds.Tables.Add(dt)
+            GVSperr.DataSource = ds.Tables(0)
+            GVSperr.DataBind()
+
+        Catch ex As Exception
+            ' Any failure while loading puts only the exception message in lblError, and the
+            ' grid is not bound.
+            lblError.Text = ex.Message()
+        End Try
     End Sub
 
 
@@ -60,5 +61,6 @@ Public Class SMTPOUT_Sperrwoerter
 
     Protected Sub GVSperr_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVSperr.PageIndexChanging
         GVSperr.PageIndex = e.NewPageIndex
+        FillGrid()
     End Sub
 End Class
