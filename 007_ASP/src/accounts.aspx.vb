@@ -119,5 +119,6 @@ Public Class newaccount
 
     Protected Sub GVKonten_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVKonten.PageIndexChanging
         GVKonten.PageIndex = e.NewPageIndex
+        GVKonten.DataBind()
     End Sub
 End Class

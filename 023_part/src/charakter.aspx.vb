@@ -61,5 +61,6 @@ Partial Public Class SpamFilter_Charakter : Inherits System.Web.UI.Page : Implem
     Protected Sub GVFilter_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVFilter.PageIndexChanging
         'Auslösen, wenn die Grdiview seiten wechseln soll
         GVFilter.PageIndex = e.NewPageIndex
+        GVFilter.DataBind()
     End Sub
 End Class
