@@ -26,49 +26,7 @@ Partial Class newaccountfilter
                 ' current page. Reordering the Add calls changes which item this selects.
                 MainMenu.Items(2).Selected = True
 
-                'Plugins auflisten
-                Dim t As DataTable
-                Dim d As DataSet
-                Dim cc As DataColumn
-                t = New DataTable
-
-                d = New DataSet
-
-                cc = New DataColumn("Filtername")
-                t.Columns.Add(cc)
-
-                cc = New DataColumn("Beschreibung")
-                t.Columns.Add(cc)
-
-                Dim plugin As New cPlugin.Pluginlist
-
-                plugin = plugin.getGlobalPluginConfiguration(Request.QueryString("name"))
-
-                Dim z As DataRow
-                For Each El As cPlugin.PluginItem In plugin
-                    z = t.NewRow
-                    z(0) = El.Filtername
-                    ' The plugin's Filtertype is stored in the "Beschreibung" column.
-                    z(1) = El.Filtertype
-                    t.Rows.Add(z)
-                Next
-
-                d.Tables.Add(t)
-
-                GVPlugins.DataSource = d.Tables(0)
-                GVPlugins.DataBind()
-
-                'Plugins aktivieren
-                For Each el As cPlugin.PluginItem In plugin
-                    For Each zw As GridViewRow In GVPlugins.Rows
-                        ' Rows are matched by the plugin name shown in cell 1. The "Check"
-                        ' checkbox found in cell 0 takes that plugin's active state.
-                        If zw.Cells(1).Text = el.Filtername Then
-                            CType(zw.Cells(0).FindControl("Check"), CheckBox).Checked = el.Filteractive
-                        End If
-
-                    Next
-                Next
+                FillGrid()
 
                 'load data from database
                 Dim account As cAccount
@@ -211,5 +169,57 @@ Partial Class newaccountfilter
 
     Protected Sub GVPlugins_PageIndexChanging(sender As Object, e As GridViewPageEventArgs) Handles GVPlugins.PageIndexChanging
         GVPlugins.PageIndex = e.NewPageIndex
+        Try
+            FillGrid()
+        Catch ex As Exception
+            lblError.Text = ex.Message
+        End Try
+    End Sub
+
+    ''' <summary>Binds the grid's current page with the account's plugins and ticks the active ones.</summary>
+    Private Sub FillGrid()
+        'Plugins auflisten
+        Dim t As DataTable
+        Dim d As DataSet
+        Dim cc As DataColumn
+        t = New DataTable
+
+        d = New DataSet
+
+        cc = New DataColumn("Filtername")
+        t.Columns.Add(cc)
+
+        cc = New DataColumn("Beschreibung")
+        t.Columns.Add(cc)
+
+        Dim plugin As New cPlugin.Pluginlist
+
+        plugin = plugin.getGlobalPluginConfiguration(Request.QueryString("name"))
+
+        Dim z As DataRow
+        For Each El As cPlugin.PluginItem In plugin
+            z = t.NewRow
+            z(0) = El.Filtername
+            ' The plugin's Filtertype is stored in the "Beschreibung" column.
+            z(1) = El.Filtertype
+            t.Rows.Add(z)
+        Next
+
+        d.Tables.Add(t)
+
+        GVPlugins.DataSource = d.Tables(0)
+        GVPlugins.DataBind()
+
+        'Plugins aktivieren
+        For Each el As cPlugin.PluginItem In plugin
+            For Each zw As GridViewRow In GVPlugins.Rows
+                ' Rows are matched by the plugin name shown in cell 1. The "Check"
+                ' checkbox found in cell 0 takes that plugin's active state.
+                If zw.Cells(1).Text = el.Filtername Then
+                    CType(zw.Cells(0).FindControl("Check"), CheckBox).Checked = el.Filteractive
+                End If
+
+            Next
+        Next
     End Sub
 End Class
