@@ -23,25 +23,21 @@ Public Class Relay
         ' here would add every address twice.
         If (Not Page.IsPostBack) Then
             Dim OutboundConfig As New cOutbound.Outbound
-            Try
-                OutboundConfig = OutboundConfig.getOutboundConfiguration
+            OutboundConfig = OutboundConfig.getOutboundConfiguration
 
-                ' This assumes the check box list has at least two items: item 0 is selected when
-                ' allowIPS is true, item 1 otherwise.
-                If OutboundConfig.allowIPS = True Then
-                    cblRelay.Items(0).Selected = True
-                Else
-                    cblRelay.Items(1).Selected = True
-                End If
+            ' This assumes the check box list has at least two items: item 0 is selected when
+            ' allowIPS is true, item 1 otherwise.
+            If OutboundConfig.allowIPS = True Then
+                cblRelay.Items(0).Selected = True
+            Else
+                cblRelay.Items(1).Selected = True
+            End If
 
-                Dim strAllowedComputer As String
-                For Each strAllowedComputer In OutboundConfig.Allowed_Computers
-                    lbIps.Items.Add(strAllowedComputer.ToString)
-                Next
+            Dim strAllowedComputer As String
+            For Each strAllowedComputer In OutboundConfig.Allowed_Computers
+                lbIps.Items.Add(strAllowedComputer.ToString)
+            Next
 
-            Catch ex As Exception
-
-            End Try
     
         End If
 
