@@ -37,6 +37,7 @@ Partial Class connection
                     ' The TcpClient constructor connects at once, so an unreachable host or closed
                     ' port throws here before the protocol test runs.
                     connection = New TcpClient(host, port)
+                    connection.Close()
                 End With
                 ' An Accounttyp other than these four adds nothing to the output.
                 Select Case account.Accounttyp
@@ -84,7 +85,7 @@ Partial Class connection
                         Case 1
                             txtAusgabe.Text = smtpTest.CramTest().ToString
                         Case 2
-                            txtAusgabe.Text = smtpTest.CramTest().ToString
+                            txtAusgabe.Text = smtpTest.AuthLoginTest().ToString
                         Case 3
                             txtAusgabe.Text = smtpTest.PlainLoginTest().ToString
                         Case 4
@@ -95,6 +96,7 @@ Partial Class connection
                 End If
             Else
                 Dim smtpTest As New smtpTest
+                Dim method As Integer = outbound.method
                 ' Cleared before the outbound test so that a failure leaves no output from an
                 ' earlier run.
                 txtAusgabe.Text = ""
@@ -106,17 +108,24 @@ Partial Class connection
                     smtpTest.Port = outbound.port
                     smtpTest.User = outbound.smtpuser
                     smtpTest.Pass = outbound.smtppass
+                    If outbound.methodCram = True Then
+                        method = 1
+                    ElseIf outbound.methodPlain = True Then
+                        method = 3
+                    Else
+                        method = 2
+                    End If
                 Else
                     smtpTest.Server = outbound.RemoteProxyServer
                     smtpTest.Port = outbound.RemoteProxyPort
                     smtpTest.User = outbound.SmartSMTPUser
                     smtpTest.Pass = outbound.SmartSMTPPass
                 End If
-                ' Either flag selects an authenticated test, and outbound.method then picks the
-                ' handshake.
+                ' Either flag selects an authenticated test. The handshake comes from the direct
+                ' login settings for the plain server and from outbound.method for the smart host.
                 If outbound.UseSMTPAuth = True Or outbound.smartUseSMTPAuth = True Then
 
-                    Select Case outbound.method
+                    Select Case method
                         Case 0
                             txtAusgabe.Text = smtpTest.NoLoginTest().ToString
                         Case 1
