@@ -83,9 +83,10 @@ Public Class SpamFilter_Pluginlist
 
 
     ''' <summary>
-    ''' Only the new index is stored here.
+    ''' Stores the new index and rebinds the data source set in Page_Load.
     ''' </summary>
     Protected Sub GVPlugin_PageIndexChanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles GVPlugin.PageIndexChanging
         GVPlugin.PageIndex = e.NewPageIndex
+        GVPlugin.DataBind()
     End Sub
 End Class
