@@ -40,7 +40,7 @@ Partial Class SpamFilter_Attachment
             GVFilter.DataBind()
 
             ' GVFilter holds its own copy, so the shared table can be emptied. Removing it from the
-            ' DataSet is required because Tables.Add at 191 throws if the table still belongs to
+            ' DataSet is required because the Tables.Add below throws if the table still belongs to
             ' it.
             list_values.Rows.Clear()
             list_values.Columns.Clear()
