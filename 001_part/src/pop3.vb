@@ -291,16 +291,14 @@ Public Class pop3
         If _anzahlmails < ende Then ende = _anzahlmails
 
         For i As Integer = start To ende
-            ' TOP n 0 asks for headers only. Reading stops at the blank line that ends the header
-            ' block.
+            ' TOP n 0 asks for headers only. The header ends at the blank line; the rest of the
+            ' reply, up to its closing ".", is read past.
             sendData = "TOP " & i & " 0" & vbNewLine
 
             If _usessl = False Then
-                If nreader Is Nothing Then nreader = New StreamReader(nst)
                 nst.Write(System.Text.Encoding.ASCII.GetBytes(sendData), 0, System.Text.Encoding.ASCII.GetBytes(sendData).Length)
             Else
                 sslstream.Write(System.Text.Encoding.ASCII.GetBytes(sendData), 0, System.Text.Encoding.ASCII.GetBytes(sendData).Length)
-                If nreader Is Nothing Then nreader = New StreamReader(sslstream)
             End If
             header = ""
             Do
