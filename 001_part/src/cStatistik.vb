@@ -303,56 +303,51 @@ Public Class StatistikItemcollection
 
         For Each item As Statistikitem In Me
             If item.User = Username Then
-                If item.datum.Date >= Date.Now.Date.AddDays(-6) Then
-                    If item.datum.Date <= Date.Now.Date.AddDays(6) Then
-                        Select Case Date.Now.DayOfWeek
-                            Case DayOfWeek.Monday
-                                If Date.Now.Date <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date.AddDays(6) Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                            Case DayOfWeek.Tuesday
-                                If Date.Now.Date.AddDays(-1) <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date.AddDays(5) Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                            Case DayOfWeek.Wednesday
-                                If Date.Now.Date.AddDays(-2) <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date.AddDays(4) Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                            Case DayOfWeek.Thursday
-                                If Date.Now.Date.AddDays(-3) <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date.AddDays(3) Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                            Case DayOfWeek.Friday
-                                If Date.Now.Date.AddDays(-4) <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date.AddDays(2) Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                            Case DayOfWeek.Saturday
-                                If Date.Now.Date.AddDays(-5) <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date.AddDays(1) Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                            Case DayOfWeek.Sunday
-                                If Date.Now.Date.AddDays(-6) <= item.datum.Date Then
-                                    If item.datum.Date <= Date.Now.Date Then
-                                        output.Add(item)
-                                    End If
-                                End If
-                        End Select
+                Select Case Date.Now.DayOfWeek
+                    Case DayOfWeek.Monday
+                        If Date.Now.Date <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date.AddDays(6) Then
+                                output.Add(item)
+                            End If
+                        End If
+                    Case DayOfWeek.Tuesday
+                        If Date.Now.Date.AddDays(-1) <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date.AddDays(5) Then
+                                output.Add(item)
+                            End If
+                        End If
+                    Case DayOfWeek.Wednesday
+                        If Date.Now.Date.AddDays(-2) <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date.AddDays(4) Then
+                                output.Add(item)
+                            End If
+                        End If
+                    Case DayOfWeek.Thursday
+                        If Date.Now.Date.AddDays(-3) <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date.AddDays(3) Then
+                                output.Add(item)
+                            End If
+                        End If
+                    Case DayOfWeek.Friday
+                        If Date.Now.Date.AddDays(-4) <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date.AddDays(2) Then
+                                output.Add(item)
+                            End If
+                        End If
+                    Case DayOfWeek.Saturday
+                        If Date.Now.Date.AddDays(-5) <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date.AddDays(1) Then
+                                output.Add(item)
+                            End If
+                        End If
+                    Case DayOfWeek.Sunday
+                        If Date.Now.Date.AddDays(-6) <= item.datum.Date Then
+                            If item.datum.Date <= Date.Now.Date Then
+                                output.Add(item)
+                            End If
+                        End If
+                End Select
 
-
-                    End If
-                End If
             End If
         Next
 
