@@ -53,7 +53,7 @@ Public Class UpdateTests
     End Sub
 
     ' The plugin comes only as a zip: it is unpacked into the temp folder and copied into Plugins,
-    ' the old one kept as Linksfilter.old. The zip library's trial renames an unpacked file now and
+    ' the old one kept as Linksfilter.dll.old. The zip library's trial renames an unpacked file now and
     ' then, so the install is tried up to eight times.
     <Fact>
     Public Sub PluginUpdateIsUnzippedIntoPlugins()
@@ -71,9 +71,32 @@ Public Class UpdateTests
             Assert.Equal("1.3.0.0", FileVersionInfo.GetVersionInfo(installed).FileVersion)
             Assert.Contains("Das Update wurde erfolgreich durchgeführt", browser.Text)
             Assert.DoesNotContain("Linksfilter.dll", browser.Text)
+            Assert.Equal("1.2.0.0", FileVersionInfo.GetVersionInfo(installed & ".old").FileVersion)
         Finally
             File.WriteAllBytes(installed, before)
-            File.Delete(Site.ServiceFolder & "Plugins/Linksfilter.old")
+            File.Delete(installed & ".old")
+        End Try
+    End Sub
+
+    ' A record is older when its first differing part is lower (0.5.3.0 against the plugin's
+    ' 1.2.0.0), so it is not offered. With more records than the grid's five rows, Install goes
+    ' over the rows shown.
+    <Fact>
+    Public Sub OlderRecordIsNotOfferedAndInstallKeepsToTheShownRows()
+        Dim list As String = Path.Combine(Site.Root, "run", "updates", "updates.txt")
+        Dim before As String = File.ReadAllText(list)
+        Try
+            File.WriteAllText(list, before & String.Join(vbCrLf, New String() {
+                "title=Link-Filter (alt)", "version=0.5.3.0", "file=Linksfilter.dll",
+                "title=a", "version=1.0.0.0", "file=nowhere-a.dll", "title=b", "version=1.0.0.0", "file=nowhere-b.dll",
+                "title=c", "version=1.0.0.0", "file=nowhere-c.dll"}) & vbCrLf)
+            Dim browser As New Site
+            browser.Open("/Info/Info.aspx")
+            Assert.DoesNotContain("Link-Filter (alt)", browser.Text)
+            browser.Post(Nothing, "ctl00$ContentPlaceHolder1$btnInstall")
+            Assert.Equal("", browser.Label("lblError"))
+        Finally
+            File.WriteAllText(list, before)
         End Try
     End Sub
 

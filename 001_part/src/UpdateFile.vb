@@ -83,10 +83,10 @@ Public Class UpdateFile
         End If
 
         If IO.File.Exists(FileFullName) Then
-            If IO.File.Exists(FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old")) Then
-                IO.File.Delete(FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old"))
+            If IO.File.Exists(FileFullName & ".old") Then
+                IO.File.Delete(FileFullName & ".old")
             End If
-            IO.File.Copy(FileFullName, FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old"))
+            IO.File.Copy(FileFullName, FileFullName & ".old")
             IO.File.Delete(FileFullName)
         End If
 
@@ -142,10 +142,10 @@ Public Class UpdateFile
         End If
 
         If IO.File.Exists(FileFullName) Then
-            If IO.File.Exists(FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old")) Then
-                IO.File.Delete(FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old"))
+            If IO.File.Exists(FileFullName & ".old") Then
+                IO.File.Delete(FileFullName & ".old")
             End If
-            IO.File.Copy(FileFullName, FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old"))
+            IO.File.Copy(FileFullName, FileFullName & ".old")
             IO.File.Delete(FileFullName)
         End If
 
@@ -212,10 +212,10 @@ Public Class UpdateFile
         End If
 
         If IO.File.Exists(FileFullName) Then
-            If IO.File.Exists(FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old")) Then
-                IO.File.Delete(FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old"))
+            If IO.File.Exists(FileFullName & ".old") Then
+                IO.File.Delete(FileFullName & ".old")
             End If
-            IO.File.Copy(FileFullName, FileFullName.Replace(FileFullName.Substring(FileFullName.IndexOf(".")), ".old"))
+            IO.File.Copy(FileFullName, FileFullName & ".old")
             IO.File.Delete(FileFullName)
 
         End If

@@ -94,11 +94,11 @@ Public Class cUpdater
             LocalFileVer = FileVersionInfo.GetVersionInfo(LocalFilePath)
             If (LocalFileVer.FileMajorPart < intMajor) Then
                 Return False
-            ElseIf (LocalFileVer.FileMinorPart < intMinor) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart < intMinor) Then
                 Return False
-            ElseIf (LocalFileVer.FileBuildPart < intBuild) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart < intBuild) Then
                 Return False
-            ElseIf (LocalFileVer.FilePrivatePart < intPrivate) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart = intBuild AndAlso LocalFileVer.FilePrivatePart < intPrivate) Then
                 Return False
             Else
                 Return True
@@ -113,11 +113,11 @@ Public Class cUpdater
                 Dim verArry() As String = verstr.Split(sep)
                 If Integer.Parse(verArry(0)) < intMajor Then
                     Return False
-                ElseIf Integer.Parse(verArry(1)) < intMinor Then
+                ElseIf Integer.Parse(verArry(0)) = intMajor AndAlso Integer.Parse(verArry(1)) < intMinor Then
                     Return False
-                ElseIf Integer.Parse(verArry(2)) < intBuild Then
+                ElseIf Integer.Parse(verArry(0)) = intMajor AndAlso Integer.Parse(verArry(1)) = intMinor AndAlso Integer.Parse(verArry(2)) < intBuild Then
                     Return False
-                ElseIf Integer.Parse(verArry(3)) < intPrivate Then
+                ElseIf Integer.Parse(verArry(0)) = intMajor AndAlso Integer.Parse(verArry(1)) = intMinor AndAlso Integer.Parse(verArry(2)) = intBuild AndAlso Integer.Parse(verArry(3)) < intPrivate Then
                     Return False
                 End If
                 xmldoc = Nothing
@@ -125,11 +125,11 @@ Public Class cUpdater
                 LocalFileVer = FileVersionInfo.GetVersionInfo(Globals.getServerpath & "Plugins\" & UpdateFile.Filename)
                 If (LocalFileVer.FileMajorPart < intMajor) Then
                     Return False
-                ElseIf (LocalFileVer.FileMinorPart < intMinor) Then
+                ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart < intMinor) Then
                     Return False
-                ElseIf (LocalFileVer.FileBuildPart < intBuild) Then
+                ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart < intBuild) Then
                     Return False
-                ElseIf (LocalFileVer.FilePrivatePart < intPrivate) Then
+                ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart = intBuild AndAlso LocalFileVer.FilePrivatePart < intPrivate) Then
                     Return False
                 End If
             End If
@@ -138,11 +138,11 @@ Public Class cUpdater
             LocalFileVer = FileVersionInfo.GetVersionInfo(Globals.getServerpath & "Clients\" & UpdateFile.Filename)
             If (LocalFileVer.FileMajorPart < intMajor) Then
                 Return False
-            ElseIf (LocalFileVer.FileMinorPart < intMinor) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart < intMinor) Then
                 Return False
-            ElseIf (LocalFileVer.FileBuildPart < intBuild) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart < intBuild) Then
                 Return False
-            ElseIf (LocalFileVer.FilePrivatePart < intPrivate) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart = intBuild AndAlso LocalFileVer.FilePrivatePart < intPrivate) Then
                 Return False
             Else
                 Return True
@@ -151,11 +151,11 @@ Public Class cUpdater
             LocalFileVer = FileVersionInfo.GetVersionInfo(Environment.GetFolderPath(Environment.SpecialFolder.System) & "\" & UpdateFile.Filename)
             If (LocalFileVer.FileMajorPart < intMajor) Then
                 Return False
-            ElseIf (LocalFileVer.FileMinorPart < intMinor) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart < intMinor) Then
                 Return False
-            ElseIf (LocalFileVer.FileBuildPart < intBuild) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart < intBuild) Then
                 Return False
-            ElseIf (LocalFileVer.FilePrivatePart < intPrivate) Then
+            ElseIf (LocalFileVer.FileMajorPart = intMajor AndAlso LocalFileVer.FileMinorPart = intMinor AndAlso LocalFileVer.FileBuildPart = intBuild AndAlso LocalFileVer.FilePrivatePart < intPrivate) Then
                 Return False
             Else
                 Return True

@@ -199,7 +199,7 @@ Public Class Info
         Try
             Dim curUpdateFile As UpdateFile
 
-            For index As Integer = 0 To Updatefilelist.Count - 1
+            For index As Integer = 0 To GVUpdates.Rows.Count - 1
                 Dim mybox As CheckBox = CType(GVUpdates.Rows(index).Cells(0).FindControl("Check"), CheckBox)
 
                 If mybox.Checked Then
