@@ -155,7 +155,7 @@ Public Class KontoTests
     End Sub
 
     ' cAccount: what save writes is what getAccount reads back through the service (allowanonym
-    ' under its written name); a False flag is never written.
+    ' under its written name), a flag switched off included.
     <Fact>
     Public Sub AccountSaveIsReadBack()
         Globals.Serverpath = Site.ServiceFolder
@@ -171,7 +171,7 @@ Public Class KontoTests
             Dim again As cAccount = New cAccount().getAccount("bob", 2)
             Assert.True(again.Allow_Anonym)
             Assert.Equal(1143, again.Port)
-            Assert.True(again.Mails_behalten)
+            Assert.False(again.Mails_behalten)
         Finally
             File.WriteAllBytes(settings, before)
         End Try

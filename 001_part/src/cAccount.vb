@@ -690,21 +690,15 @@ Public Class cAccount
         With Account
             nl = xml.GetElementsByTagName(.Accountname)
 
-                If .SingleAccount = True Then
-                    nl(0).ChildNodes(0).Attributes(0).Value = .SingleAccount
-                End If
+                nl(0).ChildNodes(0).Attributes(0).Value = .SingleAccount
 
-                If .Mails_behalten = True Then
-                    nl(0).ChildNodes(1).Attributes(0).Value = .Mails_behalten
-                End If
+                nl(0).ChildNodes(1).Attributes(0).Value = .Mails_behalten
 
                 If .Path <> vbNullString Then
                     nl(0).ChildNodes(2).InnerText = .Path
                 End If
 
-                If .Allow_Anonym = True Then
-                    nl(0).ChildNodes(3).InnerText = .Allow_Anonym
-                End If
+                nl(0).ChildNodes(3).InnerText = .Allow_Anonym
 
                 If .Address <> vbNullString Then
                     nl(0).ChildNodes(4).InnerText = .Address
@@ -718,13 +712,9 @@ Public Class cAccount
                     nl(0).ChildNodes(6).InnerText = .Accounttyp
                 End If
 
-                If .Port <> 0 Then
-                    nl(0).ChildNodes(7).InnerText = .Port
-                End If
+                nl(0).ChildNodes(7).InnerText = .Port
 
-                If .maxmailnumber <> 0 Then
-                    nl(0).ChildNodes(8).InnerText = .maxmailnumber
-                End If
+                nl(0).ChildNodes(8).InnerText = .maxmailnumber
 
                 If .Pass <> vbNullString Then
                     nl(0).ChildNodes(9).InnerText = .Pass
@@ -734,49 +724,29 @@ Public Class cAccount
                     nl(0).ChildNodes(10).InnerText = .User
                 End If
 
-                If .Sendspam = True Then
-                    nl(0).ChildNodes(11).InnerText = .Sendspam
-                End If
+                nl(0).ChildNodes(11).InnerText = .Sendspam
 
-                If .Aggressivity <> 0 Then
-                    nl(0).ChildNodes(12).InnerText = .Aggressivity
-                End If
+                nl(0).ChildNodes(12).InnerText = .Aggressivity
 
                 If .Learningmethod <> vbNullString Then
                     nl(0).ChildNodes(13).InnerText = .Learningmethod
                 End If
 
-                If .strongrule = True Then
-                    nl(0).ChildNodes(14).InnerText = .strongrule
-                End If
+                nl(0).ChildNodes(14).InnerText = .strongrule
 
-                If .learnfriends = True Then
-                    nl(0).ChildNodes(15).InnerText = .learnfriends
-                End If
+                nl(0).ChildNodes(15).InnerText = .learnfriends
 
-                If .Learnblocked = True Then
-                    nl(0).ChildNodes(16).InnerText = .Learnblocked
-                End If
+                nl(0).ChildNodes(16).InnerText = .Learnblocked
 
-                If .Learnresend = True Then
-                    nl(0).ChildNodes(17).InnerText = .Learnresend
-                End If
+                nl(0).ChildNodes(17).InnerText = .Learnresend
 
-                If .Ignorehtmltags = True Then
-                    nl(0).ChildNodes(18).InnerText = .Ignorehtmltags
-                End If
+                nl(0).ChildNodes(18).InnerText = .Ignorehtmltags
 
-                If .Recheckfriends = True Then
-                    nl(0).ChildNodes(19).InnerText = .Recheckfriends
-                End If
+                nl(0).ChildNodes(19).InnerText = .Recheckfriends
 
-                If .Intervall = True Then
-                    nl(0).ChildNodes(20).InnerText = .Intervall
-                End If
+                nl(0).ChildNodes(20).InnerText = .Intervall
 
-                If .Checktime <> 0 Then
-                    nl(0).ChildNodes(21).InnerText = .Checktime
-                End If
+                nl(0).ChildNodes(21).InnerText = .Checktime
 
                 If .Start <> vbNullString Then
                     nl(0).ChildNodes(22).InnerText = .Start
@@ -786,25 +756,15 @@ Public Class cAccount
                     nl(0).ChildNodes(23).InnerText = .Stopp
                 End If
 
-                If .Attachmentextract = True Then
-                    nl(0).ChildNodes(24).InnerText = .Attachmentextract
-                End If
+                nl(0).ChildNodes(24).InnerText = .Attachmentextract
 
-                If .Schedule_daily = True Then
-                    nl(0).ChildNodes(25).InnerText = .Schedule_daily
-                End If
+                nl(0).ChildNodes(25).InnerText = .Schedule_daily
 
-                If .Schedule_weekly = True Then
-                    nl(0).ChildNodes(26).Attributes(0).Value = .Schedule_weekly
-                End If
+                nl(0).ChildNodes(26).Attributes(0).Value = .Schedule_weekly
 
-                If .Schedule_monthly = True Then
-                    nl(0).ChildNodes(27).Attributes(0).Value = .Schedule_monthly
-                End If
+                nl(0).ChildNodes(27).Attributes(0).Value = .Schedule_monthly
 
-                If .Mailsize = True Then
-                    nl(0).ChildNodes(28).Attributes(0).Value = .Mailsize
-                End If
+                nl(0).ChildNodes(28).Attributes(0).Value = .Mailsize
         End With
 
         xml.Save(getServerpath() & "VisendoMCS.xml")
