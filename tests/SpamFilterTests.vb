@@ -95,12 +95,14 @@ Public Class SpamFilterTests
     End Sub
 
     ' globalfilter.aspx: step 1 and step 2 show the settings (Next reads the whitelist action and
-    ' the maximum size), Finish saves both steps, and the next visit shows what was saved.
+    ' the maximum size), Finish saves both steps, and the next visit shows what was saved. The
+    ' global warning, which the wizard does not show, keeps its stored value.
     <Fact>
     Public Sub GlobalFilterWizardShowsAndSavesSettings()
         Dim file As String = Site.ServiceFolder & "LanmetorMCS.XML"
         Dim seed As String = IO.File.ReadAllText(file)
         Try
+            IO.File.WriteAllText(file, seed.Replace("<GlobalWarning>False</GlobalWarning>", "<GlobalWarning>True</GlobalWarning>"))
             Dim browser As New Site
             browser.Open("/SpamFilter/globalfilter.aspx")
             Assert.NotNull(browser.Value("CBLFilter$0"))
@@ -134,6 +136,7 @@ Public Class SpamFilterTests
             For Each setting As String In {"Blacklist=""True""", "Whitelist=""False""", "ReCheckFriends=""False""", "Plugin_Filter=""False""", "Word_Filter=""False""", "Ignore_HTMLtags=""True"""}
                 Assert.Contains(setting, options)
             Next
+            Assert.Contains("<GlobalWarning>True</GlobalWarning>", IO.File.ReadAllText(file))
 
             Dim again As New Site
             again.Open("/SpamFilter/globalfilter.aspx")

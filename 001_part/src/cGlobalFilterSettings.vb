@@ -252,8 +252,7 @@ Public Class cGlobalFilterSettings
         End Property
 
         ''' <summary>
-        ''' Method and Command are set before any field is read. GlobalWarning is not read here and
-        ''' keeps its current value, but save writes it back anyway. Returns this same instance.
+        ''' Method and Command are set before any field is read. Returns this same instance.
         ''' </summary>
         Public Function getGlobalConfiguration() As GlobalFilterSettings
             Method = "get"
@@ -279,6 +278,7 @@ Public Class cGlobalFilterSettings
             _Days = getConfigField("Days")
             _Size = getConfigField("KB")
             _AutoUpdate = getConfigField("on")
+            _GlobalWarning = getConfigField("GlobalWarning")
             Return Me
         End Function
 

@@ -139,9 +139,10 @@ Partial Class globalfilter
     ''' </summary>
     Private Sub save()
         Try
-            ' A new settings object is filled entirely from the controls, so every control on both
-            ' steps must hold a value before Finish.
-            Dim oGlobalFilterSettings As New cGlobalFilterSettings.GlobalFilterSettings
+            ' The stored settings are read first, so the global warning, which no control shows,
+            ' keeps its value. Every other field is filled from the controls, so every control on
+            ' both steps must hold a value before Finish.
+            Dim oGlobalFilterSettings As cGlobalFilterSettings.GlobalFilterSettings = New cGlobalFilterSettings.GlobalFilterSettings().getGlobalConfiguration()
 
             With oGlobalFilterSettings
                 .useAdvanced = cbExpert.Checked
