@@ -110,7 +110,8 @@ Public Class OutboundTests
         Assert.Contains("127.0.0.1 192.168.1.0/255.255.255.0", browser.Text)
     End Sub
 
-    ' Uebermittlung.aspx: the retry settings, saved and shown again.
+    ' Uebermittlung.aspx: the retry settings, saved and shown again; text that is no number is
+    ' refused with the conversion's message.
     <Fact>
     Public Sub UebermittlungSavesRetries()
         Dim browser As New Site
@@ -123,6 +124,10 @@ Public Class OutboundTests
             browser.Open("/SMTPOUT/Uebermittlung.aspx")
             Assert.Equal("7", browser.Value("txtAttempt"))
             Assert.Equal("24", browser.Value("txtHours"))
+            Dim wrong As Dictionary(Of String, String) = browser.Form(True)
+            wrong(P & "txtHours") = "abc"
+            browser.Post(wrong, P & "btnSave")
+            Assert.NotEqual("", browser.Label("lblError"))
         Finally
             form(P & "txtAttempt") = "4"
             browser.Post(form, P & "btnSave")

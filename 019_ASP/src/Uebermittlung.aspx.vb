@@ -3,13 +3,17 @@ Public Partial Class SMTPOUT_Uebermittlung
     Dim Outbound As New cOutbound.Outbound()
 
     Protected Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        Outbound.getOutboundConfiguration()
-        ' CInt throws on empty or non-numeric text.
-        Outbound.retryMinutes = CInt(txtMins.Text)
-        Outbound.retries = CInt(txtAttempt.Text)
-        Outbound.retryHours = CInt(txtHours.Text)
-        Outbound.globaltries = CInt(txtGlobalAttempt.Text)
-        Outbound.save()
+        Try
+            Outbound.getOutboundConfiguration()
+            ' CInt throws on empty or non-numeric text, and the error is shown in lblError.
+            Outbound.retryMinutes = CInt(txtMins.Text)
+            Outbound.retries = CInt(txtAttempt.Text)
+            Outbound.retryHours = CInt(txtHours.Text)
+            Outbound.globaltries = CInt(txtGlobalAttempt.Text)
+            Outbound.save()
+        Catch ex As Exception
+            lblError.Text = ex.Message
+        End Try
 
     End Sub
 

@@ -9,6 +9,7 @@
     <asp:TextBox ID="txtHours" runat="server" />
     <asp:TextBox ID="txtGlobalAttempt" runat="server" /><br />
     <asp:Button ID="btnSave" runat="server" Text="übernehmen" />
+    <asp:Label ID="lblError" runat="server" ForeColor="DarkRed" />
 </asp:Content>
 <asp:Content ID="Content2" ContentPlaceHolderID="ContentPlaceHolder2" runat="Server">
     <asp:Menu ID="MainMenu" runat="server" DynamicEnableDefaultPopOutImage="False" MaximumDynamicDisplayLevels="2"
