@@ -226,5 +226,10 @@ Public Class AdminToolsTests
         Assert.Equal(" Cheap pills", mails.Tables(0).Rows(2)("Betreff"))
         Assert.Equal("206Bytes", mails.Tables(0).Rows(2)("Größe"))
         bob.Quit()
+
+        ' Not connected yet, abholen connects and logs in itself, over SSL when usessl is set.
+        Dim secure As New imap With {.Server = "localhost", .Port = MailPort("imaps"), .User = "bob", .Pass = "bob", .usessl = True}
+        Assert.Equal(3, secure.abholen(table.Clone(), 1, 20).Tables(0).Rows.Count)
+        secure.Quit()
     End Sub
 End Class

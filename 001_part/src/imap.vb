@@ -179,7 +179,7 @@ Public Class imap
         Dim newrepl As String = ""
         'Connect
         If _verbunden = False Then
-            Call verbinden()
+            If _usessl Then verbindenSSL() Else verbinden()
         End If
 
         'Login
