@@ -128,6 +128,39 @@ Public Class EinstellungenTests
         End Try
     End Sub
 
+    ' "Mails archivieren" zips each account's folders, then the Outbound and the Inbound folder once
+    ' each into zips of their own, and deletes the mails it zipped.
+    <Fact>
+    Public Sub MailArchiveZipsOutboundAndInboundOnce()
+        Dim target As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Dim mails As New Dictionary(Of String, Byte())
+        For Each folder As String In {"alice", "bob", "Outbound", "Inbound"}
+            For Each f As String In Directory.GetFiles(Site.ServiceFolder & folder, "*.eml", SearchOption.AllDirectories)
+                mails(f) = File.ReadAllBytes(f)
+            Next
+        Next
+        Try
+            Dim browser As New Site
+            Dim fields As Dictionary(Of String, String) = Site.FormOf(browser.Open("/Einstellungen/MailArchiving.aspx"))
+            fields(P & "txtFolder") = target
+            browser.Post(fields, P & "btnArchive")
+            Assert.Equal("", Site.LabelOf(browser.Html, "lblError"))
+            For Each name As String In {"RootMails", "Inbound - RootMails"}
+                Dim zip As New NetZIP
+                zip.OpenFile(Path.Combine(target, "VMCS_" & name & "_" & DateTime.Now.ToString("yyyy-MM-dd") & ".zip"))
+                Assert.Equal(1, zip.FileTable.Count)
+                zip.CloseFile()
+            Next
+            Assert.False(File.Exists(Site.ServiceFolder & "Inbound/0001.eml"))
+        Finally
+            For Each f As KeyValuePair(Of String, Byte()) In mails
+                File.WriteAllBytes(f.Key, f.Value)
+                File.SetLastWriteTime(f.Key, New DateTime(2024, 1, 10))
+            Next
+            If Directory.Exists(target) Then Directory.Delete(target, True)
+        End Try
+    End Sub
+
     ' The network settings are saved through the settings channel's "set".
     <Fact>
     Public Sub NetworkSavesAChangedPort()

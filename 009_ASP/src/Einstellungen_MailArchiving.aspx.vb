@@ -86,48 +86,49 @@ Partial Public Class Einstellungen_MailArchiving
             Dim dirlist As DirectoryInfo() = spamdir.GetDirectories("Spam_*")
             Dim dir As DirectoryInfo
             For Each dir In dirlist
-                zipMails(dir.FullName, account.Accountname & "- Spam")
+                zipMails(dir.FullName, account.Accountname & "- " & dir.Name)
             Next
 
-            'Archivieren von Outbound Files
-            zipMails(getServerpath() & "Outbound", "RootMails")
+        Next
 
-            folderName = getServerpath() & "Outbound\BadEmails"
-            If (Directory.Exists(folderName)) Then
-                zipMails(folderName, "Outbound - BadMails")
-            End If
+        'Archivieren von Outbound Files
+        zipMails(getServerpath() & "Outbound", "RootMails")
 
-            folderName = getServerpath() & "Outbound\Attachments"
-            If (Directory.Exists(folderName)) Then
-                zipMails(folderName, "Outbound - Attachments")
-            End If
+        folderName = getServerpath() & "Outbound\BadEmails"
+        If (Directory.Exists(folderName)) Then
+            zipMails(folderName, "Outbound - BadMails")
+        End If
 
-            Dim outspamdir As New DirectoryInfo(getServerpath() & "Outbound")
-            Dim outdirlist As DirectoryInfo() = outspamdir.GetDirectories("Spam_*")
-            Dim outdir As DirectoryInfo
-            For Each outdir In outdirlist
-                zipMails(outdir.FullName, "Outbound - Spam")
-            Next
+        folderName = getServerpath() & "Outbound\Attachments"
+        If (Directory.Exists(folderName)) Then
+            zipMails(folderName, "Outbound - Attachments")
+        End If
 
-            'Archivieren von Inbound Files
-            zipMails(getServerpath() & "Inbound", "RootMails")
+        Dim outspamdir As New DirectoryInfo(getServerpath() & "Outbound")
+        Dim outdirlist As DirectoryInfo() = outspamdir.GetDirectories("Spam_*")
+        Dim outdir As DirectoryInfo
+        For Each outdir In outdirlist
+            zipMails(outdir.FullName, "Outbound - " & outdir.Name)
+        Next
 
-            folderName = getServerpath() & "Inbound\BadEmails"
-            If (Directory.Exists(folderName)) Then
-                zipMails(folderName, "Inbound - BadMails")
-            End If
+        'Archivieren von Inbound Files
+        zipMails(getServerpath() & "Inbound", "Inbound - RootMails")
 
-            folderName = getServerpath() & "Inbound\Attachments"
-            If (Directory.Exists(folderName)) Then
-                zipMails(folderName, "Inbound - Attachments")
-            End If
+        folderName = getServerpath() & "Inbound\BadEmails"
+        If (Directory.Exists(folderName)) Then
+            zipMails(folderName, "Inbound - BadMails")
+        End If
 
-            Dim inspamdir As New DirectoryInfo(getServerpath() & "Inbound")
-            Dim indirlist As DirectoryInfo() = inspamdir.GetDirectories("Spam_*")
-            Dim indir As DirectoryInfo
-            For Each indir In indirlist
-                zipMails(indir.FullName, "Inbound - Spam")
-            Next
+        folderName = getServerpath() & "Inbound\Attachments"
+        If (Directory.Exists(folderName)) Then
+            zipMails(folderName, "Inbound - Attachments")
+        End If
+
+        Dim inspamdir As New DirectoryInfo(getServerpath() & "Inbound")
+        Dim indirlist As DirectoryInfo() = inspamdir.GetDirectories("Spam_*")
+        Dim indir As DirectoryInfo
+        For Each indir In indirlist
+            zipMails(indir.FullName, "Inbound - " & indir.Name)
         Next
     End Sub
 
