@@ -142,7 +142,8 @@ Partial Class globalfilter
             ' The stored settings are read first, so the global warning, which no control shows,
             ' keeps its value. Every other field is filled from the controls, so every control on
             ' both steps must hold a value before Finish.
-            Dim oGlobalFilterSettings As cGlobalFilterSettings.GlobalFilterSettings = New cGlobalFilterSettings.GlobalFilterSettings().getGlobalConfiguration()
+            Dim oGlobalFilterSettings As New cGlobalFilterSettings.GlobalFilterSettings
+            oGlobalFilterSettings = oGlobalFilterSettings.getGlobalConfiguration()
 
             With oGlobalFilterSettings
                 .useAdvanced = cbExpert.Checked
