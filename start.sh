@@ -84,12 +84,12 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e 
 dovecot -c "$RUN/dovecot.conf" < /dev/null > /dev/null 2>&1
 
 # The update server's files: updates.txt, the service stand-in at a newer file version, a client
-# library, and a plugin library that the server offers only as a zip, its entry named in lowercase
+# library that the server sends chunked (kept gzipped, see nginx.conf), and a plugin library that the server offers only as a zip, its entry named in lowercase
 # as Globals.ExtractFiles looks entries up.
 rm -rf "$RUN/updates" "$RUN/updates-build"; cp -r stubs/updates "$RUN/updates"; mkdir -p "$RUN/updates-build"
 sed 's/AssemblyFileVersion("1.0.0.0")/AssemblyFileVersion("1.0.1.0")/' stubs/VisendoMCS/Program.cs > "$RUN/updates-build/Program.cs"
 mcs -out:"$RUN/updates/VisendoMCS.exe" -r:System.Xml.dll "$RUN/updates-build/Program.cs"
-lib "$RUN/updates/VisendoASDOX.dll" 1.0.0.0
+lib "$RUN/updates/VisendoASDOX.dll" 1.0.0.0 && gzip "$RUN/updates/VisendoASDOX.dll"
 lib "$RUN/updates-build/linksfilter.dll" 1.3.0.0
 python3 -m zipfile -c "$RUN/updates/Linksfilter.zip" "$RUN/updates-build/linksfilter.dll"
 

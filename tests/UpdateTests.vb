@@ -28,8 +28,8 @@ Public Class UpdateTests
 
     ' Info.aspx offers the files that are older than the offered version (the service stand-in
     ' 1.0.0.0 < 1.0.1.0, the client library 0.9.0.0 < 1.0.0.0, the plugin in Plugins 1.2.0.0 <
-    ' 1.3.0.0); the ticked client library is downloaded into Clients and, at the same version now,
-    ' no longer offered.
+    ' 1.3.0.0); the ticked client library, which the update server sends chunked without a
+    ' Content-Length, is downloaded into Clients and, at the same version now, no longer offered.
     <Fact>
     Public Sub TickedUpdateIsInstalledAndNoLongerOffered()
         Dim installed As String = Site.ServiceFolder & "Clients/VisendoASDOX.dll"

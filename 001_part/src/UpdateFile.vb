@@ -97,6 +97,8 @@ Public Class UpdateFile
         For counter As Integer = 0 To response.ContentLength - 1 Step 1
             writeStream.Write(readStream.ReadByte)
         Next
+        ' A chunked response has no Content-Length (-1): it is read to its end.
+        If response.ContentLength = -1 Then readStream.BaseStream.CopyTo(writeStream.BaseStream)
         readStream.Close()
         writeStream.Flush()
         writeStream.Close()
@@ -226,6 +228,8 @@ Public Class UpdateFile
         For counter As Long = 0 To response.ContentLength - 1 Step 1
             writeStream.Write(readStream.ReadByte)
         Next
+        ' A chunked response has no Content-Length (-1): it is read to its end.
+        If response.ContentLength = -1 Then readStream.BaseStream.CopyTo(writeStream.BaseStream)
 
         readStream.Close()
         writeStream.Flush()
