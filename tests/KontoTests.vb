@@ -84,26 +84,44 @@ Public Class KontoTests
         Assert.Equal("Fehler beim Anmelden am Server!", ConnectionTest("143", MailPort("imap"), "wrong"))
     End Sub
 
-    ' accountzeit.aspx: bob's schedule is shown; a changed number of mails per connection is saved
-    ' and shown again.
+    ' accountzeit.aspx: bob's schedule is shown; a changed number of mails per connection, size
+    ' limit and time range are saved and shown again, and a weekday ticked after choosing
+    ' "Wöchentlich" is saved as the one day.
     <Fact>
     Public Sub ScheduleShowsAndSaves()
-        Dim browser As New Site
-        OpenAccount(browser, 1)
-        browser.Open("/Konto/accountzeit.aspx?name=bob")
-        Assert.Equal("Intervall in Minuten", browser.Value("CBIntervall"))
-        Assert.Equal("15", browser.Value("txtMins"))
-        Assert.Equal("Wöchentlich", browser.Value("RBLTime"))
-        Assert.Equal("2048", browser.Value("txtsize"))
-        Dim fields As Dictionary(Of String, String) = browser.Form()
-        fields(P & "txtmailnumber") = "60"
-        browser.Post(fields, P & "btnSave")
-        Assert.Equal("", browser.Label("lblError"))
-        browser.Open("/Konto/accountzeit.aspx?name=bob")
-        Assert.Equal("60", browser.Value("txtmailnumber"))
-        fields = browser.Form()
-        fields(P & "txtmailnumber") = "50"
-        browser.Post(fields, P & "btnSave")
+        Dim config As String = Site.ServiceFolder & "VisendoMCS.xml"
+        Dim saved As String = File.ReadAllText(config)
+        Try
+            Dim browser As New Site
+            OpenAccount(browser, 1)
+            browser.Open("/Konto/accountzeit.aspx?name=bob")
+            Assert.Equal("Intervall in Minuten", browser.Value("CBIntervall"))
+            Assert.Equal("15", browser.Value("txtMins"))
+            Assert.Equal("Wöchentlich", browser.Value("RBLTime"))
+            Assert.Equal("2048", browser.Value("txtsize"))
+            Dim fields As Dictionary(Of String, String) = browser.Form()
+            fields(P & "txtmailnumber") = "60"
+            fields(P & "txtsize") = "4096"
+            fields(P & "txtZeit1") = "07:00"
+            browser.Post(fields, P & "btnSave")
+            Assert.Equal("", browser.Label("lblError"))
+            browser.Open("/Konto/accountzeit.aspx?name=bob")
+            Assert.Equal("60", browser.Value("txtmailnumber"))
+            Assert.Equal("4096", browser.Value("txtsize"))
+            Assert.Equal("07:00", browser.Value("txtZeit1"))
+
+            For Each schedule As String In {"Täglich", "Wöchentlich"}
+                fields = browser.Form()
+                fields(P & "RBLTime") = schedule
+                browser.Post(fields, , P & "RBLTime")
+            Next
+            fields = browser.Form()
+            fields(P & "CBTage$1") = "Di"
+            browser.Post(fields, P & "btnSave")
+            Assert.Contains("<schedule_weekly on=""True"" MO=""False"" DI=""True"" MI=""False"" DO=""False"" FR=""False""", File.ReadAllText(config))
+        Finally
+            File.WriteAllText(config, saved)
+        End Try
     End Sub
 
     ' accountfilter.aspx: the account's filter list and options. The global settings never read

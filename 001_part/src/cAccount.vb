@@ -762,9 +762,26 @@ Public Class cAccount
 
                 nl(0).ChildNodes(26).Attributes(0).Value = .Schedule_weekly
 
+                ' The weekday attributes (MO to SO) after "on": only the chosen day is True.
+                If .Day <> vbNullString Then
+                    For Each weekday As XmlAttribute In nl(0).ChildNodes(26).Attributes
+                        If weekday.Name <> "on" Then weekday.Value = (weekday.Name = .Day.ToUpper)
+                    Next
+                End If
+
                 nl(0).ChildNodes(27).Attributes(0).Value = .Schedule_monthly
 
                 nl(0).ChildNodes(28).Attributes(0).Value = .Mailsize
+
+                nl(0).ChildNodes(28).Attributes(1).Value = .Maxmailsize
+
+                If .Mailstart <> vbNullString Then
+                    nl(0).ChildNodes(28).Attributes(2).Value = .Mailstart
+                End If
+
+                If .Mailstop <> vbNullString Then
+                    nl(0).ChildNodes(28).Attributes(3).Value = .Mailstop
+                End If
         End With
 
         xml.Save(getServerpath() & "VisendoMCS.xml")
