@@ -130,4 +130,23 @@ Public Class LearningPagesTests
                       Assert.Contains("Training/0003.eml", browser.Text)
                   End Sub)
     End Sub
+
+    ' training.aspx "öffnen": the ticked mail is sent to the browser as text; a ticked row whose
+    ' file is gone is passed over.
+    <Fact>
+    Public Sub TrainingOpenShowsTheTickedMail()
+        Dim browser As New Site
+        browser.Open("/SpamFilter/training.aspx")
+        Dim checks As MatchCollection = Regex.Matches(browser.Html, "name=""([^""]*\$Check)""")
+        browser.Post(New Dictionary(Of String, String) From {{checks(0).Groups(1).Value, "on"}}, "", "ctl00$ContentPlaceHolder1$btnOpen")
+        Assert.Equal(File.ReadAllText(Training & "0001.eml"), browser.Html)
+        browser.Open("/SpamFilter/training.aspx")
+        File.Move(Training & "0001.eml", Training & "0001.eml.moved")
+        Try
+            browser.Post(New Dictionary(Of String, String) From {{checks(0).Groups(1).Value, "on"}, {checks(1).Groups(1).Value, "on"}}, "", "ctl00$ContentPlaceHolder1$btnOpen")
+            Assert.Equal(File.ReadAllText(Training & "0002.eml"), browser.Html)
+        Finally
+            File.Move(Training & "0001.eml.moved", Training & "0001.eml")
+        End Try
+    End Sub
 End Class

@@ -86,12 +86,17 @@ Partial Public Class training
         Try
             For i = 0 To GVTraining.Rows.Count - 1
                 If CType(GVTraining.Rows(i).Cells(0).FindControl("Check"), CheckBox).Checked = True Then
+                    ' Each ticked mail is sent to the browser as text, and the page itself is not drawn; a
+                    ' missing file goes on to the next row.
                     If File.Exists(GVTraining.Rows(i).Cells(1).Text) Then
-                        Diagnostics.Process.Start(GVTraining.Rows(i).Cells(1).Text)
+                        Response.ContentType = "text/plain"
+                        Response.TransmitFile(GVTraining.Rows(i).Cells(1).Text)
+                        Visible = False
                     Else
                         If File.Exists(Globals.getServerpath & "Training\" & GVTraining.Rows(i).Cells(1).Text.Substring(GVTraining.Rows(i).Cells(1).Text.LastIndexOf("\") + 1, GVTraining.Rows(i).Cells(1).Text.Length - GVTraining.Rows(i).Cells(1).Text.LastIndexOf("\") - 1)) Then
-                            Diagnostics.Process.Start(Globals.getServerpath & "Training\" & GVTraining.Rows(i).Cells(1).Text.Substring(GVTraining.Rows(i).Cells(1).Text.LastIndexOf("\") + 1, GVTraining.Rows(i).Cells(1).Text.Length - GVTraining.Rows(i).Cells(1).Text.LastIndexOf("\") - 1))
-                        Else : Exit Sub
+                            Response.ContentType = "text/plain"
+                            Response.TransmitFile(Globals.getServerpath & "Training\" & GVTraining.Rows(i).Cells(1).Text.Substring(GVTraining.Rows(i).Cells(1).Text.LastIndexOf("\") + 1, GVTraining.Rows(i).Cells(1).Text.Length - GVTraining.Rows(i).Cells(1).Text.LastIndexOf("\") - 1))
+                            Visible = False
                         End If
                     End If
 
