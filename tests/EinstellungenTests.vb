@@ -59,8 +59,9 @@ Public Class EinstellungenTests
         End Try
     End Sub
 
-    ' "Logs archivieren" zips the old logs into the chosen folder and deletes them; today's stay
-    ' when "Log von heute behalten" is ticked. Unregistered, NetZIP may store an entry as .gif.
+    ' "Logs archivieren" zips the old logs into the chosen folder, and deletes them only with "Logs
+    ' löschen" ticked; today's stay when "Log von heute behalten" is ticked. Unregistered, NetZIP may
+    ' store an entry as .gif.
     <Fact>
     Public Sub LogArchiveZipsOldLogsIntoTheChosenFolder()
         Dim logs As String = Site.ServiceFolder & "Logs"
@@ -75,6 +76,9 @@ Public Class EinstellungenTests
             Dim fields As Dictionary(Of String, String) = Site.FormOf(browser.Open("/Einstellungen/logging.aspx"))
             fields(P & "txtFolder") = target
             fields(P & "cbLogToday") = "on"
+            browser.Post(fields, P & "btnArchiv")
+            Assert.Equal(old.Length, Directory.GetFiles(logs, "*_2024-01-10.log").Length)
+            fields(P & "cbDelete") = "on"
             browser.Post(fields, P & "btnArchiv")
             Assert.Equal("Das Archivieren der Log-Dateien war erfolgreich!", Site.LabelOf(browser.Html, "lblInfo"))
 
@@ -129,7 +133,7 @@ Public Class EinstellungenTests
     End Sub
 
     ' "Mails archivieren" zips each account's folders, then the Outbound and the Inbound folder once
-    ' each into zips of their own, and deletes the mails it zipped.
+    ' each into zips of their own; with "Mails löschen" not ticked, the zipped mails stay.
     <Fact>
     Public Sub MailArchiveZipsOutboundAndInboundOnce()
         Dim target As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -151,7 +155,7 @@ Public Class EinstellungenTests
                 Assert.Equal(1, zip.FileTable.Count)
                 zip.CloseFile()
             Next
-            Assert.False(File.Exists(Site.ServiceFolder & "Inbound/0001.eml"))
+            Assert.True(File.Exists(Site.ServiceFolder & "Inbound/0001.eml"))
         Finally
             For Each f As KeyValuePair(Of String, Byte()) In mails
                 File.WriteAllBytes(f.Key, f.Value)

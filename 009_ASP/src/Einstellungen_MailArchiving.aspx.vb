@@ -176,7 +176,7 @@ Partial Public Class Einstellungen_MailArchiving
                             End If
 
                             zip.AddFile(mailFile.FullName)
-                            File.Delete(mailFile.FullName)
+                            If Me.cbDelete.Checked Then File.Delete(mailFile.FullName)
                         End If
                     End If
                 End If

@@ -107,7 +107,7 @@ Partial Class logging
                             End If
                         End If
                         zip.AddFile(f.FullName)
-                        IO.File.Delete(f.FullName)
+                        If cbDelete.Checked Then IO.File.Delete(f.FullName)
                     End If
                 End If
             Next f
