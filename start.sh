@@ -84,8 +84,9 @@ sed -e "s#@ROOT@#$ROOT#g" -e "s#@RUN@#$RUN#g" -e "s#@POP3_PORT@#$POP3_PORT#" -e 
 dovecot -c "$RUN/dovecot.conf" < /dev/null > /dev/null 2>&1
 
 # The update server's files: updates.txt, the service stand-in at a newer file version, a client
-# library that the server sends chunked (kept gzipped, see nginx.conf), and a plugin library that the server offers only as a zip, its entry named in lowercase
-# as Globals.ExtractFiles looks entries up.
+# library that the server sends chunked (kept gzipped, see nginx.conf), and a plugin library that
+# the server offers only as a zip, its entry named in lowercase as Globals.ExtractFiles looks
+# entries up.
 rm -rf "$RUN/updates" "$RUN/updates-build"; cp -r stubs/updates "$RUN/updates"; mkdir -p "$RUN/updates-build"
 sed 's/AssemblyFileVersion("1.0.0.0")/AssemblyFileVersion("1.0.1.0")/' stubs/VisendoMCS/Program.cs > "$RUN/updates-build/Program.cs"
 mcs -out:"$RUN/updates/VisendoMCS.exe" -r:System.Xml.dll "$RUN/updates-build/Program.cs"
